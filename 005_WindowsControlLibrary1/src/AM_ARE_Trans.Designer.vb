@@ -1,4 +1,4 @@
-Partial Class AM_ARE_Trans
+Partial Public Class AM_ARE_Trans
     Inherits System.Windows.Forms.UserControl
 
     Public WithEvents Text2 As System.Windows.Forms.RichTextBox

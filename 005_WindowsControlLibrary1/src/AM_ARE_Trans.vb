@@ -1,4 +1,4 @@
-Partial Class AM_ARE_Trans
+Partial Public Class AM_ARE_Trans
 
     Dim DEFNO As Integer
     Dim SrchFor1 As String
