@@ -352,10 +352,10 @@ HavRespond:
                             If Dres > Ares Then
                                 If Ares = 1 Then
                                     AIText.SelectionStart = 0
-                                    Bres = Dres - Ares - 1
+                                    Bres = Dres - Ares + 1
                                 Else
                                     AIText.SelectionStart = Ares
-                                    Bres = Dres - Ares - 2
+                                    Bres = Dres - Ares
                                 End If
                                 Ares = Dres + 1
                             Else
@@ -366,7 +366,7 @@ HavRespond:
                                     AIText.SelectionStart = Ares
                                     Bres = Len(AIText.Text)
                                 End If
-                                If Not RespondRank <= Cres Then GoTo SHOWSTR
+                                If Not RespondRank <= Cres Then AIText.SelectionLength = 0 : GoTo SHOWSTR
                             End If
                         Next
                         AIText.SelectionLength = Bres - 1
@@ -484,10 +484,10 @@ NEWREQ:
                     If Dreq > Areq Then
                         If Areq = 1 Then
                             AIText.SelectionStart = 0
-                            Breq = Dreq - Areq - 1
+                            Breq = Dreq - Areq + 1
                         Else
                             AIText.SelectionStart = Areq
-                            Breq = Dreq - Areq - 2
+                            Breq = Dreq - Areq
                         End If
                         Areq = Dreq + 1
                     Else
@@ -605,10 +605,10 @@ NEWREQ:
                     If Dreq > Areq Then
                         If Areq = 1 Then
                             AIText.SelectionStart = 0
-                            Breq = Dreq - Areq - 1
+                            Breq = Dreq - Areq + 1
                         Else
                             AIText.SelectionStart = Areq
-                            Breq = Dreq - Areq - 2
+                            Breq = Dreq - Areq
                         End If
                         Areq = Dreq + 1
                     Else
@@ -1075,7 +1075,7 @@ ExtraConv:
             If SpecOP = "COLORS" Then Thing_Colored = Text2.SelectedText
             If SpecOP = "OPPOSITES" Then Thing_Opposited = Text2.SelectedText
             If SpecOP = "CAPITALS" Then Country = Text2.SelectedText
-            If SpecOP = "COUNTRIES" Then Country = Text2.SelectedText
+            If SpecOP = "COUNTRIES" Then Capital = Text2.SelectedText
             Text1.SelectedText = Text2.SelectedText & " " & Text1.SelectedText
         End If
     End Sub
@@ -1395,10 +1395,10 @@ ExtraConv:
     Private MathCheck As Boolean = False
 
     ''' <summary>
-    ''' A digit anywhere, or a number word as a whole word, counts. This only ever sets MathLoc to
-    ''' True.
+    ''' A digit anywhere, or a number word as a whole word, counts. Each input is judged anew.
     ''' </summary>
     Private Sub MathEngineLoc()
+        MathLoc = False : MathCheck = False
         If _
         System.Text.RegularExpressions.Regex.IsMatch(Text2.Text, "[0-9]") Or _
         InStr(" " & UCase(Trim(Text2.Text)) & " ", " ZERO ", vbTextCompare) Or _
@@ -2238,7 +2238,7 @@ EXT:
     ''' already names it.
     ''' </summary>
     Private Sub Capitaling()
-        Country = "" : Capital = ""
+        Country = "" : Capital = "" : Capital_Equal = False
         If SuccessToFind = True Then
             Extract_Country()
             Extract_Capital()
@@ -2323,7 +2323,7 @@ EXT:
     ''' Capital to country, using the same table as Capitaling in the other direction.
     ''' </summary>
     Private Sub Countring()
-        Country = "" : Capital = ""
+        Country = "" : Capital = "" : Country_Equal = False
 
         If SuccessToFind = True Then
             Extract_Capital2()
@@ -2491,10 +2491,10 @@ SecondExtract:
                     If Dres > Ares Then
                         If Ares = 1 Then
                             AIText.SelectionStart = 0
-                            Bres = Dres - Ares - 1
+                            Bres = Dres - Ares + 1
                         Else
                             AIText.SelectionStart = Ares
-                            Bres = Dres - Ares - 2
+                            Bres = Dres - Ares
                         End If
                         Ares = Dres + 1
                     Else
@@ -2505,7 +2505,7 @@ SecondExtract:
                             AIText.SelectionStart = Ares
                             Bres = Len(AIText.Text)
                         End If
-                        If Not RespondRank <= Cres Then GoTo SHOWSTR
+                        If Not RespondRank <= Cres Then AIText.SelectionLength = 0 : GoTo SHOWSTR
                     End If
                 Next
                 AIText.SelectionLength = Bres - 1
@@ -2542,10 +2542,10 @@ SHOWSTR:
                 If Dreq > Areq Then
                     If Areq = 1 Then
                         AIText.SelectionStart = 0
-                        Breq = Dreq - Areq - 1
+                        Breq = Dreq - Areq + 1
                     Else
                         AIText.SelectionStart = Areq
-                        Breq = Dreq - Areq - 2
+                        Breq = Dreq - Areq
                     End If
                     Areq = Dreq + 1
                 Else
