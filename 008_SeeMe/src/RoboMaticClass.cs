@@ -25,6 +25,24 @@ namespace SeeMe
         [DispId(1610809345)]
         public virtual extern void loadRobo();
         
+        [DispId(1073938432)]
+        public virtual extern string RoboName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            set;
+        }
+        
+        [DispId(1073938433)]
+        public virtual extern string ConvertTTS
+        {
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+            set;
+        }
+        
         /// <summary>
         /// Fills the reserved slots so that SpeakRobo and loadRobo bind to the correct COM methods.
         /// </summary>

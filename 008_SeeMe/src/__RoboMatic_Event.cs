@@ -1,0 +1,11 @@
+namespace SeeMe
+{
+    using System.Runtime.InteropServices;
+    
+    [ComEventInterface(typeof(__RoboMatic), typeof(__RoboMatic_EventProvider))]
+    [TypeLibType(((short)(16)))]
+    [ComVisible(false)]
+    public interface __RoboMatic_Event
+    {
+    }
+}
