@@ -2,7 +2,11 @@ using System;
 using System.ComponentModel;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
+#if ACTIVEX_STANDIN
+using AxHost = ActiveX.AxHost;
+#else
 using AxHost = System.Windows.Forms.AxHost;
+#endif
 
 namespace AxSeeMe
 {
