@@ -33,5 +33,8 @@ Namespace Main
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
+    ' Cleared when the options panel opens.
+    Public VisualShutdown As Boolean
+
 End Class
 End Namespace

@@ -482,7 +482,7 @@ Partial Friend Class Form1
 
             PEFLoad()
             OSHFLoad()
-            TellBefLoad()
+            AIBC.TellBefLoad()
             RNFLoad()
 
             NewExp.Enabled = True

@@ -204,7 +204,7 @@ Partial Friend Class Form1
             FileClose(Form11.DefInstance.AEHFileNum) : FileClose(Form11.DefInstance.AEHOpFileNum) : FileClose(Form11.DefInstance.AEHStFileNum)
             Kill(DPath & "\Data\History\Guest.AEH") : Kill(DPath & "\Data\History\Guest_OP.AEH") : Kill(DPath & "\Data\History\Guest_ST.AEH")
         End If
-        FileClose(TBFILE)
+        FileClose(AIBC.TBFILE)
         If File.Exists("TellBef.DAT") Then Kill("TellBef.DAT")
         RMC.StopMedia()
         ' This undoes the 800x600 32-bit mode set when the window is shown from the tray.
@@ -361,7 +361,7 @@ Partial Friend Class Form1
 			' The ".Tjm" suffix is added back to the menu text. Windows file names ignore case, so
 			' this finds the file listed by Clone_Tray_Character_Menu.
 			OPTIONS.Character2 = Trim(CStr(Sender.Text)) & ".Tjm"
-			RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
+			RoboMatic.RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
 			RoboMatic.loadRobo()
 			DefInstance.Check4.CheckState = 1
 			FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
@@ -411,7 +411,7 @@ Partial Friend Class Form1
             End If
             ' This is the same cleanup as Label20_Click, without the display-mode restore. End
             ' quits at once.
-            FileClose(TBFILE) : If File.Exists("TellBef.DAT") Then Kill("TellBef.DAT")
+            FileClose(AIBC.TBFILE) : If File.Exists("TellBef.DAT") Then Kill("TellBef.DAT")
             Operation21()
             Operation22()
             SystemTray.Visible = False : End
@@ -478,7 +478,7 @@ Partial Friend Class Form1
             ' When SuccessTellBef is True, the marker is dropped and the name leads the reply.
             ' With FirstName "Sam", "Hi <N>" becomes "Sam, Hi ". A reply without "<N>" is left
             ' unchanged.
-            If Trim(Label10.Text) <> "???" And SuccessTellBef = True And _
+            If Trim(Label10.Text) <> "???" And AIBC.SuccessTellBef = True And _
                InStr(Text1.Text, "<N>") Then
                 Text1.Text = Replace(Text1.Text, ", <N>", "")
                 Text1.Text = Replace(Text1.Text, ",<N>", "")
@@ -486,7 +486,7 @@ Partial Friend Class Form1
                 Text1.Text = Replace(Text1.Text, "<N> ,", "")
                 Text1.Text = Replace(Text1.Text, "<N>", "")
                 Text1.Text = FirstName & ", " & Text1.Text
-            ElseIf Trim(Label10.Text) <> "???" And SuccessTellBef = False And _
+            ElseIf Trim(Label10.Text) <> "???" And AIBC.SuccessTellBef = False And _
                         InStr(Text1.Text, "<N>") Then
                 Text1.Text = Replace(Text1.Text, "<N>", FirstName)
             End If

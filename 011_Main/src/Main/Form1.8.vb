@@ -27,11 +27,11 @@ Partial Friend Class Form1
         Text2.Text = Trim(Text2.Text)
         ' A trailing "?" is split off its word, so "OK?" becomes "OK ?". If this leaves two spaces
         ' before the "?", the next line collapses them.
-        If Right(Text2.Text, 1) = "?" Then Text2.Text = Left(Text2.Text, Len(Text2.Text) - 1) & " ?"
-        If Right(Text2.Text, 3) = "  ?" Then Text2.Text = Left(Text2.Text, Len(Text2.Text) - 3) & " ?"
-        If Right(Text2.Text, 1) = " " Then Text2.Text = Left(Text2.Text, Len(Text2.Text) - 1)
-        If Right(Text2.Text, 1) = "." Then Text2.Text = Left(Text2.Text, Len(Text2.Text) - 1)
-        If Left(Text2.Text, 1) = " " Then Text2.Text = Right(Text2.Text, Len(Text2.Text) - 1)
+        If Strings.Right(Text2.Text, 1) = "?" Then Text2.Text = Strings.Left(Text2.Text, Len(Text2.Text) - 1) & " ?"
+        If Strings.Right(Text2.Text, 3) = "  ?" Then Text2.Text = Strings.Left(Text2.Text, Len(Text2.Text) - 3) & " ?"
+        If Strings.Right(Text2.Text, 1) = " " Then Text2.Text = Strings.Left(Text2.Text, Len(Text2.Text) - 1)
+        If Strings.Right(Text2.Text, 1) = "." Then Text2.Text = Strings.Left(Text2.Text, Len(Text2.Text) - 1)
+        If Strings.Left(Text2.Text, 1) = " " Then Text2.Text = Strings.Right(Text2.Text, Len(Text2.Text) - 1)
         ' The text is padded again after the edge trimming, so the word replacements below also
         ' match at both ends.
         Text2.Text = " " & Text2.Text & " "
@@ -218,15 +218,15 @@ Loc_02E0:
 		AIBC.YOUAREareyou()
 		GetAIBC()
 		Text1.Text = Replace(Text1.Text, "<AM>", "")
-		If (AIBC.SuccessToFind = True) And (Text1.Text = Trim(" ")) Then SuccessTellBef2 = True
-        TellingBefore()
-Loc_0380: If SuccessTellBef = False Then
-            SaveCurrentTellBef()
-            NewTellBef()
+		If (AIBC.SuccessToFind = True) And (Text1.Text = Trim(" ")) Then AIBC.SuccessTellBef2 = True
+        AIBC.TellingBefore()
+Loc_0380: If AIBC.SuccessTellBef = False Then
+            AIBC.SaveCurrentTellBef()
+            AIBC.NewTellBef()
             CallName()
         Else
             CallName()
-            SuccessTellBef = False
+            AIBC.SuccessTellBef = False
         End If
         GoTo Loc_2FFF
 Loc_03C0:

@@ -355,7 +355,7 @@ Skip:
                 Kill(DPath & "\Data\History\Guest_ST.AEH")
             End If
             ReDim btdum(0)
-            btdum(0) = TBFILE
+            btdum(0) = AIBC.TBFILE
             FileClose(btdum)
             If System.IO.File.Exists("TellBef.DAT") = True Then Kill("TellBef.DAT")
             Operation21()
@@ -408,13 +408,13 @@ Skip:
 #End Region
 #Region "Auto Text Flashing Effect"
     Private Sub ATFTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        NextTF()
+        AIBC.NextTF()
         ' AIFColor holds an ARGB integer as text.
         Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
         ' With Option Strict Off the trimmed text is compared numerically. "0" stops the typing
         ' timer and records the current lengths of Text1 and Text2.
         If Trim(OPTIONS.Writing) = 0 Then WTimer.Stop() : Wln1 = Len(Text1.Text) : Wln2 = Len(Text2.Text)
-        NextATF()
+        AIBC.NextATF()
         FlipPage()
     End Sub
 #End Region
@@ -480,8 +480,8 @@ Skip:
         Form11.DefInstance.GuestOrUser()
         File1.Path = DPath & "\Data\Anim\"
         File1.SelectedItem() = Trim(OPTIONS.Character2)
-        RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
-        loadRobo()
+        RoboMatic.RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
+        RoboMatic.loadRobo()
         ' The last four characters of the file name are cut off and the rest is upper-cased;
         ' "Name.ext" gives "NAME". The name needs at least four characters or Left throws.
         AIname.Text = UCase(Trim(Microsoft.VisualBasic.Left(Trim(OPTIONS.Character2), Len(Trim(OPTIONS.Character2)) - 4)))

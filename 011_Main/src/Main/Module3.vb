@@ -144,7 +144,7 @@ Sub PrepareRestart()
     On Error Resume Next
     FileClose(PEFNUM)
     FileClose(OSHFNUM)
-    FileClose(TBFILE)
+    FileClose(Form1.DefInstance.AIBC.TBFILE)
     FileClose(Form11.DefInstance.AEHFileNum)
     FileClose(Form11.DefInstance.AEHOpFileNum)
     FileClose(Form11.DefInstance.AEHStFileNum)

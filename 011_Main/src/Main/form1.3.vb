@@ -3,7 +3,6 @@ Imports Microsoft.Win32
 Imports WMPLib
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports Interop
 Namespace Main
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
