@@ -23,7 +23,7 @@ Module Module6
         OPTIONSCURRENTRECORD = 1
         ' The division gives a Double, which is rounded into the Integer. For example, a 284-byte
         ' file gives 2.
-        OPTIONSLASTRECORD = FileLen(DPath & "\Data\AI Options\AIOptions.Dat") / OPTIONSRECORDLEN
+        OPTIONSLASTRECORD = FileLen(DPath & "\Data\AI Options\AIOptions.dat") / OPTIONSRECORDLEN
         ' Only record 1 is ever read or written.
         FileGet(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
     End Sub
