@@ -83,6 +83,14 @@ Namespace Global.System.Data.OleDb
         Public Connection As OleDbConnection
         Public ReadOnly Parameters As New OleDbParameterCollection
 
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal CommandText As String, ByVal Connection As OleDbConnection)
+            Me.CommandText = CommandText
+            Me.Connection = Connection
+        End Sub
+
         Private Function Prepare() As Mono.Data.Sqlite.SqliteCommand
             ' Jet's "DELETE * FROM" is "DELETE FROM" in SQLite.
             Dim Cmd As New Mono.Data.Sqlite.SqliteCommand(Text.RegularExpressions.Regex.Replace(CommandText, "^\s*DELETE\s+\*\s+FROM", "DELETE FROM", Text.RegularExpressions.RegexOptions.IgnoreCase), Connection.Db)
@@ -95,6 +103,11 @@ Namespace Global.System.Data.OleDb
         Public Function ExecuteReader() As OleDbDataReader
             If Connection.Db Is Nothing Then Throw New InvalidOperationException("ExecuteReader requires an open and available Connection. The connection's current state is closed.")
             Return New OleDbDataReader(Prepare().ExecuteReader())
+        End Function
+
+        Public Function ExecuteScalar() As Object
+            If Connection.Db Is Nothing Then Throw New InvalidOperationException("ExecuteScalar requires an open and available Connection. The connection's current state is closed.")
+            Return Prepare().ExecuteScalar()
         End Function
 
         Public Function ExecuteNonQuery() As Integer
