@@ -1,6 +1,42 @@
-Namespace RendaNex
-Partial Class Form1
+Namespace Main
+Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' A form built by the DefInstance getter registers itself through m_InitializingDefInstance.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+        If m_vb6FormDefInstance Is Nothing Then
+            If m_InitializingDefInstance Then
+                m_vb6FormDefInstance = Me
+            Else
+                Try
+                    'For the start-up form, the first instance created is the default instance.
+                    If System.Reflection.Assembly.GetExecutingAssembly.EntryPoint.DeclaringType Is Me.GetType Then
+                        m_vb6FormDefInstance = Me
+                    End If
+                Catch
+                End Try
+            End If
+        End If
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(Disposing)
+    End Sub
+    ' The tab-row labels and the two info panels whose handlers are in Form1.5.vb.
+    Friend WithEvents AIEvent As System.Windows.Forms.Label
+    Friend WithEvents DatTim As System.Windows.Forms.Label
+    Friend WithEvents Panel1_2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel1_4 As System.Windows.Forms.Panel
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -16,7 +52,7 @@ Partial Class Form1
         Me.Check5 = New System.Windows.Forms.CheckBox()
         Me.Check6 = New System.Windows.Forms.CheckBox()
         Me.ATFTimer = New System.Windows.Forms.Timer(Me.components)
-        Me.Text3 = New System.Windows.Forms.TextBox()
+        Me.Text3 = New System.Windows.Forms.RichTextBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label10 = New System.Windows.Forms.Label()
@@ -31,39 +67,53 @@ Partial Class Form1
         Me.WTimer = New System.Windows.Forms.Timer(Me.components)
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label12 = New System.Windows.Forms.Label()
-        Me.Label13 = New System.Windows.Forms.Label()
-        Me.Label14 = New System.Windows.Forms.Label()
-        Me.Label15 = New System.Windows.Forms.Label()
-        Me.Label18 = New System.Windows.Forms.Label()
-        Me.Label19 = New System.Windows.Forms.Label()
+        Me.B2_13 = New R_Butt.R_Butt()
+        Me.B2_11 = New R_Butt.R_Butt()
+        Me.B2_7 = New R_Butt.R_Butt()
+        Me.B2_3 = New R_Butt.R_Butt()
+        Me.B2_5 = New R_Butt.R_Butt()
+        Me.B2_9 = New R_Butt.R_Butt()
+        Me.B2_1 = New R_Butt.R_Butt()
         Me.Tip = New System.Windows.Forms.Label()
         Me.State = New System.Windows.Forms.Label()
-        Me.SeeMe = New System.Windows.Forms.Label()
+        Me.Button19 = New System.Windows.Forms.Button()
         Me.AIEvent = New System.Windows.Forms.Label()
         Me.DatTim = New System.Windows.Forms.Label()
         Me.Label20 = New System.Windows.Forms.Label()
         Me.Label24 = New System.Windows.Forms.Label()
         Me.Label25 = New System.Windows.Forms.Label()
-        Me.Label26 = New System.Windows.Forms.Label()
+        Me.NewExp = New R_Butt.R_Butt()
+        Me.LaunchButt = New System.Windows.Forms.Label()
+        Me.Mnge_Exp = New System.Windows.Forms.Label()
+        Me.B2_135 = New System.Windows.Forms.Label()
+        Me.B2_136 = New System.Windows.Forms.Label()
+        Me.B2_137 = New System.Windows.Forms.Label()
+        Me.B2_138 = New System.Windows.Forms.Label()
+        Me.B2_139 = New System.Windows.Forms.Label()
+        Me.AIBC = New AIBC.AIBC()
         Me.MainPanel1 = New System.Windows.Forms.Panel()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Panel1_1 = New System.Windows.Forms.Panel()
         Me.Send_Store = New System.Windows.Forms.ComboBox()
         Me.Text5 = New System.Windows.Forms.RichTextBox()
         Me.Text2 = New System.Windows.Forms.RichTextBox()
-        Me.Label34 = New System.Windows.Forms.Label()
-        Me.Label32 = New System.Windows.Forms.Label()
-        Me.Label33 = New System.Windows.Forms.Label()
-        Me.Label31 = New System.Windows.Forms.Label()
-        Me.Label30 = New System.Windows.Forms.Label()
-        Me.Label29 = New System.Windows.Forms.Label()
+        Me.Openlist = New HyperCoder.Win.FileSystemControls.FileList()
+        Me.FileListColumnHeader1 = New HyperCoder.Win.FileSystemControls.FileListColumnHeader()
+        Me.FileListColumnHeader2 = New HyperCoder.Win.FileSystemControls.FileListColumnHeader()
+        Me.FileListColumnHeader3 = New HyperCoder.Win.FileSystemControls.FileListColumnHeader()
+        Me.FileListColumnHeader4 = New HyperCoder.Win.FileSystemControls.FileListColumnHeader()
+        Me.B2_134 = New System.Windows.Forms.Label()
+        Me.B8_7 = New R_Butt.R_Butt()
+        Me.B8_9 = New R_Butt.R_Butt()
+        Me.B8_5 = New R_Butt.R_Butt()
+        Me.B8_1 = New R_Butt.R_Butt()
+        Me.B8_3 = New R_Butt.R_Butt()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.Text6 = New System.Windows.Forms.RichTextBox()
         Me.Text1 = New System.Windows.Forms.RichTextBox()
         Me.TextBox1 = New System.Windows.Forms.RichTextBox()
         Me.DeletingPagesBrowser = New System.Windows.Forms.Panel()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.Label39 = New System.Windows.Forms.Label()
         Me.PageNumber = New System.Windows.Forms.NumericUpDown()
         Me.Button6 = New System.Windows.Forms.Button()
         Me.Button7 = New System.Windows.Forms.Button()
@@ -71,17 +121,18 @@ Partial Class Form1
         Me.Radio3 = New System.Windows.Forms.RadioButton()
         Me.Label40 = New System.Windows.Forms.Label()
         Me.Panel1_3 = New System.Windows.Forms.Panel()
-        Me.AIFlash = New AxShockwaveFlashObjects.AxShockwaveFlash()
+        Me.Robo_State1 = New Robo_State.Robo_State()
         Me.Panel1_4 = New System.Windows.Forms.Panel()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label28 = New System.Windows.Forms.Label()
         Me.VisualInfo = New System.Windows.Forms.Panel()
         Me.VisualTitle = New System.Windows.Forms.Label()
-        Me.Panel5 = New System.Windows.Forms.Panel()
         Me.Label52 = New System.Windows.Forms.Label()
         Me.RoboMatic = New AxSeeMe.AxRoboMatic()
+        Me.AIname = New System.Windows.Forms.Label()
+        Me.CrctrP = New System.Windows.Forms.Label()
+        Me.CrctrN = New System.Windows.Forms.Label()
         Me.Panel1_2 = New System.Windows.Forms.Panel()
-        Me.Label27 = New System.Windows.Forms.Label()
         Me.Panel2 = New System.Windows.Forms.Panel()
         Me.Check10 = New System.Windows.Forms.CheckBox()
         Me.Check8 = New System.Windows.Forms.CheckBox()
@@ -97,14 +148,9 @@ Partial Class Form1
         Me.Button4 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
-        Me.Label37 = New System.Windows.Forms.Label()
-        Me.Label36 = New System.Windows.Forms.Label()
-        Me.Label35 = New System.Windows.Forms.Label()
-        Me.Command1 = New System.Windows.Forms.Button()
         Me.Command3 = New System.Windows.Forms.Button()
         Me.Command2 = New System.Windows.Forms.Button()
         Me.File1 = New Microsoft.VisualBasic.Compatibility.VB6.FileListBox()
-        Me.Label38 = New System.Windows.Forms.Label()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.EncycCombo = New System.Windows.Forms.ComboBox()
         Me.Button10 = New System.Windows.Forms.Button()
@@ -114,38 +160,46 @@ Partial Class Form1
         Me.Encyc1 = New System.Windows.Forms.RichTextBox()
         Me.Panel4 = New System.Windows.Forms.Panel()
         Me.MediaList = New System.Windows.Forms.ListBox()
-        Me.Button18 = New System.Windows.Forms.Button()
-        Me.Button17 = New System.Windows.Forms.Button()
-        Me.Button16 = New System.Windows.Forms.Button()
-        Me.Button15 = New System.Windows.Forms.Button()
-        Me.Button14 = New System.Windows.Forms.Button()
-        Me.Button13 = New System.Windows.Forms.Button()
+        Me.VduScrn = New System.Windows.Forms.Panel()
+        Me.hsPosition = New System.Windows.Forms.HScrollBar()
+        Me.hsRate = New System.Windows.Forms.HScrollBar()
+        Me.hsVol = New System.Windows.Forms.HScrollBar()
+        Me.lblFilename = New System.Windows.Forms.Label()
+        Me.lblBPP = New System.Windows.Forms.Label()
+        Me.lblFPos = New System.Windows.Forms.Label()
+        Me.lblDF = New System.Windows.Forms.Label()
+        Me.lblfps = New System.Windows.Forms.Label()
+        Me.lblnfr = New System.Windows.Forms.Label()
+        Me.lblPRate = New System.Windows.Forms.Label()
+        Me.lblPStat = New System.Windows.Forms.Label()
+        Me.B13_1 = New R_Butt.R_Butt()
+        Me.B13_13 = New R_Butt.R_Butt()
+        Me.B13_17 = New R_Butt.R_Butt()
+        Me.B13_9 = New R_Butt.R_Butt()
+        Me.B13_5 = New R_Butt.R_Butt()
+        Me.B13_11 = New R_Butt.R_Butt()
+        Me.B13_3 = New R_Butt.R_Butt()
+        Me.B13_7 = New R_Butt.R_Butt()
+        Me.B13_15 = New R_Butt.R_Butt()
         Me.Button12 = New System.Windows.Forms.Button()
         Me.Button11 = New System.Windows.Forms.Button()
-        Me.Player1 = New AxWMPLib.AxWindowsMediaPlayer()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.Color1 = New System.Windows.Forms.ColorDialog()
         Me.Panel6 = New System.Windows.Forms.Panel()
-        Me.Label47 = New System.Windows.Forms.Label()
-        Me.Label46 = New System.Windows.Forms.Label()
-        Me.Label45 = New System.Windows.Forms.Label()
-        Me.Label44 = New System.Windows.Forms.Label()
-        Me.Label43 = New System.Windows.Forms.Label()
-        Me.Label42 = New System.Windows.Forms.Label()
-        Me.Label41 = New System.Windows.Forms.Label()
-        Me.RBforward = New System.Windows.Forms.Label()
-        Me.RBback = New System.Windows.Forms.Label()
+        Me.R_Butt1 = New R_Butt.R_Butt()
+        Me.R_Butt6 = New R_Butt.R_Butt()
+        Me.R_Butt3 = New R_Butt.R_Butt()
+        Me.R_Butt2 = New R_Butt.R_Butt()
+        Me.R_Butt5 = New R_Butt.R_Butt()
+        Me.R_Butt4 = New R_Butt.R_Butt()
+        Me.R_Butt7 = New R_Butt.R_Butt()
+        Me.RBforward = New R_Butt.R_Butt()
+        Me.RBback = New R_Butt.R_Butt()
         Me.RoboBook = New AxSHDocVw.AxWebBrowser()
         Me.ReservedTimer = New System.Windows.Forms.Timer(Me.components)
         Me.Label17 = New System.Windows.Forms.Label()
-        Me.DaTi = New System.Windows.Forms.Panel()
         Me.Label22 = New System.Windows.Forms.Label()
-        Me.MenuFla = New AxShockwaveFlashObjects.AxShockwaveFlash()
         Me.FolderDia1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.FileDia1 = New System.Windows.Forms.OpenFileDialog()
-        Me.AM_ARE_Trans1 = New WindowsControlLibrary1.AM_ARE_Trans()
-        Me.MainPlayer = New AxWMPLib.AxWindowsMediaPlayer()
-        Me.FontCounter1 = New AxFontRec.AxFontCounter()
         Me.Tray_Menu = New System.Windows.Forms.ContextMenu()
         Me.Tray_Restore = New System.Windows.Forms.MenuItem()
         Me.Tray_Register = New System.Windows.Forms.MenuItem()
@@ -155,7 +209,6 @@ Partial Class Form1
         Me.Tray_Dis_His = New System.Windows.Forms.MenuItem()
         Me.Tray_Dis_TTS = New System.Windows.Forms.MenuItem()
         Me.Tray_Character = New System.Windows.Forms.MenuItem()
-        Me.Tray_RoboMatic = New System.Windows.Forms.MenuItem()
         Me.Tray_Media = New System.Windows.Forms.MenuItem()
         Me.Tray_Open_Music = New System.Windows.Forms.MenuItem()
         Me.Tray_Add_Music = New System.Windows.Forms.MenuItem()
@@ -177,28 +230,51 @@ Partial Class Form1
         Me.Tray_Restart = New System.Windows.Forms.MenuItem()
         Me.Tray_Exit = New System.Windows.Forms.MenuItem()
         Me.SystemTray = New System.Windows.Forms.NotifyIcon(Me.components)
+        Me.Launch_Mnu = New System.Windows.Forms.ContextMenu()
+        Me.Lnch_SideBar = New System.Windows.Forms.MenuItem()
+        Me.Lnch_WU = New ODMenuItem()
+        Me.Lnch_ie = New ODMenuItem()
+        Me.Lnch_Sep1 = New ODMenuItem()
+        Me.Lnch_RM = New ODMenuItem()
+        Me.Lnch_Strt = New ODMenuItem()
+        Me.Lnch_Res = New ODMenuItem()
+        Me.Lnch_MC = New ODMenuItem()
+        Me.Lnch_Ency = New ODMenuItem()
+        Me.Lnch_Op = New ODMenuItem()
+        Me.Lnch_RMB = New ODMenuItem()
+        Me.Lnch_Cre = New ODMenuItem()
+        Me.Lnch_Operations = New ODMenuItem()
+        Me.Lnch_Sep2 = New ODMenuItem()
+        Me.Lnch_Prog = New ODMenuItem()
+        Me.Lnch_Doc = New ODMenuItem()
+        Me.Lnch_Settings = New ODMenuItem()
+        Me.Lnch_Search = New ODMenuItem()
+        Me.Lnch_Help = New ODMenuItem()
+        Me.Lnch_Run = New ODMenuItem()
+        Me.Lnch_Sep3 = New ODMenuItem()
+        Me.Lnch_Ex_RM = New ODMenuItem()
+        Me.Lnch_Sep4 = New ODMenuItem()
+        Me.Lnch_ShutDown = New ODMenuItem()
+        Me.ExpMnu = New System.Windows.Forms.ContextMenu()
+        Me.ShellImages = New System.Windows.Forms.ImageList(Me.components)
+        Me.RoboMedia = New System.Timers.Timer()
+        Me.ToolTip2 = New System.Windows.Forms.ToolTip(Me.components)
         Me.Panel1.SuspendLayout()
         Me.Panel1_1.SuspendLayout()
         Me.DeletingPagesBrowser.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
         CType(Me.PageNumber, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1_3.SuspendLayout()
-        CType(Me.AIFlash, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1_4.SuspendLayout()
         Me.VisualInfo.SuspendLayout()
-        Me.Panel5.SuspendLayout()
         CType(Me.RoboMatic, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1_2.SuspendLayout()
         Me.Panel2.SuspendLayout()
         Me.Panel3.SuspendLayout()
         Me.Panel4.SuspendLayout()
-        CType(Me.Player1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel6.SuspendLayout()
         CType(Me.RoboBook, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.DaTi.SuspendLayout()
-        CType(Me.MenuFla, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.MainPlayer, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FontCounter1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RoboMedia, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Check4
@@ -293,7 +369,6 @@ Partial Class Form1
         '
         'Text3
         '
-        Me.Text3.AcceptsReturn = True
         Me.Text3.AutoSize = False
         Me.Text3.BackColor = System.Drawing.Color.Maroon
         Me.Text3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -421,7 +496,7 @@ Partial Class Form1
         Me.Label21.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Label21.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Label21.ForeColor = System.Drawing.Color.White
-        Me.Label21.Location = New System.Drawing.Point(16, 32)
+        Me.Label21.Location = New System.Drawing.Point(208, 560)
         Me.Label21.Name = "Label21"
         Me.Label21.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label21.Size = New System.Drawing.Size(184, 17)
@@ -481,65 +556,78 @@ Partial Class Form1
         Me.Label12.Text = "Restart"
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label13
+        'B2_13
         '
-        Me.Label13.BackColor = System.Drawing.Color.Transparent
-        Me.Label13.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label13.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label13.Location = New System.Drawing.Point(6, 262)
-        Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(137, 33)
-        Me.Label13.TabIndex = 3
-        Me.Label13.Text = "Media Player"
-        Me.Label13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.B2_13.BackColor = System.Drawing.Color.Transparent
+        Me.B2_13.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_13.Location = New System.Drawing.Point(6, 180)
+        Me.B2_13.Name = "B2_13"
+        Me.B2_13.Size = New System.Drawing.Size(137, 33)
+        Me.B2_13.TabIndex = 1
         '
-        'Label14
+        'B2_11
         '
-        Me.Label14.BackColor = System.Drawing.Color.Transparent
-        Me.Label14.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label14.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label14.Location = New System.Drawing.Point(6, 303)
-        Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(137, 33)
-        Me.Label14.TabIndex = 4
-        Me.Label14.Text = "Encyclopedia"
-        Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.B2_11.BackColor = System.Drawing.Color.Transparent
+        Me.B2_11.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_11.Location = New System.Drawing.Point(6, 221)
+        Me.B2_11.Name = "B2_11"
+        Me.B2_11.Size = New System.Drawing.Size(137, 33)
+        Me.B2_11.TabIndex = 2
         '
-        'Label15
+        'B2_7
         '
-        Me.Label15.BackColor = System.Drawing.Color.Transparent
-        Me.Label15.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label15.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label15.Location = New System.Drawing.Point(6, 344)
-        Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(137, 33)
-        Me.Label15.TabIndex = 5
-        Me.Label15.Text = "Options"
-        Me.Label15.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.B2_7.BackColor = System.Drawing.Color.Transparent
+        Me.B2_7.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_7.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_7.Location = New System.Drawing.Point(6, 262)
+        Me.B2_7.Name = "B2_7"
+        Me.B2_7.Size = New System.Drawing.Size(137, 33)
+        Me.B2_7.TabIndex = 3
+        Me.B2_7.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label18
+        'B2_3
         '
-        Me.Label18.BackColor = System.Drawing.Color.Transparent
-        Me.Label18.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label18.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label18.Location = New System.Drawing.Point(6, 385)
-        Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(137, 33)
-        Me.Label18.TabIndex = 6
-        Me.Label18.Text = "RoboMatic Book"
-        Me.Label18.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.B2_3.BackColor = System.Drawing.Color.Transparent
+        Me.B2_3.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_3.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_3.Location = New System.Drawing.Point(6, 303)
+        Me.B2_3.Name = "B2_3"
+        Me.B2_3.Size = New System.Drawing.Size(137, 33)
+        Me.B2_3.TabIndex = 4
+        Me.B2_3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label19
+        'B2_5
         '
-        Me.Label19.BackColor = System.Drawing.Color.Transparent
-        Me.Label19.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label19.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label19.Location = New System.Drawing.Point(6, 425)
-        Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(137, 33)
-        Me.Label19.TabIndex = 7
-        Me.Label19.Text = "Credits"
-        Me.Label19.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.B2_5.BackColor = System.Drawing.Color.Transparent
+        Me.B2_5.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_5.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_5.Location = New System.Drawing.Point(6, 344)
+        Me.B2_5.Name = "B2_5"
+        Me.B2_5.Size = New System.Drawing.Size(137, 33)
+        Me.B2_5.TabIndex = 5
+        Me.B2_5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'B2_9
+        '
+        Me.B2_9.BackColor = System.Drawing.Color.Transparent
+        Me.B2_9.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_9.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_9.Location = New System.Drawing.Point(6, 385)
+        Me.B2_9.Name = "B2_9"
+        Me.B2_9.Size = New System.Drawing.Size(137, 33)
+        Me.B2_9.TabIndex = 6
+        Me.B2_9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'B2_1
+        '
+        Me.B2_1.BackColor = System.Drawing.Color.Transparent
+        Me.B2_1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B2_1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_1.Location = New System.Drawing.Point(6, 425)
+        Me.B2_1.Name = "B2_1"
+        Me.B2_1.Size = New System.Drawing.Size(137, 33)
+        Me.B2_1.TabIndex = 7
+        Me.B2_1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Tip
         '
@@ -559,14 +647,15 @@ Partial Class Form1
         Me.State.Size = New System.Drawing.Size(90, 18)
         Me.State.TabIndex = 73
         '
-        'SeeMe
+        'Button19
         '
-        Me.SeeMe.BackColor = System.Drawing.Color.Transparent
-        Me.SeeMe.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.SeeMe.Location = New System.Drawing.Point(516, 72)
-        Me.SeeMe.Name = "SeeMe"
-        Me.SeeMe.Size = New System.Drawing.Size(74, 18)
-        Me.SeeMe.TabIndex = 74
+        Me.Button19.BackColor = System.Drawing.Color.Transparent
+        Me.Button19.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Button19.Location = New System.Drawing.Point(516, 72)
+        Me.Button19.Name = "Button19"
+        Me.Button19.Size = New System.Drawing.Size(74, 18)
+        Me.Button19.TabIndex = 74
+        Me.Button19.Text = "History"
         '
         'AIEvent
         '
@@ -614,18 +703,66 @@ Partial Class Form1
         Me.Label25.Size = New System.Drawing.Size(124, 50)
         Me.Label25.TabIndex = 79
         '
-        'Label26
+        'NewExp
         '
-        Me.Label26.BackColor = System.Drawing.Color.Transparent
-        Me.Label26.Font = New System.Drawing.Font("Arial", 36.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label26.ForeColor = System.Drawing.Color.Red
-        Me.Label26.Location = New System.Drawing.Point(16, 100)
-        Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(64, 56)
-        Me.Label26.TabIndex = 81
-        Me.Label26.Text = "X"
-        Me.Label26.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label26.Visible = False
+        Me.NewExp.BackColor = System.Drawing.Color.Transparent
+        Me.NewExp.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.NewExp.Enabled = False
+        Me.NewExp.Location = New System.Drawing.Point(352, 72)
+        Me.NewExp.Name = "NewExp"
+        Me.NewExp.Size = New System.Drawing.Size(74, 18)
+        Me.NewExp.TabIndex = 72
+        '
+        'LaunchButt
+        '
+        Me.LaunchButt.BackColor = System.Drawing.Color.Transparent
+        Me.LaunchButt.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.LaunchButt.Location = New System.Drawing.Point(6, 462)
+        Me.LaunchButt.Name = "LaunchButt"
+        Me.LaunchButt.Size = New System.Drawing.Size(137, 19)
+        Me.LaunchButt.TabIndex = 80
+        '
+        'Mnge_Exp
+        '
+        Me.Mnge_Exp.BackColor = System.Drawing.Color.Transparent
+        Me.Mnge_Exp.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Mnge_Exp.Location = New System.Drawing.Point(6, 482)
+        Me.Mnge_Exp.Name = "Mnge_Exp"
+        Me.Mnge_Exp.Size = New System.Drawing.Size(137, 19)
+        Me.Mnge_Exp.TabIndex = 81
+        Me.Mnge_Exp.Visible = False
+        '
+        'B2_135
+        '
+        Me.B2_135.Name = "B2_135"
+        Me.B2_135.Visible = False
+        '
+        'B2_136
+        '
+        Me.B2_136.Name = "B2_136"
+        Me.B2_136.Visible = False
+        '
+        'B2_137
+        '
+        Me.B2_137.Name = "B2_137"
+        Me.B2_137.Visible = False
+        '
+        'B2_138
+        '
+        Me.B2_138.Name = "B2_138"
+        Me.B2_138.Visible = False
+        '
+        'B2_139
+        '
+        Me.B2_139.Name = "B2_139"
+        Me.B2_139.Visible = False
+        '
+        'AIBC
+        '
+        Me.AIBC.Location = New System.Drawing.Point(0, 0)
+        Me.AIBC.Name = "AIBC"
+        Me.AIBC.Size = New System.Drawing.Size(32, 32)
+        Me.AIBC.Visible = False
         '
         'MainPanel1
         '
@@ -650,12 +787,13 @@ Partial Class Form1
         Me.Panel1_1.Controls.Add(Me.Send_Store)
         Me.Panel1_1.Controls.Add(Me.Text5)
         Me.Panel1_1.Controls.Add(Me.Text2)
-        Me.Panel1_1.Controls.Add(Me.Label34)
-        Me.Panel1_1.Controls.Add(Me.Label32)
-        Me.Panel1_1.Controls.Add(Me.Label33)
-        Me.Panel1_1.Controls.Add(Me.Label31)
-        Me.Panel1_1.Controls.Add(Me.Label30)
-        Me.Panel1_1.Controls.Add(Me.Label29)
+        Me.Panel1_1.Controls.Add(Me.Openlist)
+        Me.Panel1_1.Controls.Add(Me.B2_134)
+        Me.Panel1_1.Controls.Add(Me.B8_7)
+        Me.Panel1_1.Controls.Add(Me.B8_9)
+        Me.Panel1_1.Controls.Add(Me.B8_5)
+        Me.Panel1_1.Controls.Add(Me.B8_1)
+        Me.Panel1_1.Controls.Add(Me.B8_3)
         Me.Panel1_1.Controls.Add(Me.Label16)
         Me.Panel1_1.Controls.Add(Me.Label1)
         Me.Panel1_1.Controls.Add(Me.Text6)
@@ -698,60 +836,69 @@ Partial Class Form1
         Me.Text2.TabIndex = 94
         Me.Text2.Text = ""
         '
-        'Label34
+        'Openlist
         '
-        Me.Label34.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label34.Location = New System.Drawing.Point(256, 314)
-        Me.Label34.Name = "Label34"
-        Me.Label34.Size = New System.Drawing.Size(26, 21)
-        Me.Label34.TabIndex = 92
-        Me.Label34.Text = "000"
-        Me.Label34.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Openlist.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.FileListColumnHeader1, Me.FileListColumnHeader2, Me.FileListColumnHeader3, Me.FileListColumnHeader4})
+        Me.Openlist.Location = New System.Drawing.Point(8, 240)
+        Me.Openlist.Name = "Openlist"
+        Me.Openlist.Size = New System.Drawing.Size(224, 96)
+        Me.Openlist.TabIndex = 97
+        Me.Openlist.Visible = False
         '
-        'Label32
+        'B2_134
         '
-        Me.Label32.BackColor = System.Drawing.Color.Transparent
-        Me.Label32.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label32.Location = New System.Drawing.Point(288, 314)
-        Me.Label32.Name = "Label32"
-        Me.Label32.Size = New System.Drawing.Size(24, 21)
-        Me.Label32.TabIndex = 91
+        Me.B2_134.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.B2_134.Location = New System.Drawing.Point(256, 314)
+        Me.B2_134.Name = "B2_134"
+        Me.B2_134.Size = New System.Drawing.Size(26, 21)
+        Me.B2_134.TabIndex = 92
+        Me.B2_134.Text = "000"
+        Me.B2_134.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label33
+        'B8_7
         '
-        Me.Label33.BackColor = System.Drawing.Color.Transparent
-        Me.Label33.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label33.Location = New System.Drawing.Point(176, 314)
-        Me.Label33.Name = "Label33"
-        Me.Label33.Size = New System.Drawing.Size(24, 21)
-        Me.Label33.TabIndex = 90
+        Me.B8_7.BackColor = System.Drawing.Color.Transparent
+        Me.B8_7.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B8_7.Location = New System.Drawing.Point(288, 314)
+        Me.B8_7.Name = "B8_7"
+        Me.B8_7.Size = New System.Drawing.Size(24, 21)
+        Me.B8_7.TabIndex = 91
         '
-        'Label31
+        'B8_9
         '
-        Me.Label31.BackColor = System.Drawing.Color.Transparent
-        Me.Label31.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label31.Location = New System.Drawing.Point(288, 1)
-        Me.Label31.Name = "Label31"
-        Me.Label31.Size = New System.Drawing.Size(24, 21)
-        Me.Label31.TabIndex = 89
+        Me.B8_9.BackColor = System.Drawing.Color.Transparent
+        Me.B8_9.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B8_9.Location = New System.Drawing.Point(176, 314)
+        Me.B8_9.Name = "B8_9"
+        Me.B8_9.Size = New System.Drawing.Size(24, 21)
+        Me.B8_9.TabIndex = 90
         '
-        'Label30
+        'B8_5
         '
-        Me.Label30.BackColor = System.Drawing.Color.Transparent
-        Me.Label30.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label30.Location = New System.Drawing.Point(240, 1)
-        Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(24, 21)
-        Me.Label30.TabIndex = 88
+        Me.B8_5.BackColor = System.Drawing.Color.Transparent
+        Me.B8_5.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B8_5.Location = New System.Drawing.Point(288, 1)
+        Me.B8_5.Name = "B8_5"
+        Me.B8_5.Size = New System.Drawing.Size(24, 21)
+        Me.B8_5.TabIndex = 89
         '
-        'Label29
+        'B8_1
         '
-        Me.Label29.BackColor = System.Drawing.Color.Transparent
-        Me.Label29.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label29.Location = New System.Drawing.Point(264, 1)
-        Me.Label29.Name = "Label29"
-        Me.Label29.Size = New System.Drawing.Size(24, 21)
-        Me.Label29.TabIndex = 87
+        Me.B8_1.BackColor = System.Drawing.Color.Transparent
+        Me.B8_1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B8_1.Location = New System.Drawing.Point(240, 1)
+        Me.B8_1.Name = "B8_1"
+        Me.B8_1.Size = New System.Drawing.Size(24, 21)
+        Me.B8_1.TabIndex = 88
+        '
+        'B8_3
+        '
+        Me.B8_3.BackColor = System.Drawing.Color.Transparent
+        Me.B8_3.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B8_3.Location = New System.Drawing.Point(264, 1)
+        Me.B8_3.Name = "B8_3"
+        Me.B8_3.Size = New System.Drawing.Size(24, 21)
+        Me.B8_3.TabIndex = 87
         '
         'Label16
         '
@@ -811,7 +958,6 @@ Partial Class Form1
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.Label39)
         Me.GroupBox1.Controls.Add(Me.PageNumber)
         Me.GroupBox1.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.GroupBox1.Location = New System.Drawing.Point(32, 108)
@@ -820,16 +966,6 @@ Partial Class Form1
         Me.GroupBox1.TabIndex = 19
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Single Page"
-        '
-        'Label39
-        '
-        Me.Label39.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label39.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label39.Location = New System.Drawing.Point(8, 32)
-        Me.Label39.Name = "Label39"
-        Me.Label39.Size = New System.Drawing.Size(120, 24)
-        Me.Label39.TabIndex = 4
-        Me.Label39.Text = "Page Number"
         '
         'PageNumber
         '
@@ -897,35 +1033,35 @@ Partial Class Form1
         '
         'Panel1_3
         '
-        Me.Panel1_3.Controls.Add(Me.AIFlash)
         Me.Panel1_3.Controls.Add(Me.Label23)
+        Me.Panel1_3.Controls.Add(Me.Robo_State1)
         Me.Panel1_3.Location = New System.Drawing.Point(313, 266)
         Me.Panel1_3.Name = "Panel1_3"
         Me.Panel1_3.Size = New System.Drawing.Size(327, 62)
         Me.Panel1_3.TabIndex = 64
         Me.Panel1_3.Visible = False
         '
-        'AIFlash
+        'Robo_State1
         '
-        Me.AIFlash.ContainingControl = Me
-        Me.AIFlash.Enabled = True
-        Me.AIFlash.Location = New System.Drawing.Point(17, 16)
-        Me.AIFlash.Name = "AIFlash"
-        Me.AIFlash.OcxState = CType(resources.GetObject("AIFlash.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.AIFlash.Size = New System.Drawing.Size(185, 34)
-        Me.AIFlash.TabIndex = 59
+        Me.Robo_State1.Location = New System.Drawing.Point(17, 0)
+        Me.Robo_State1.Name = "Robo_State1"
+        Me.Robo_State1.Size = New System.Drawing.Size(185, 62)
+        Me.Robo_State1.TabIndex = 59
         '
         'Panel1_4
         '
         Me.Panel1_4.Controls.Add(Me.Label2)
         Me.Panel1_4.Controls.Add(Me.Label28)
         Me.Panel1_4.Controls.Add(Me.VisualInfo)
-        Me.Panel1_4.Controls.Add(Me.Panel5)
+        Me.Panel1_4.Controls.Add(Me.Label52)
+        Me.Panel1_4.Controls.Add(Me.RoboMatic)
+        Me.Panel1_4.Controls.Add(Me.AIname)
+        Me.Panel1_4.Controls.Add(Me.CrctrP)
+        Me.Panel1_4.Controls.Add(Me.CrctrN)
         Me.Panel1_4.Location = New System.Drawing.Point(313, 0)
         Me.Panel1_4.Name = "Panel1_4"
         Me.Panel1_4.Size = New System.Drawing.Size(327, 263)
         Me.Panel1_4.TabIndex = 65
-        Me.Panel1_4.Visible = False
         '
         'Label2
         '
@@ -978,22 +1114,11 @@ Partial Class Form1
         Me.VisualTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.VisualTitle.Visible = False
         '
-        'Panel5
-        '
-        Me.Panel5.BackColor = System.Drawing.Color.Black
-        Me.Panel5.Controls.Add(Me.Label52)
-        Me.Panel5.Controls.Add(Me.RoboMatic)
-        Me.Panel5.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.Panel5.Location = New System.Drawing.Point(5, 12)
-        Me.Panel5.Name = "Panel5"
-        Me.Panel5.Size = New System.Drawing.Size(211, 237)
-        Me.Panel5.TabIndex = 64
-        '
         'Label52
         '
         Me.Label52.Font = New System.Drawing.Font("Arial", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label52.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.Label52.Location = New System.Drawing.Point(16, 80)
+        Me.Label52.Location = New System.Drawing.Point(21, 92)
         Me.Label52.Name = "Label52"
         Me.Label52.Size = New System.Drawing.Size(192, 56)
         Me.Label52.TabIndex = 1
@@ -1005,11 +1130,40 @@ Partial Class Form1
         '
         Me.RoboMatic.ContainingControl = Me
         Me.RoboMatic.Enabled = True
-        Me.RoboMatic.Location = New System.Drawing.Point(-1, -1)
+        Me.RoboMatic.Location = New System.Drawing.Point(4, 11)
         Me.RoboMatic.Name = "RoboMatic"
         Me.RoboMatic.OcxState = CType(resources.GetObject("RoboMatic.OcxState"), System.Windows.Forms.AxHost.State)
         Me.RoboMatic.Size = New System.Drawing.Size(212, 240)
         Me.RoboMatic.TabIndex = 3
+        '
+        'AIname
+        '
+        Me.AIname.BackColor = System.Drawing.Color.Transparent
+        Me.AIname.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AIname.ForeColor = System.Drawing.Color.White
+        Me.AIname.Location = New System.Drawing.Point(224, 100)
+        Me.AIname.Name = "AIname"
+        Me.AIname.Size = New System.Drawing.Size(96, 20)
+        Me.AIname.TabIndex = 4
+        Me.AIname.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'CrctrP
+        '
+        Me.CrctrP.BackColor = System.Drawing.Color.Transparent
+        Me.CrctrP.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.CrctrP.Location = New System.Drawing.Point(224, 120)
+        Me.CrctrP.Name = "CrctrP"
+        Me.CrctrP.Size = New System.Drawing.Size(24, 20)
+        Me.CrctrP.TabIndex = 5
+        '
+        'CrctrN
+        '
+        Me.CrctrN.BackColor = System.Drawing.Color.Transparent
+        Me.CrctrN.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.CrctrN.Location = New System.Drawing.Point(296, 120)
+        Me.CrctrN.Name = "CrctrN"
+        Me.CrctrN.Size = New System.Drawing.Size(24, 20)
+        Me.CrctrN.TabIndex = 6
         '
         'Panel1_2
         '
@@ -1020,22 +1174,10 @@ Partial Class Form1
         Me.Panel1_2.Controls.Add(Me.Label8)
         Me.Panel1_2.Controls.Add(Me.Label7)
         Me.Panel1_2.Controls.Add(Me.Label4)
-        Me.Panel1_2.Controls.Add(Me.Label27)
         Me.Panel1_2.Location = New System.Drawing.Point(313, 331)
         Me.Panel1_2.Name = "Panel1_2"
         Me.Panel1_2.Size = New System.Drawing.Size(328, 109)
         Me.Panel1_2.TabIndex = 63
-        Me.Panel1_2.Visible = False
-        '
-        'Label27
-        '
-        Me.Label27.BackColor = System.Drawing.Color.Transparent
-        Me.Label27.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label27.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label27.Location = New System.Drawing.Point(223, 0)
-        Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(105, 75)
-        Me.Label27.TabIndex = 32
         '
         'Panel2
         '
@@ -1054,11 +1196,7 @@ Partial Class Form1
         Me.Panel2.Controls.Add(Me.Button4)
         Me.Panel2.Controls.Add(Me.Button3)
         Me.Panel2.Controls.Add(Me.Button2)
-        Me.Panel2.Controls.Add(Me.Label37)
-        Me.Panel2.Controls.Add(Me.Label36)
-        Me.Panel2.Controls.Add(Me.Label35)
         Me.Panel2.Controls.Add(Me.Check6)
-        Me.Panel2.Controls.Add(Me.Command1)
         Me.Panel2.Controls.Add(Me.Command3)
         Me.Panel2.Controls.Add(Me.Command2)
         Me.Panel2.Controls.Add(Me.File1)
@@ -1067,7 +1205,6 @@ Partial Class Form1
         Me.Panel2.Controls.Add(Me.Check2)
         Me.Panel2.Controls.Add(Me.Check1)
         Me.Panel2.Controls.Add(Me.Check5)
-        Me.Panel2.Controls.Add(Me.Label38)
         Me.Panel2.Location = New System.Drawing.Point(159, 108)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Size = New System.Drawing.Size(641, 440)
@@ -1196,49 +1333,6 @@ Partial Class Form1
         Me.Button2.Size = New System.Drawing.Size(120, 16)
         Me.Button2.TabIndex = 24
         '
-        'Label37
-        '
-        Me.Label37.ForeColor = System.Drawing.Color.Yellow
-        Me.Label37.Location = New System.Drawing.Point(232, 224)
-        Me.Label37.Name = "Label37"
-        Me.Label37.Size = New System.Drawing.Size(160, 24)
-        Me.Label37.TabIndex = 23
-        Me.Label37.Text = "Chat window color"
-        Me.Label37.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'Label36
-        '
-        Me.Label36.ForeColor = System.Drawing.Color.Yellow
-        Me.Label36.Location = New System.Drawing.Point(232, 200)
-        Me.Label36.Name = "Label36"
-        Me.Label36.Size = New System.Drawing.Size(160, 24)
-        Me.Label36.TabIndex = 22
-        Me.Label36.Text = "AI Character font color"
-        Me.Label36.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'Label35
-        '
-        Me.Label35.ForeColor = System.Drawing.Color.Yellow
-        Me.Label35.Location = New System.Drawing.Point(232, 176)
-        Me.Label35.Name = "Label35"
-        Me.Label35.Size = New System.Drawing.Size(160, 24)
-        Me.Label35.TabIndex = 21
-        Me.Label35.Text = "Your font color"
-        Me.Label35.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'Command1
-        '
-        Me.Command1.BackColor = System.Drawing.Color.Transparent
-        Me.Command1.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Command1.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
-        Me.Command1.ForeColor = System.Drawing.Color.White
-        Me.Command1.Location = New System.Drawing.Point(560, 268)
-        Me.Command1.Name = "Command1"
-        Me.Command1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Command1.Size = New System.Drawing.Size(72, 48)
-        Me.Command1.TabIndex = 18
-        Me.Command1.Text = "Open history"
-        '
         'Command3
         '
         Me.Command3.BackColor = System.Drawing.Color.Transparent
@@ -1274,16 +1368,6 @@ Partial Class Form1
         Me.File1.Pattern = "*.TJM"
         Me.File1.Size = New System.Drawing.Size(160, 58)
         Me.File1.TabIndex = 15
-        '
-        'Label38
-        '
-        Me.Label38.ForeColor = System.Drawing.Color.Yellow
-        Me.Label38.Location = New System.Drawing.Point(232, 248)
-        Me.Label38.Name = "Label38"
-        Me.Label38.Size = New System.Drawing.Size(160, 24)
-        Me.Label38.TabIndex = 28
-        Me.Label38.Text = "Sending window color"
-        Me.Label38.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'Panel3
         '
@@ -1377,15 +1461,29 @@ Partial Class Form1
         '
         Me.Panel4.BackColor = System.Drawing.Color.Transparent
         Me.Panel4.Controls.Add(Me.MediaList)
-        Me.Panel4.Controls.Add(Me.Button18)
-        Me.Panel4.Controls.Add(Me.Button17)
-        Me.Panel4.Controls.Add(Me.Button16)
-        Me.Panel4.Controls.Add(Me.Button15)
-        Me.Panel4.Controls.Add(Me.Button14)
-        Me.Panel4.Controls.Add(Me.Button13)
+        Me.Panel4.Controls.Add(Me.VduScrn)
+        Me.Panel4.Controls.Add(Me.hsPosition)
+        Me.Panel4.Controls.Add(Me.hsRate)
+        Me.Panel4.Controls.Add(Me.hsVol)
+        Me.Panel4.Controls.Add(Me.lblFilename)
+        Me.Panel4.Controls.Add(Me.lblBPP)
+        Me.Panel4.Controls.Add(Me.lblFPos)
+        Me.Panel4.Controls.Add(Me.lblDF)
+        Me.Panel4.Controls.Add(Me.lblfps)
+        Me.Panel4.Controls.Add(Me.lblnfr)
+        Me.Panel4.Controls.Add(Me.lblPRate)
+        Me.Panel4.Controls.Add(Me.lblPStat)
+        Me.Panel4.Controls.Add(Me.B13_1)
+        Me.Panel4.Controls.Add(Me.B13_13)
+        Me.Panel4.Controls.Add(Me.B13_17)
+        Me.Panel4.Controls.Add(Me.B13_9)
+        Me.Panel4.Controls.Add(Me.B13_5)
+        Me.Panel4.Controls.Add(Me.B13_11)
+        Me.Panel4.Controls.Add(Me.B13_3)
+        Me.Panel4.Controls.Add(Me.B13_7)
+        Me.Panel4.Controls.Add(Me.B13_15)
         Me.Panel4.Controls.Add(Me.Button12)
         Me.Panel4.Controls.Add(Me.Button11)
-        Me.Panel4.Controls.Add(Me.Player1)
         Me.Panel4.Controls.Add(Me.Button1)
         Me.Panel4.ForeColor = System.Drawing.Color.White
         Me.Panel4.Location = New System.Drawing.Point(159, 108)
@@ -1405,84 +1503,195 @@ Partial Class Form1
         Me.MediaList.Size = New System.Drawing.Size(248, 156)
         Me.MediaList.TabIndex = 17
         '
-        'Button18
+        'VduScrn
         '
-        Me.Button18.Location = New System.Drawing.Point(192, 104)
-        Me.Button18.Name = "Button18"
-        Me.Button18.Size = New System.Drawing.Size(80, 23)
-        Me.Button18.TabIndex = 16
-        Me.Button18.Text = "Stop"
+        Me.VduScrn.BackColor = System.Drawing.Color.Black
+        Me.VduScrn.Location = New System.Drawing.Point(296, 72)
+        Me.VduScrn.Name = "VduScrn"
+        Me.VduScrn.Size = New System.Drawing.Size(320, 240)
+        Me.VduScrn.TabIndex = 18
         '
-        'Button17
+        'hsPosition
         '
-        Me.Button17.Location = New System.Drawing.Point(192, 136)
-        Me.Button17.Name = "Button17"
-        Me.Button17.Size = New System.Drawing.Size(80, 23)
-        Me.Button17.TabIndex = 15
-        Me.Button17.Text = "Pause"
+        Me.hsPosition.Location = New System.Drawing.Point(296, 320)
+        Me.hsPosition.Name = "hsPosition"
+        Me.hsPosition.Size = New System.Drawing.Size(320, 17)
+        Me.hsPosition.TabIndex = 19
         '
-        'Button16
+        'hsRate
         '
-        Me.Button16.Location = New System.Drawing.Point(192, 72)
-        Me.Button16.Name = "Button16"
-        Me.Button16.Size = New System.Drawing.Size(80, 23)
-        Me.Button16.TabIndex = 14
-        Me.Button16.Text = "Play"
+        Me.hsRate.Location = New System.Drawing.Point(24, 368)
+        Me.hsRate.Name = "hsRate"
+        Me.hsRate.Size = New System.Drawing.Size(120, 17)
+        Me.hsRate.TabIndex = 20
         '
-        'Button15
+        'hsVol
         '
-        Me.Button15.Location = New System.Drawing.Point(24, 136)
-        Me.Button15.Name = "Button15"
-        Me.Button15.TabIndex = 13
-        Me.Button15.Text = "Previous"
+        Me.hsVol.Location = New System.Drawing.Point(152, 368)
+        Me.hsVol.Name = "hsVol"
+        Me.hsVol.Size = New System.Drawing.Size(120, 17)
+        Me.hsVol.TabIndex = 21
         '
-        'Button14
+        'lblFilename
         '
-        Me.Button14.Location = New System.Drawing.Point(106, 136)
-        Me.Button14.Name = "Button14"
-        Me.Button14.Size = New System.Drawing.Size(80, 23)
-        Me.Button14.TabIndex = 12
-        Me.Button14.Text = "Next"
+        Me.lblFilename.Location = New System.Drawing.Point(296, 344)
+        Me.lblFilename.Name = "lblFilename"
+        Me.lblFilename.Size = New System.Drawing.Size(160, 20)
+        Me.lblFilename.TabIndex = 22
         '
-        'Button13
+        'lblBPP
         '
-        Me.Button13.Location = New System.Drawing.Point(106, 104)
-        Me.Button13.Name = "Button13"
-        Me.Button13.Size = New System.Drawing.Size(80, 23)
-        Me.Button13.TabIndex = 11
-        Me.Button13.Text = "Remove"
+        Me.lblBPP.Location = New System.Drawing.Point(296, 364)
+        Me.lblBPP.Name = "lblBPP"
+        Me.lblBPP.Size = New System.Drawing.Size(160, 20)
+        Me.lblBPP.TabIndex = 23
+        '
+        'lblFPos
+        '
+        Me.lblFPos.Location = New System.Drawing.Point(296, 384)
+        Me.lblFPos.Name = "lblFPos"
+        Me.lblFPos.Size = New System.Drawing.Size(160, 20)
+        Me.lblFPos.TabIndex = 24
+        '
+        'lblDF
+        '
+        Me.lblDF.Location = New System.Drawing.Point(296, 404)
+        Me.lblDF.Name = "lblDF"
+        Me.lblDF.Size = New System.Drawing.Size(160, 20)
+        Me.lblDF.TabIndex = 25
+        '
+        'lblfps
+        '
+        Me.lblfps.Location = New System.Drawing.Point(456, 344)
+        Me.lblfps.Name = "lblfps"
+        Me.lblfps.Size = New System.Drawing.Size(160, 20)
+        Me.lblfps.TabIndex = 26
+        '
+        'lblnfr
+        '
+        Me.lblnfr.Location = New System.Drawing.Point(456, 364)
+        Me.lblnfr.Name = "lblnfr"
+        Me.lblnfr.Size = New System.Drawing.Size(160, 20)
+        Me.lblnfr.TabIndex = 27
+        '
+        'lblPRate
+        '
+        Me.lblPRate.Location = New System.Drawing.Point(456, 384)
+        Me.lblPRate.Name = "lblPRate"
+        Me.lblPRate.Size = New System.Drawing.Size(160, 20)
+        Me.lblPRate.TabIndex = 28
+        '
+        'lblPStat
+        '
+        Me.lblPStat.Location = New System.Drawing.Point(456, 404)
+        Me.lblPStat.Name = "lblPStat"
+        Me.lblPStat.Size = New System.Drawing.Size(160, 20)
+        Me.lblPStat.TabIndex = 29
+        '
+        'B13_1
+        '
+        Me.B13_1.BackColor = System.Drawing.Color.Transparent
+        Me.B13_1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_1.Location = New System.Drawing.Point(24, 336)
+        Me.B13_1.Name = "B13_1"
+        Me.B13_1.Size = New System.Drawing.Size(24, 24)
+        Me.B13_1.TabIndex = 30
+        '
+        'B13_13
+        '
+        Me.B13_13.BackColor = System.Drawing.Color.Transparent
+        Me.B13_13.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_13.Location = New System.Drawing.Point(52, 336)
+        Me.B13_13.Name = "B13_13"
+        Me.B13_13.Size = New System.Drawing.Size(24, 24)
+        Me.B13_13.TabIndex = 31
+        '
+        'B13_17
+        '
+        Me.B13_17.BackColor = System.Drawing.Color.Transparent
+        Me.B13_17.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_17.Location = New System.Drawing.Point(80, 336)
+        Me.B13_17.Name = "B13_17"
+        Me.B13_17.Size = New System.Drawing.Size(24, 24)
+        Me.B13_17.TabIndex = 32
+        '
+        'B13_9
+        '
+        Me.B13_9.BackColor = System.Drawing.Color.Transparent
+        Me.B13_9.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_9.Location = New System.Drawing.Point(108, 336)
+        Me.B13_9.Name = "B13_9"
+        Me.B13_9.Size = New System.Drawing.Size(24, 24)
+        Me.B13_9.TabIndex = 33
+        '
+        'B13_5
+        '
+        Me.B13_5.BackColor = System.Drawing.Color.Transparent
+        Me.B13_5.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_5.Location = New System.Drawing.Point(136, 336)
+        Me.B13_5.Name = "B13_5"
+        Me.B13_5.Size = New System.Drawing.Size(24, 24)
+        Me.B13_5.TabIndex = 34
+        '
+        'B13_11
+        '
+        Me.B13_11.BackColor = System.Drawing.Color.Transparent
+        Me.B13_11.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_11.Location = New System.Drawing.Point(164, 336)
+        Me.B13_11.Name = "B13_11"
+        Me.B13_11.Size = New System.Drawing.Size(24, 24)
+        Me.B13_11.TabIndex = 35
+        '
+        'B13_3
+        '
+        Me.B13_3.BackColor = System.Drawing.Color.Transparent
+        Me.B13_3.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_3.Location = New System.Drawing.Point(192, 336)
+        Me.B13_3.Name = "B13_3"
+        Me.B13_3.Size = New System.Drawing.Size(24, 24)
+        Me.B13_3.TabIndex = 36
+        '
+        'B13_7
+        '
+        Me.B13_7.BackColor = System.Drawing.Color.Transparent
+        Me.B13_7.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_7.Location = New System.Drawing.Point(220, 336)
+        Me.B13_7.Name = "B13_7"
+        Me.B13_7.Size = New System.Drawing.Size(24, 24)
+        Me.B13_7.TabIndex = 37
+        '
+        'B13_15
+        '
+        Me.B13_15.BackColor = System.Drawing.Color.Transparent
+        Me.B13_15.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.B13_15.Location = New System.Drawing.Point(248, 336)
+        Me.B13_15.Name = "B13_15"
+        Me.B13_15.Size = New System.Drawing.Size(24, 24)
+        Me.B13_15.TabIndex = 38
         '
         'Button12
         '
-        Me.Button12.Location = New System.Drawing.Point(24, 104)
+        Me.Button12.Location = New System.Drawing.Point(24, 72)
         Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(120, 23)
         Me.Button12.TabIndex = 10
-        Me.Button12.Text = "Add"
+        Me.Button12.Text = "Import Learning File"
         '
         'Button11
         '
-        Me.Button11.Location = New System.Drawing.Point(106, 72)
+        Me.Button11.Location = New System.Drawing.Point(152, 72)
         Me.Button11.Name = "Button11"
-        Me.Button11.Size = New System.Drawing.Size(80, 23)
+        Me.Button11.Size = New System.Drawing.Size(120, 23)
         Me.Button11.TabIndex = 9
-        Me.Button11.Text = "Full Screen"
-        '
-        'Player1
-        '
-        Me.Player1.ContainingControl = Me
-        Me.Player1.Enabled = True
-        Me.Player1.Location = New System.Drawing.Point(24, 320)
-        Me.Player1.Name = "Player1"
-        Me.Player1.OcxState = CType(resources.GetObject("Player1.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.Player1.Size = New System.Drawing.Size(248, 64)
-        Me.Player1.TabIndex = 7
+        Me.Button11.Text = "Backup Learning File"
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(24, 72)
+        Me.Button1.Location = New System.Drawing.Point(24, 104)
         Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(248, 23)
         Me.Button1.TabIndex = 8
-        Me.Button1.Text = "Open"
+        Me.Button1.Text = "Clear RoboMatic Mind"
         '
         'Color1
         '
@@ -1492,13 +1701,13 @@ Partial Class Form1
         'Panel6
         '
         Me.Panel6.BackColor = System.Drawing.Color.Transparent
-        Me.Panel6.Controls.Add(Me.Label47)
-        Me.Panel6.Controls.Add(Me.Label46)
-        Me.Panel6.Controls.Add(Me.Label45)
-        Me.Panel6.Controls.Add(Me.Label44)
-        Me.Panel6.Controls.Add(Me.Label43)
-        Me.Panel6.Controls.Add(Me.Label42)
-        Me.Panel6.Controls.Add(Me.Label41)
+        Me.Panel6.Controls.Add(Me.R_Butt1)
+        Me.Panel6.Controls.Add(Me.R_Butt6)
+        Me.Panel6.Controls.Add(Me.R_Butt3)
+        Me.Panel6.Controls.Add(Me.R_Butt2)
+        Me.Panel6.Controls.Add(Me.R_Butt5)
+        Me.Panel6.Controls.Add(Me.R_Butt4)
+        Me.Panel6.Controls.Add(Me.R_Butt7)
         Me.Panel6.Controls.Add(Me.RBforward)
         Me.Panel6.Controls.Add(Me.RBback)
         Me.Panel6.Controls.Add(Me.RoboBook)
@@ -1508,75 +1717,68 @@ Partial Class Form1
         Me.Panel6.TabIndex = 88
         Me.Panel6.Visible = False
         '
-        'Label47
+        'R_Butt1
         '
-        Me.Label47.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label47.Location = New System.Drawing.Point(8, 88)
-        Me.Label47.Name = "Label47"
-        Me.Label47.Size = New System.Drawing.Size(87, 32)
-        Me.Label47.TabIndex = 98
-        Me.Label47.Text = "Personality"
-        Me.Label47.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt1.Location = New System.Drawing.Point(8, 88)
+        Me.R_Butt1.Name = "R_Butt1"
+        Me.R_Butt1.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt1.TabIndex = 98
+        Me.R_Butt1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label46
+        'R_Butt6
         '
-        Me.Label46.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label46.Location = New System.Drawing.Point(8, 288)
-        Me.Label46.Name = "Label46"
-        Me.Label46.Size = New System.Drawing.Size(87, 32)
-        Me.Label46.TabIndex = 97
-        Me.Label46.Text = "Future"
-        Me.Label46.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt6.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt6.Location = New System.Drawing.Point(8, 288)
+        Me.R_Butt6.Name = "R_Butt6"
+        Me.R_Butt6.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt6.TabIndex = 97
+        Me.R_Butt6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label45
+        'R_Butt3
         '
-        Me.Label45.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label45.Location = New System.Drawing.Point(8, 168)
-        Me.Label45.Name = "Label45"
-        Me.Label45.Size = New System.Drawing.Size(87, 32)
-        Me.Label45.TabIndex = 96
-        Me.Label45.Text = "Logic"
-        Me.Label45.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt3.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt3.Location = New System.Drawing.Point(8, 168)
+        Me.R_Butt3.Name = "R_Butt3"
+        Me.R_Butt3.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt3.TabIndex = 96
+        Me.R_Butt3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label44
+        'R_Butt2
         '
-        Me.Label44.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label44.Location = New System.Drawing.Point(8, 128)
-        Me.Label44.Name = "Label44"
-        Me.Label44.Size = New System.Drawing.Size(87, 32)
-        Me.Label44.TabIndex = 95
-        Me.Label44.Text = "Engine"
-        Me.Label44.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt2.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt2.Location = New System.Drawing.Point(8, 128)
+        Me.R_Butt2.Name = "R_Butt2"
+        Me.R_Butt2.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt2.TabIndex = 95
+        Me.R_Butt2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label43
+        'R_Butt5
         '
-        Me.Label43.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label43.Location = New System.Drawing.Point(8, 248)
-        Me.Label43.Name = "Label43"
-        Me.Label43.Size = New System.Drawing.Size(87, 32)
-        Me.Label43.TabIndex = 94
-        Me.Label43.Text = "Purpose"
-        Me.Label43.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt5.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt5.Location = New System.Drawing.Point(8, 248)
+        Me.R_Butt5.Name = "R_Butt5"
+        Me.R_Butt5.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt5.TabIndex = 94
+        Me.R_Butt5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label42
+        'R_Butt4
         '
-        Me.Label42.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label42.Location = New System.Drawing.Point(8, 208)
-        Me.Label42.Name = "Label42"
-        Me.Label42.Size = New System.Drawing.Size(87, 32)
-        Me.Label42.TabIndex = 93
-        Me.Label42.Text = "AI Base"
-        Me.Label42.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt4.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt4.Location = New System.Drawing.Point(8, 208)
+        Me.R_Butt4.Name = "R_Butt4"
+        Me.R_Butt4.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt4.TabIndex = 93
+        Me.R_Butt4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label41
+        'R_Butt7
         '
-        Me.Label41.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Label41.Location = New System.Drawing.Point(8, 328)
-        Me.Label41.Name = "Label41"
-        Me.Label41.Size = New System.Drawing.Size(87, 32)
-        Me.Label41.TabIndex = 92
-        Me.Label41.Text = "History"
-        Me.Label41.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.R_Butt7.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.R_Butt7.Location = New System.Drawing.Point(8, 328)
+        Me.R_Butt7.Name = "R_Butt7"
+        Me.R_Butt7.Size = New System.Drawing.Size(87, 32)
+        Me.R_Butt7.TabIndex = 92
+        Me.R_Butt7.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'RBforward
         '
@@ -1627,21 +1829,11 @@ Partial Class Form1
         Me.Label17.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Label17.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
         Me.Label17.ForeColor = System.Drawing.Color.White
-        Me.Label17.Location = New System.Drawing.Point(56, 8)
+        Me.Label17.Location = New System.Drawing.Point(248, 536)
         Me.Label17.Name = "Label17"
         Me.Label17.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.Label17.Size = New System.Drawing.Size(128, 17)
         Me.Label17.TabIndex = 92
-        '
-        'DaTi
-        '
-        Me.DaTi.BackColor = System.Drawing.Color.Transparent
-        Me.DaTi.Controls.Add(Me.Label21)
-        Me.DaTi.Controls.Add(Me.Label17)
-        Me.DaTi.Location = New System.Drawing.Point(192, 528)
-        Me.DaTi.Name = "DaTi"
-        Me.DaTi.Size = New System.Drawing.Size(208, 56)
-        Me.DaTi.TabIndex = 93
         '
         'Label22
         '
@@ -1654,52 +1846,6 @@ Partial Class Form1
         Me.Label22.TabIndex = 94
         Me.Label22.Text = "System is working from 0000 minutes"
         Me.Label22.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'MenuFla
-        '
-        Me.MenuFla.Anchor = System.Windows.Forms.AnchorStyles.None
-        Me.MenuFla.BackColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
-        Me.MenuFla.Enabled = True
-        Me.MenuFla.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.MenuFla.Location = New System.Drawing.Point(11, 450)
-        Me.MenuFla.Name = "MenuFla"
-        Me.MenuFla.OcxState = CType(resources.GetObject("MenuFla.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.MenuFla.Size = New System.Drawing.Size(135, 135)
-        Me.MenuFla.TabIndex = 97
-        Me.MenuFla.Visible = False
-        '
-        'FileDia1
-        '
-        Me.FileDia1.Multiselect = True
-        '
-        'AM_ARE_Trans1
-        '
-        Me.AM_ARE_Trans1.BackColor = System.Drawing.Color.Black
-        Me.AM_ARE_Trans1.Location = New System.Drawing.Point(201, 15)
-        Me.AM_ARE_Trans1.Name = "AM_ARE_Trans1"
-        Me.AM_ARE_Trans1.Size = New System.Drawing.Size(32, 35)
-        Me.AM_ARE_Trans1.TabIndex = 98
-        Me.AM_ARE_Trans1.Visible = False
-        '
-        'MainPlayer
-        '
-        Me.MainPlayer.Enabled = True
-        Me.MainPlayer.Location = New System.Drawing.Point(234, 16)
-        Me.MainPlayer.Name = "MainPlayer"
-        Me.MainPlayer.OcxState = CType(resources.GetObject("MainPlayer.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.MainPlayer.Size = New System.Drawing.Size(32, 32)
-        Me.MainPlayer.TabIndex = 100
-        Me.MainPlayer.Visible = False
-        '
-        'FontCounter1
-        '
-        Me.FontCounter1.Enabled = True
-        Me.FontCounter1.Location = New System.Drawing.Point(200, 48)
-        Me.FontCounter1.Name = "FontCounter1"
-        Me.FontCounter1.OcxState = CType(resources.GetObject("FontCounter1.OcxState"), System.Windows.Forms.AxHost.State)
-        Me.FontCounter1.Size = New System.Drawing.Size(64, 40)
-        Me.FontCounter1.TabIndex = 101
-        Me.FontCounter1.Visible = False
         '
         'Tray_Menu
         '
@@ -1748,13 +1894,7 @@ Partial Class Form1
         'Tray_Character
         '
         Me.Tray_Character.Index = 2
-        Me.Tray_Character.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Tray_RoboMatic})
         Me.Tray_Character.Text = "&Character"
-        '
-        'Tray_RoboMatic
-        '
-        Me.Tray_RoboMatic.Index = 0
-        Me.Tray_RoboMatic.Text = "Robo&Matic"
         '
         'Tray_Media
         '
@@ -1861,6 +2001,137 @@ Partial Class Form1
         Me.Tray_Exit.Index = 15
         Me.Tray_Exit.Text = "E&xit RoboMatic X1"
         '
+        'Launch_Mnu
+        '
+        Me.Launch_Mnu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Lnch_SideBar, Me.Lnch_WU, Me.Lnch_ie, Me.Lnch_Sep1, Me.Lnch_RM, Me.Lnch_Operations, Me.Lnch_Sep2, Me.Lnch_Prog, Me.Lnch_Doc, Me.Lnch_Settings, Me.Lnch_Search, Me.Lnch_Help, Me.Lnch_Run, Me.Lnch_Sep3, Me.Lnch_Ex_RM, Me.Lnch_Sep4, Me.Lnch_ShutDown})
+        '
+        'Lnch_SideBar
+        '
+        Me.Lnch_SideBar.Index = 0
+        Me.Lnch_SideBar.OwnerDraw = True
+        Me.Lnch_SideBar.Text = "RoboMatic X1"
+        '
+        'Lnch_WU
+        '
+        Me.Lnch_WU.Index = 1
+        Me.Lnch_WU.BarBreak = True
+        Me.Lnch_WU.Text = "Windows Update"
+        '
+        'Lnch_ie
+        '
+        Me.Lnch_ie.Index = 2
+        Me.Lnch_ie.Text = "Internet Explorer"
+        '
+        'Lnch_Sep1
+        '
+        Me.Lnch_Sep1.Index = 3
+        Me.Lnch_Sep1.Text = "-"
+        '
+        'Lnch_RM
+        '
+        Me.Lnch_RM.Index = 4
+        Me.Lnch_RM.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Lnch_Strt, Me.Lnch_Res, Me.Lnch_MC, Me.Lnch_Ency, Me.Lnch_Op, Me.Lnch_RMB, Me.Lnch_Cre})
+        Me.Lnch_RM.Text = "RoboMatic X1"
+        '
+        'Lnch_Strt
+        '
+        Me.Lnch_Strt.Index = 0
+        Me.Lnch_Strt.Text = "Start"
+        '
+        'Lnch_Res
+        '
+        Me.Lnch_Res.Index = 1
+        Me.Lnch_Res.Text = "Restart"
+        '
+        'Lnch_MC
+        '
+        Me.Lnch_MC.Index = 2
+        Me.Lnch_MC.Text = "Media Center"
+        '
+        'Lnch_Ency
+        '
+        Me.Lnch_Ency.Index = 3
+        Me.Lnch_Ency.Text = "Encyclopedia"
+        '
+        'Lnch_Op
+        '
+        Me.Lnch_Op.Index = 4
+        Me.Lnch_Op.Text = "Options"
+        '
+        'Lnch_RMB
+        '
+        Me.Lnch_RMB.Index = 5
+        Me.Lnch_RMB.Text = "RoboMatic Book"
+        '
+        'Lnch_Cre
+        '
+        Me.Lnch_Cre.Index = 6
+        Me.Lnch_Cre.Text = "Credits"
+        '
+        'Lnch_Operations
+        '
+        Me.Lnch_Operations.Index = 5
+        Me.Lnch_Operations.Text = "Operations"
+        '
+        'Lnch_Sep2
+        '
+        Me.Lnch_Sep2.Index = 6
+        Me.Lnch_Sep2.Text = "-"
+        '
+        'Lnch_Prog
+        '
+        Me.Lnch_Prog.Index = 7
+        Me.Lnch_Prog.Text = "Programs"
+        '
+        'Lnch_Doc
+        '
+        Me.Lnch_Doc.Index = 8
+        Me.Lnch_Doc.Text = "Documents"
+        '
+        'Lnch_Settings
+        '
+        Me.Lnch_Settings.Index = 9
+        Me.Lnch_Settings.Text = "Settings"
+        '
+        'Lnch_Search
+        '
+        Me.Lnch_Search.Index = 10
+        Me.Lnch_Search.Text = "Search"
+        '
+        'Lnch_Help
+        '
+        Me.Lnch_Help.Index = 11
+        Me.Lnch_Help.Text = "Help"
+        '
+        'Lnch_Run
+        '
+        Me.Lnch_Run.Index = 12
+        Me.Lnch_Run.Text = "Run..."
+        '
+        'Lnch_Sep3
+        '
+        Me.Lnch_Sep3.Index = 13
+        Me.Lnch_Sep3.Text = "-"
+        '
+        'Lnch_Ex_RM
+        '
+        Me.Lnch_Ex_RM.Index = 14
+        Me.Lnch_Ex_RM.Text = "Exit RoboMatic X1"
+        '
+        'Lnch_Sep4
+        '
+        Me.Lnch_Sep4.Index = 15
+        Me.Lnch_Sep4.Text = "-"
+        '
+        'Lnch_ShutDown
+        '
+        Me.Lnch_ShutDown.Index = 16
+        Me.Lnch_ShutDown.Text = "Shut Down..."
+        '
+        'RoboMedia
+        '
+        Me.RoboMedia.SynchronizingObject = Me
+        '
         'SystemTray
         '
         Me.SystemTray.ContextMenu = Me.Tray_Menu
@@ -1872,30 +2143,37 @@ Partial Class Form1
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 13)
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(800, 600)
-        Me.Controls.Add(Me.FontCounter1)
-        Me.Controls.Add(Me.MainPlayer)
-        Me.Controls.Add(Me.AM_ARE_Trans1)
         Me.Controls.Add(Me.Label22)
+        Me.Controls.Add(Me.Label17)
+        Me.Controls.Add(Me.Label21)
+        Me.Controls.Add(Me.LaunchButt)
+        Me.Controls.Add(Me.Mnge_Exp)
+        Me.Controls.Add(Me.NewExp)
+        Me.Controls.Add(Me.AIBC)
+        Me.Controls.Add(Me.B2_135)
+        Me.Controls.Add(Me.B2_136)
+        Me.Controls.Add(Me.B2_137)
+        Me.Controls.Add(Me.B2_138)
+        Me.Controls.Add(Me.B2_139)
         Me.Controls.Add(Me.Label25)
-        Me.Controls.Add(Me.Label26)
         Me.Controls.Add(Me.Label24)
         Me.Controls.Add(Me.Label20)
         Me.Controls.Add(Me.DatTim)
         Me.Controls.Add(Me.AIEvent)
-        Me.Controls.Add(Me.SeeMe)
+        Me.Controls.Add(Me.Button19)
         Me.Controls.Add(Me.State)
         Me.Controls.Add(Me.Tip)
-        Me.Controls.Add(Me.Label18)
-        Me.Controls.Add(Me.Label15)
-        Me.Controls.Add(Me.Label14)
-        Me.Controls.Add(Me.Label13)
+        Me.Controls.Add(Me.B2_9)
+        Me.Controls.Add(Me.B2_5)
+        Me.Controls.Add(Me.B2_3)
+        Me.Controls.Add(Me.B2_7)
+        Me.Controls.Add(Me.B2_13)
+        Me.Controls.Add(Me.B2_11)
         Me.Controls.Add(Me.Label12)
         Me.Controls.Add(Me.Label5)
         Me.Controls.Add(Me.Text3)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Label19)
-        Me.Controls.Add(Me.DaTi)
-        Me.Controls.Add(Me.MenuFla)
+        Me.Controls.Add(Me.B2_1)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.Panel4)
         Me.Controls.Add(Me.Panel3)
@@ -1918,22 +2196,16 @@ Partial Class Form1
         Me.GroupBox1.ResumeLayout(False)
         CType(Me.PageNumber, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1_3.ResumeLayout(False)
-        CType(Me.AIFlash, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1_4.ResumeLayout(False)
         Me.VisualInfo.ResumeLayout(False)
-        Me.Panel5.ResumeLayout(False)
         CType(Me.RoboMatic, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1_2.ResumeLayout(False)
         Me.Panel2.ResumeLayout(False)
         Me.Panel3.ResumeLayout(False)
         Me.Panel4.ResumeLayout(False)
-        CType(Me.Player1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel6.ResumeLayout(False)
         CType(Me.RoboBook, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.DaTi.ResumeLayout(False)
-        CType(Me.MenuFla, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.MainPlayer, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FontCounter1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RoboMedia, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 
     End Sub
