@@ -47,7 +47,7 @@ NORMAL2:
         Robo_State1.State(1, 9, "WARNING", True)
         AIS = 2
     End Sub
-    Private Sub WTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WTimer.Tick
 
         ' Stopped before Writing so each Start gives one tick.
         WTimer.Stop()
@@ -81,11 +81,11 @@ NORMAL2:
             Panel3.Visible = False
         End If
     End Sub
-    Private Sub Label25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Label25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label25.Click
 
         System.Diagnostics.Process.Start("http://www.product-home.example")
     End Sub
-    Private Sub Check4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Check4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check4.CheckedChanged
 
         If Check4.Checked = True Then
             File1.Enabled = True
@@ -96,12 +96,12 @@ NORMAL2:
     End Sub
 
 
-    Private Sub Command3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Command3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command3.Click
         Panel1.Visible = True
         Panel2.Visible = False
     End Sub
 
-    Private Sub Text2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text2.KeyPress
 
         ' Errors are skipped, so a failure for one keyword does not stop the checks for the
         ' keywords after it.
@@ -123,7 +123,7 @@ NORMAL2:
 
     End Sub
 
-    Private Sub Text2_KeyDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Text2_KeyDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text2.KeyDown
         On Error Resume Next
         ' Walks back through the sent-message list from its current selection and stops at index
         ' 0. With 3 items and index 2 selected, Up shows item 1.
@@ -315,7 +315,7 @@ NORMAL2:
 
     End Sub
 
-    Private Sub Text2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text2.TextChanged
 
     End Sub
 

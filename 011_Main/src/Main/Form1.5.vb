@@ -285,7 +285,7 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub Label16_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label16_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label16.MouseEnter
 
         Label16.Image = IMChange21
         Label5.Text = "Send message to your AI character"
@@ -294,7 +294,7 @@ Partial Friend Class Form1
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
-    Private Sub Label25_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label25_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label25.MouseEnter
 
         Label5.Text = "Visit Zenvale Labs website"
         Label25.Image = IMChange18
@@ -304,14 +304,14 @@ Partial Friend Class Form1
         SoundMain.PlaySound1()
 
     End Sub
-    Private Sub Label20_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label20_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label20.MouseEnter
 
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
         Label5.Text = "EXIT"
         Label20.Image = IMChange14
     End Sub
-    Private Sub Label24_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Label24_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label24.MouseEnter
 
 
         Label5.Text = "MINIMIZE"
@@ -322,25 +322,25 @@ Partial Friend Class Form1
     End Sub
 
 
-    Private Sub State_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub State_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles State.MouseEnter
         Label5.Text = "Inform you what is the state of rendaNex Character now"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub AIEvent_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub AIEvent_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AIEvent.MouseEnter
         Label5.Text = "Analysing the dialogue and monitoring the important events which happend"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub DatTim_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub DatTim_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DatTim.MouseEnter
         Label5.Text = "What is the date and the time ?"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub Tip_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Tip_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Tip.MouseEnter
         Label5.Text = "Open Tips Window if you want to get dynamic help from RoboMatic X1"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
@@ -388,29 +388,29 @@ Partial Friend Class Form1
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub TextBox1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub TextBox1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseMove
 
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel3.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel2.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel1_1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel1_1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel1_1.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel1_2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel1_2_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel1_2.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel1_3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel1_3_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel1_3.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel1_4_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel1_4_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel1_4.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
-    Private Sub Panel1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Panel1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseMove
         Form1_MouseMove(eventSender, eventArgs)
     End Sub
     Private Sub Panel6_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Panel6.MouseMove
@@ -421,7 +421,7 @@ Partial Friend Class Form1
     ''' moves over the form or a panel whose MouseMove forwards here, and the tip line is cleared at
     ''' the same time.
     ''' </summary>
-    Private Sub Form1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub Form1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         LaunchButt.Image = Butt_11_1
         Mnge_Exp.Image = Butt_11_3
         CrctrN.Image = Butt_12_1
@@ -435,20 +435,20 @@ Partial Friend Class Form1
         Label5.Text = ""
     End Sub
 
-    Private Sub Button9_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Button9_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button9.MouseEnter
         Label5.Text = "Next item in the list"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub Button10_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Button10_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button10.MouseEnter
 
         Label5.Text = "Previous item in the list"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
     End Sub
 
-    Private Sub Button8_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Button8_MouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button8.MouseEnter
         Label5.Text = "Close RoboMatic Encyclopedia"
         SoundMain.WavFile = "M_Move"
         SoundMain.PlaySound1()
@@ -660,7 +660,7 @@ Partial Friend Class Form1
     ''' TIPS is set to 0 before the load and to 1 only after it. If TFLoad fails, the tips stay
     ''' marked closed and the next click tries again.
     ''' </summary>
-    Private Sub Tip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Tip_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Tip.Click
         If TIPS = 1 Then
             Text3.Visible = False
             Tip.Image = Butt_3_1
@@ -680,7 +680,7 @@ Partial Friend Class Form1
     ''' This follows the same pattern as Tip_Click using AIState. RS_Load runs before State is
     ''' called.
     ''' </summary>
-    Private Sub State_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub State_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles State.Click
         If AIState = 1 Then
             Panel1_3.Visible = False
             State.Image = Butt_3_3
@@ -790,7 +790,7 @@ ErrorH:
 
     End Sub
 
-    Private Sub PageNumber_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub PageNumber_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PageNumber.Click
 
         ' This moves one page per click through the previous and next handlers, however far the
         ' value is from PBCurrRec. Equal values do nothing.

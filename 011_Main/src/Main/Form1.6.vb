@@ -191,13 +191,13 @@ Partial Friend Class Form1
         GetAllRecBro()
 	End Sub
 
-	Private Sub Button6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button6.Click
 		DeletingPagesBrowser.Hide()
 		Panel1_1.Enabled = True
 	End Sub
 
 
-	Private Sub Button7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button7.Click
 
 		If Radio2.Checked = True Then
 			If MsgBox("Are you sure you want to delete all pages ?", MsgBoxStyle.YesNo, "Warning") = MsgBoxResult.Yes Then
@@ -344,27 +344,27 @@ Partial Friend Class Form1
             VisualShutdown = False
         End If
     End Sub
-	Private Sub Button2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button2.Click
 
 		Color1.ShowDialog()
 		Button2.BackColor = Color1.Color
 	End Sub
-	Private Sub Button3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button3.Click
 		Color1.ShowDialog()
 		Button3.BackColor = Color1.Color
 	End Sub
-	Private Sub Button4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button4.Click
 
 		Color1.ShowDialog()
 		Button4.BackColor = Color1.Color
 	End Sub
-	Private Sub Button5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button5.Click
 
 		Color1.ShowDialog()
 		Button5.BackColor = Color1.Color
 	End Sub
 
-	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         On Error Resume Next
         ' Saving is refused when the character option is on without a character file.
         If Check4.CheckState = CheckState.Checked And File1.SelectedItem = "" Then
@@ -439,7 +439,7 @@ Partial Friend Class Form1
 		PlaySound1()
 
 	End Sub
-	Private Sub Button8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button8.Click
 		Panel1.Visible = True
 		Panel2.Visible = False
 		Panel3.Visible = False
@@ -457,13 +457,13 @@ Partial Friend Class Form1
 		EncycSearch2()
 	End Sub
 
-	Private Sub Button9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button9.Click
 		' Stops at the last item.
 		If EncycList.SelectedIndex + 1 = EncycList.Items.Count Then Exit Sub
 		EncycList.SelectedIndex = EncycList.SelectedIndex + 1
 		EncycSearch2()
 	End Sub
-	Private Sub Button10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button10.Click
 		' Stops at the first item.
 		If EncycList.SelectedIndex + 1 = 1 Then Exit Sub
 		EncycList.SelectedIndex = EncycList.SelectedIndex - 1

@@ -188,7 +188,7 @@ Partial Friend Class Form1
         If Check1.Checked = True Then FirstName = "???"
     End Sub
 
-    Sub Label20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub Label20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label20.Click
         ' Every cleanup step still runs if an earlier one fails, for example when a file is
         ' already closed or deleted.
         On Error Resume Next
@@ -214,7 +214,7 @@ Partial Friend Class Form1
         Operation21() : Operation22()
         End
     End Sub
-	Sub Label24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Sub Label24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label24.Click
         Me.Hide()
         SystemTray.Visible = True
         WavFile = "Click" : PlaySound1()
@@ -452,7 +452,7 @@ Partial Friend Class Form1
 		Text2.Focus()
 	End Sub
 	
-	Private Sub Form1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub Form1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 		Form5.DefInstance.ScreenProp.SetDisplayMode(800, 600, 32, 0, 0)
 	End Sub
     Sub PutAIBC()
@@ -492,7 +492,7 @@ Partial Friend Class Form1
             End If
         End If
     End Sub
-    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The first close only sets ExitConfirm and does not cancel. A later close runs the full
         ' exit in Label20_Click.
         If ExitConfirm = False Then

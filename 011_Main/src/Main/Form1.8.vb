@@ -55,7 +55,7 @@ Partial Friend Class Form1
 		Text2.Text = Trim(Text2.Text)
 	End Sub
 
-Public Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+Public Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label16.Click
 		Try
 		StopATFforTime = 0
 		If Send_Store.Items.Count <> 0 Then Send_Store.Items.Remove(Send_Store.Items.Count - 1)

@@ -407,7 +407,7 @@ Skip:
     End Sub
 #End Region
 #Region "Auto Text Flashing Effect"
-    Private Sub ATFTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ATFTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ATFTimer.Tick
         NextTF()
         ' AIFColor holds an ARGB integer as text.
         Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
@@ -452,7 +452,7 @@ Skip:
         Text2.Focus()
     End Sub
 #End Region
-    Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         PrepareOperationMenu()
         PrepareButtons()
         PreparePanels()
