@@ -633,6 +633,7 @@ Partial Friend Class Form1
         '
         Me.Tip.BackColor = System.Drawing.Color.Transparent
         Me.Tip.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Tip.Enabled = False
         Me.Tip.Location = New System.Drawing.Point(750, 72)
         Me.Tip.Name = "Tip"
         Me.Tip.Size = New System.Drawing.Size(51, 18)
@@ -642,6 +643,7 @@ Partial Friend Class Form1
         '
         Me.State.BackColor = System.Drawing.Color.Transparent
         Me.State.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.State.Enabled = False
         Me.State.Location = New System.Drawing.Point(426, 72)
         Me.State.Name = "State"
         Me.State.Size = New System.Drawing.Size(90, 18)
@@ -784,10 +786,10 @@ Partial Friend Class Form1
         '
         'Panel1_1
         '
+        Me.Panel1_1.Controls.Add(Me.Openlist)
         Me.Panel1_1.Controls.Add(Me.Send_Store)
         Me.Panel1_1.Controls.Add(Me.Text5)
         Me.Panel1_1.Controls.Add(Me.Text2)
-        Me.Panel1_1.Controls.Add(Me.Openlist)
         Me.Panel1_1.Controls.Add(Me.B2_134)
         Me.Panel1_1.Controls.Add(Me.B8_7)
         Me.Panel1_1.Controls.Add(Me.B8_9)
@@ -841,7 +843,7 @@ Partial Friend Class Form1
         Me.Openlist.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.FileListColumnHeader1, Me.FileListColumnHeader2, Me.FileListColumnHeader3, Me.FileListColumnHeader4})
         Me.Openlist.Location = New System.Drawing.Point(8, 240)
         Me.Openlist.Name = "Openlist"
-        Me.Openlist.Size = New System.Drawing.Size(224, 96)
+        Me.Openlist.Size = New System.Drawing.Size(224, 68)
         Me.Openlist.TabIndex = 97
         Me.Openlist.Visible = False
         '
