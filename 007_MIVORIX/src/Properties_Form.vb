@@ -1,0 +1,80 @@
+''' <summary>
+''' The properties of a file or folder, filled by frmExplore.ConMnuPro_Click. The attribute boxes
+''' start checked; the caller clears those the item lacks.
+''' </summary>
+Public Class Properties_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Name_Label As New Label
+    Friend WithEvents Type_Label As New Label
+    Friend WithEvents Location_Label As New Label
+    Friend WithEvents Size_Label As New Label
+    Friend WithEvents Created_Label As New Label
+    Friend WithEvents Modified_Label As New Label
+    Friend WithEvents Archive As New CheckBox
+    Friend WithEvents Hidden As New CheckBox
+    Friend WithEvents Read_Only As New CheckBox
+    Friend WithEvents Sys As New CheckBox
+    Friend WithEvents Button1 As New Button
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+#Region "Upgrade Support "
+    Private Shared m_vb6FormDefInstance As Properties_Form
+    ''' <summary>A closed form cannot be shown again, so a disposed one is replaced.</summary>
+    Public Shared Property DefInstance() As Properties_Form
+        Get
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+                m_vb6FormDefInstance = New Properties_Form()
+            End If
+            DefInstance = m_vb6FormDefInstance
+        End Get
+        Set(ByVal Value As Properties_Form)
+            m_vb6FormDefInstance = Value
+        End Set
+    End Property
+#End Region
+
+    Private Sub InitializeComponent()
+        Dim Caption As New Label
+        Caption.Location = New System.Drawing.Point(8, 12)
+        Caption.Size = New System.Drawing.Size(72, 150)
+        Caption.Text = "Name:" & vbLf & vbLf & "Type:" & vbLf & vbLf & "Location:" & vbLf & vbLf & "Size:" & vbLf & vbLf & "Created:" & vbLf & vbLf & "Modified:" & vbLf & vbLf & "Attributes:"
+        Me.Controls.Add(Caption)
+        Dim Y As Integer = 12
+        For Each Value As Label In New Label() {Name_Label, Type_Label, Location_Label, Size_Label, Created_Label, Modified_Label}
+            Value.Location = New System.Drawing.Point(80, Y)
+            Value.Size = New System.Drawing.Size(250, 16)
+            Me.Controls.Add(Value)
+            Y = Y + 22
+        Next
+        Dim X As Integer = 80
+        For Each Box As CheckBox In New CheckBox() {Read_Only, Hidden, Archive, Sys}
+            Box.Checked = True
+            Box.Location = New System.Drawing.Point(X, Y - 4)
+            Box.Size = New System.Drawing.Size(70, 20)
+            Me.Controls.Add(Box)
+            X = X + 70
+        Next
+        Read_Only.Text = "Read-only"
+        Hidden.Text = "Hidden"
+        Archive.Text = "Archive"
+        Sys.Text = "System"
+        Button1.Location = New System.Drawing.Point(270, 172)
+        Button1.Size = New System.Drawing.Size(80, 24)
+        Button1.Text = "OK"
+        Me.Controls.Add(Button1)
+        Me.AcceptButton = Button1
+        Me.ClientSize = New System.Drawing.Size(360, 204)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.TopMost = True
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
+End Class
