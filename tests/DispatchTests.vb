@@ -7,6 +7,14 @@ Public Class DispatchTests
         Return Main.Form1.DefInstance
     End Function
 
+    ' An explorer window as the registered program opens it (the demo gives it no name).
+    Private Shared Function Explorer() As Main.Form1
+        Dim F As Main.Form1 = Window()
+        Main.Module6.OPTIONS.DmoCon = "0"
+        F.NewExp_Click(Nothing, Nothing)
+        Return F
+    End Function
+
     <Fact>
     Public Sub ShortFormBecomesItsRequest()
         Dim F As Main.Form1 = Window()
@@ -57,8 +65,7 @@ Public Class DispatchTests
 
     <Fact>
     Public Sub ExplorerCommandRunsItsRoutine()
-        Dim F As Main.Form1 = Window()
-        F.NewExp_Click(Nothing, Nothing)
+        Dim F As Main.Form1 = Explorer()
         F.FrmExplore1.TreeViewButton.Pushed = False
         F.Text2.Text = "SHOW THE TREE VIEW"
         Main.Module2.SearchFromExplorerFile()
@@ -70,8 +77,7 @@ Public Class DispatchTests
     ' as it was sent, not padded by the routine.
     <Fact>
     Public Sub KeywordWithoutItemIsNotTaken()
-        Dim F As Main.Form1 = Window()
-        F.NewExp_Click(Nothing, Nothing)
+        Dim F As Main.Form1 = Explorer()
         F.Text2.Text = "OPEN NOTHING OF THAT NAME"
         Main.Module2.SearchFromExplorerFile()
         Assert.False(Main.Module2.FoundInExplorer)
@@ -91,9 +97,9 @@ Public Class DispatchTests
         If BothThere Then File.WriteAllText(Path.Combine(Target, "b.txt"), "old")
         Main.Operations_Part2.CLEAR_FILES_PROCESSES()
         Main.Operations_Part2.CopyingOrMoving = "Copy"
-        ' Windows paths, as the file dialog gives them; the name is taken after the last "".
-        Main.Operations_Part2.AllCopyingThings.Items.Add(Source & ".txt")
-        Main.Operations_Part2.AllCopyingThings.Items.Add(Source & ".txt")
+        ' Windows paths, as the file dialog gives them; the name is taken after the last "\".
+        Main.Operations_Part2.AllCopyingThings.Items.Add(Source & "\a.txt")
+        Main.Operations_Part2.AllCopyingThings.Items.Add(Source & "\b.txt")
         Main.Operations_Part2.ContinueProcess = True
         F.FolderDia1.SelectedPath = Target
         Main.Operations_Part2.Operation34()
