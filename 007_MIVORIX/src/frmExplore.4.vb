@@ -11,7 +11,7 @@ Imports System.Drawing
 Partial Public Class frmExplore
     Inherits System.Windows.Forms.UserControl
 
-    Private Sub tvCookies_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvCookies.DoubleClick
+    Private Sub tvCookies_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvCookies.DoubleClick, tvFavorites.DoubleClick
         'Get double clicked in this function
         If Not CurNode.Tag = Nothing Then
             'Open the file which represents the cookie
@@ -38,7 +38,7 @@ Partial Public Class frmExplore
     ''' The context menu and handlers use the last selected node, not necessarily the one under the
     ''' mouse.
     ''' </summary>
-    Private Sub tvCookies_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvCookies.AfterSelect
+    Private Sub tvCookies_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvCookies.AfterSelect, tvFavorites.AfterSelect
         'Store what you right clicked
         CurNode = e.Node
     End Sub
