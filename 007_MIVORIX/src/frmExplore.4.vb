@@ -263,6 +263,7 @@ Partial Public Class frmExplore
         Editing_Form.DefInstance.Editing_Full_Name = lvListView.SelectedItem.FullName
         Editing_Form.DefInstance.Editing_Type = lvListView.SelectedItem.Type
         Editing_Form.DefInstance.Editing_Parent = lvListView.SelectedItem.ParentDir
+        DefInstance = Me ' the window Editing_Form refreshes
         Editing_Form.DefInstance.ShowDialog(Me)
         Editing_Form.DefInstance.Dispose()
         ' The list is refreshed whether or not the rename went through.
@@ -331,6 +332,7 @@ Partial Public Class frmExplore
         Editing_Form.DefInstance.Editing_Full_Name = lvListView.SelectedItem.FullName
         Editing_Form.DefInstance.Editing_Type = lvListView.SelectedItem.Type
         Editing_Form.DefInstance.Editing_Parent = lvListView.SelectedItem.ParentDir
+        DefInstance = Me ' the window Editing_Form refreshes
         Editing_Form.DefInstance.ShowDialog(Me)
         Editing_Form.DefInstance.Dispose()
         ' The list is refreshed whether or not the delete was confirmed.

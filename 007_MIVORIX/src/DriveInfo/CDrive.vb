@@ -116,7 +116,7 @@ Public Class CDrive
 #End Region
 
     ''' <summary>
-    ''' Scales bytes to the largest binary unit the value exceeds and rounds to two decimals, using
+    ''' Scales bytes to the largest binary unit the value reaches and rounds to two decimals, using
     ''' the current culture's decimal separator. For example, 1610612736 gives "1.5 GB" and 512
     ''' gives "512 bytes".
     ''' </summary>
@@ -128,19 +128,19 @@ Public Class CDrive
         Dim InMegaBytes As Double = 1048576
         Dim InKiloBytes As Double = 1024
 
-        If Value > InTeraBytes Then
+        If Value >= InTeraBytes Then
             Value = Value / InTeraBytes
             Value = System.Math.Round(Value, 2)
             Result = Value.ToString & " TB"
-        ElseIf Value > InGigaBytes And Value < InTeraBytes Then
+        ElseIf Value >= InGigaBytes And Value < InTeraBytes Then
             Value = Value / InGigaBytes
             Value = System.Math.Round(Value, 2)
             Result = Value.ToString & " GB"
-        ElseIf Value > InMegaBytes And Value < InGigaBytes Then
+        ElseIf Value >= InMegaBytes And Value < InGigaBytes Then
             Value = Value / InMegaBytes
             Value = System.Math.Round(Value, 2)
             Result = Value.ToString & " MB"
-        ElseIf Value > InKiloBytes And Value < InMegaBytes Then
+        ElseIf Value >= InKiloBytes And Value < InMegaBytes Then
             Value = Value / InKiloBytes
             Value = System.Math.Round(Value, 2)
             Result = Value.ToString & " KB"

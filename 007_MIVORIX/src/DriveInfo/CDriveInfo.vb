@@ -137,7 +137,7 @@ Public Class CDriveInfo
             End If
 
             oDriveInfo = New CDrive(DriveLetter, sLabelBuffer.ToString(), _
-                                                 iSerialNumber.ToString(), _
+                                                 iSerialNumber.ToString("X8").Insert(4, "-"), _
                                                  sFileSystemBuffer.ToString(), _
                                                  CType(iType, CDrive.eDriveTypes), _
                                                  lCapacity, lFree)
