@@ -190,6 +190,7 @@ Public Class ExplorerTests
         Dim top As TreeNode = X.tvFavorites.Nodes(0)
         Assert.Equal("Links|Site", String.Join("|", top.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
         Assert.Equal(Path.Combine(fav, "Links", "News.url"), top.Nodes(0).Nodes(0).Tag)
+        X.FavoriteButton.Pushed = True
         Click(X.FavoriteButton)
         Assert.True(X.PanelLeft.Visible)
         Assert.False(X.Foldertree1.Visible)

@@ -39,36 +39,40 @@ Public Class Properties_Form
 #End Region
 
     Private Sub InitializeComponent()
-        Dim Caption As New Label
-        Caption.Location = New System.Drawing.Point(8, 12)
-        Caption.Size = New System.Drawing.Size(72, 150)
-        Caption.Text = "Name:" & vbLf & vbLf & "Type:" & vbLf & vbLf & "Location:" & vbLf & vbLf & "Size:" & vbLf & vbLf & "Created:" & vbLf & vbLf & "Modified:" & vbLf & vbLf & "Attributes:"
-        Me.Controls.Add(Caption)
         Dim Y As Integer = 12
-        For Each Value As Label In New Label() {Name_Label, Type_Label, Location_Label, Size_Label, Created_Label, Modified_Label}
-            Value.Location = New System.Drawing.Point(80, Y)
-            Value.Size = New System.Drawing.Size(250, 16)
-            Me.Controls.Add(Value)
-            Y = Y + 22
+        Dim Captions() As String = {"Name:", "Type:", "Location:", "Size:", "Created:", "Modified:", "Attributes:"}
+        Dim Values() As Label = {Name_Label, Type_Label, Location_Label, Size_Label, Created_Label, Modified_Label}
+        For i As Integer = 0 To 6
+            Dim Caption As New Label
+            Caption.Location = New System.Drawing.Point(8, Y)
+            Caption.Size = New System.Drawing.Size(72, 16)
+            Caption.Text = Captions(i)
+            Me.Controls.Add(Caption)
+            If i < 6 Then
+                Values(i).Location = New System.Drawing.Point(80, Y)
+                Values(i).Size = New System.Drawing.Size(290, 16)
+                Me.Controls.Add(Values(i))
+                Y = Y + 22
+            End If
         Next
         Dim X As Integer = 80
         For Each Box As CheckBox In New CheckBox() {Read_Only, Hidden, Archive, Sys}
             Box.Checked = True
-            Box.Location = New System.Drawing.Point(X, Y - 4)
-            Box.Size = New System.Drawing.Size(70, 20)
+            Box.Location = New System.Drawing.Point(X, Y - 2)
+            Box.Size = New System.Drawing.Size(88, 20)
             Me.Controls.Add(Box)
-            X = X + 70
+            X = X + 88
         Next
         Read_Only.Text = "Read-only"
         Hidden.Text = "Hidden"
         Archive.Text = "Archive"
         Sys.Text = "System"
-        Button1.Location = New System.Drawing.Point(270, 172)
+        Button1.Location = New System.Drawing.Point(350, 172)
         Button1.Size = New System.Drawing.Size(80, 24)
         Button1.Text = "OK"
         Me.Controls.Add(Button1)
         Me.AcceptButton = Button1
-        Me.ClientSize = New System.Drawing.Size(360, 204)
+        Me.ClientSize = New System.Drawing.Size(440, 204)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.TopMost = True

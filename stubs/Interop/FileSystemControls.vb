@@ -179,8 +179,10 @@ Namespace HyperCoder.Win.FileSystemControls
 
         Friend List As FileList
         Private Computer As TreeNode
+        Private Folding As Boolean
 
         Public Sub New()
+            Sorted = True
             Dim desktop As TreeNode = Add(Nodes, "Desktop", Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
             Fill(desktop)
             desktop.Expand()
@@ -240,7 +242,18 @@ Namespace HyperCoder.Win.FileSystemControls
             MyBase.OnBeforeExpand(e)
         End Sub
 
+        ''' <summary>
+        ''' Folds every node. The selection leaves a folded node quietly: the list keeps its folder
+        ''' and AfterSelect is not raised.
+        ''' </summary>
+        Public Shadows Sub CollapseAll()
+            Folding = True
+            MyBase.CollapseAll()
+            Folding = False
+        End Sub
+
         Protected Overrides Sub OnAfterSelect(ByVal e As TreeViewEventArgs)
+            If Folding Then Exit Sub
             If List IsNot Nothing Then List.Folder = e.Node.Tag
             MyBase.OnAfterSelect(e)
         End Sub
