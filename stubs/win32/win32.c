@@ -226,3 +226,11 @@ int SHFileOperationA(struct SHFILEOPSTRUCT *op)
     }
     return failed;
 }
+
+/* ---- uxtheme ---- */
+
+/* No visual style is active here, so owner-drawn menus keep the plain system colors. */
+int IsAppThemed(void)
+{
+    return 0;
+}
