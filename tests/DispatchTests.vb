@@ -1,5 +1,6 @@
 ' The typed-command dispatchers of the main window, on a copy of the shipped data: shortcuts, the
 ' answers to the copy clash question, the explorer commands and the operations.
+<Collection("Main window")>
 Public Class DispatchTests
 
     Private Shared Function Window() As Main.Form1

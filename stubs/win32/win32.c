@@ -234,3 +234,123 @@ int IsAppThemed(void)
 {
     return 0;
 }
+
+/* ---- the main program's calls ---- */
+
+#include <stdlib.h>
+#include <sys/utsname.h>
+#include <time.h>
+
+/* kernel32: the A forms the program declares, the uptime and the system's version. */
+int GetDriveTypeA(const char *root) { return GetDriveType(root); }
+
+int GetDiskFreeSpaceExA(const char *path, long long *available, long long *total, long long *free)
+{
+    return GetDiskFreeSpaceEx(path, available, total, free);
+}
+
+int GetDiskFreeSpaceA(const char *root, int *sectorsPerCluster, int *bytesPerSector, int *freeClusters, int *totalClusters)
+{
+    char buf[PATH_MAX];
+    struct statvfs vfs;
+    if (!winpath(root, buf) || statvfs(buf, &vfs) != 0) return 0;
+    *bytesPerSector = 512;
+    *sectorsPerCluster = vfs.f_frsize / 512;
+    *freeClusters = (int)vfs.f_bfree;
+    *totalClusters = (int)vfs.f_blocks;
+    return 1;
+}
+
+unsigned GetTickCount(void)
+{
+    struct timespec t;
+    clock_gettime(CLOCK_BOOTTIME, &t);
+    return (unsigned)(t.tv_sec * 1000 + t.tv_nsec / 1000000);
+}
+
+/* OSVERSIONINFOA: the kernel's release as major.minor.build, platform 2 (NT). */
+struct OSVERSIONINFOA { int size, major, minor, build, platform; char text[128]; };
+
+int GetVersionExA(struct OSVERSIONINFOA *v)
+{
+    struct utsname u;
+    int major = 0, minor = 0, build = 0;
+    uname(&u);
+    sscanf(u.release, "%d.%d.%d", &major, &minor, &build);
+    v->major = major;
+    v->minor = minor;
+    v->build = build;
+    v->platform = 2;
+    snprintf(v->text, sizeof v->text, "%s %s", u.sysname, u.release);
+    return 1;
+}
+
+/* shell32: the small icons the launch menu shows. There is no shell32.dll here, so each is a
+ * blank 16x16 image made by libgdiplus, whose image handle is what Mono takes as an icon
+ * handle. The recycle bin is the desktop's: there is none to empty. */
+int ExtractIconEx(const char *file, int index, void **large, void **small, int count)
+{
+    void *lib = dlopen("libgdiplus.so.0", RTLD_LAZY | RTLD_NOLOAD);
+    int (*create)(int, int, int, int, void *, void **) = lib ? dlsym(lib, "GdipCreateBitmapFromScan0") : NULL;
+    int i;
+    (void)file; (void)index; (void)large;
+    if (!create || !small) return 0;
+    for (i = 0; i < count; i++)
+        if (create(16, 16, 0, 0x26200A /* 32bpp ARGB */, NULL, &small[i]) != 0) return i;
+    return count;
+}
+
+int SHEmptyRecycleBinA(int hwnd, const char *root, int flags) { (void)hwnd; (void)root; (void)flags; return 0; }
+
+/* user32: the desktop shell is the host's. No foreign window is found, the taskbar and desktop
+ * calls change nothing, and only the mouse-button and screen-saver settings are kept. */
+typedef int (*WNDENUMPROC)(int hwnd, int lparam);
+static int swapped, screenSaver = 1;
+
+int EnumWindows(WNDENUMPROC callback, int lparam) { (void)callback; (void)lparam; return 1; }
+int GetWindowTextA(int hwnd, char *text, int size) { (void)hwnd; if (text && size > 0) text[0] = 0; return 0; }
+int FindWindowA(const char *cls, const char *name) { (void)cls; (void)name; return 0; }
+int FindWindowExA(int parent, int after, const char *cls, const char *name) { (void)parent; (void)after; (void)cls; (void)name; return 0; }
+int SetWindowPos(int hwnd, int after, int x, int y, int cx, int cy, int flags) { (void)hwnd; (void)after; (void)x; (void)y; (void)cx; (void)cy; (void)flags; return hwnd != 0; }
+int ShowWindow(int hwnd, int show) { (void)hwnd; (void)show; return 0; }
+int GetWindow(int hwnd, int cmd) { (void)hwnd; (void)cmd; return 0; }
+int GetWindowLongA(int hwnd, int index) { (void)hwnd; (void)index; return 0; }
+int IsWindowVisible(int hwnd) { (void)hwnd; return 0; }
+int GetParent(int hwnd) { (void)hwnd; return 0; }
+void keybd_event(unsigned char vk, unsigned char scan, int flags, int extra) { (void)vk; (void)scan; (void)flags; (void)extra; }
+int DestroyIcon(void *icon) { (void)icon; return 1; }
+int GetSysColor(int index) { (void)index; return 0xC0C0C0; }
+
+int SwapMouseButton(int swap)
+{
+    int was = swapped;
+    swapped = swap != 0;
+    return was;
+}
+
+/* 16 reads whether the screen saver is active, 17 sets it. */
+int SystemParametersInfoA(int action, int param, int *value, int winIni)
+{
+    (void)winIni;
+    if (action == 16 && value) *value = screenSaver;
+    else if (action == 17) screenSaver = param != 0;
+    else return 0;
+    return 1;
+}
+
+/* winmm: there is no sound device or CD drive. A sound plays when its file exists; MCI
+ * commands answer with an empty string. */
+int sndPlaySoundA(const char *name, int flags)
+{
+    char buf[PATH_MAX];
+    struct stat st;
+    (void)flags;
+    return name && winpath(name, buf) && stat(buf, &st) == 0;
+}
+
+int mciSendStringA(const char *command, char *answer, int size, int callback)
+{
+    (void)command; (void)callback;
+    if (answer && size > 0) answer[0] = 0;
+    return 0;
+}

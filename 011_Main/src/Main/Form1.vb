@@ -319,8 +319,8 @@ Partial Friend Class Form1
     ''' also closes any recordset opened over it, including PBrowseRec, so PBCurrRec would then
     ''' point into a closed set.
     ''' </summary>
-    Public PBrowseCon As ADODB.Connection
-    Dim PBrowseRec As ADODB.Recordset
+    Public PBrowseCon As New ADODB.Connection
+    Dim PBrowseRec As New ADODB.Recordset
     Dim PBCurrRec As Integer
     Public PAGE2 As Integer
     Public PagesBrowser As String
@@ -338,15 +338,14 @@ Partial Friend Class Form1
     Dim LastFocusedWindow As String
     Dim LastFocusedWindowNo As String
     ''' <summary>
-    ''' No New here, so this stays Nothing until a combo box is assigned. Any read before that
-    ''' throws NullReferenceException.
+    ''' The names of the explorer windows in the order they were focused.
     ''' </summary>
-    Dim AllFocusedWindows As ComboBox
+    Dim AllFocusedWindows As New ComboBox
     Dim Exp_Counter As Integer
     ''' <summary>
-    ''' This is also Nothing until a Shell32.Shell object is created and assigned.
+    ''' The desktop shell, for the launch menu's Run, Shut Down, Help and Search.
     ''' </summary>
-    Dim WindowsState As Shell32.Shell
+    Dim WindowsState As New Shell32.Shell
     Public WakeUp As Integer
     ''' <summary>
     ''' In VB.NET all four of these are Object, not only ON1. With Option Strict Off, member calls

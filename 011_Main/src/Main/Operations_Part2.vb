@@ -95,9 +95,9 @@ Module Operations_Part2
     '*******************************************************************
     Public Declare Function GetDiskFreeSpaceEx Lib "kernel32" Alias _
     "GetDiskFreeSpaceExA" (ByVal lpRootPathName As String, ByRef _
-    lpFreeBytesAvailableToCaller As Integer, ByRef _
-    lpTotalNumberOfBytes As Integer, ByRef _
-    lpTotalNumberOfFreeBytes As UInt32) As Integer
+    lpFreeBytesAvailableToCaller As Long, ByRef _
+    lpTotalNumberOfBytes As Long, ByRef _
+    lpTotalNumberOfFreeBytes As Long) As Integer
     '*******************************************************************
     Public Declare Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
     '*******************************************************************
@@ -331,8 +331,8 @@ Start_to_Look:
         GetDiskFreeSpace(RootPath, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
 
         Dim RootPathEx As String = Chr(DriveLetter) & ":\" ' It can specify a UNC server or share name.
-        Dim FreeBytesToCaller As Integer, TotalBytes As Integer
-        Dim TotalFreeBytes As UInt32
+        Dim FreeBytesToCaller As Long, TotalBytes As Long
+        Dim TotalFreeBytes As Long
         GetDiskFreeSpaceEx(RootPathEx, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
 
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Drive Letter : " & Chr(DriveLetter) & ":\"
@@ -340,7 +340,7 @@ Start_to_Look:
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Drive Type : " & PARTITIONTYPE.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "File System: " & parti.FileSystem.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Free Space: " & parti.FreeSpace.Text.ToString
-        ' The value is a UInt32 filled from GetDiskFreeSpaceEx.
+        ' The free bytes of the drive, from GetDiskFreeSpaceEx.
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Bytes  :  " & TotalFreeBytes.ToString
         ' Of the four values from GetDiskFreeSpace, only the free cluster count is shown.
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Clusters  :  " & FreeClusters.ToString
