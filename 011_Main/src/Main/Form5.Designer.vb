@@ -115,6 +115,7 @@ Partial Class Form5
         'Command2
         '
         Me.Command2.Enabled = False
+        Me.Command2.BackColor = System.Drawing.SystemColors.Control
         Me.Command2.Location = New System.Drawing.Point(16, 148)
         Me.Command2.Name = "Command2"
         Me.Command2.Size = New System.Drawing.Size(96, 24)
@@ -123,6 +124,7 @@ Partial Class Form5
         '
         'Command1
         '
+        Me.Command1.BackColor = System.Drawing.SystemColors.Control
         Me.Command1.Location = New System.Drawing.Point(192, 148)
         Me.Command1.Name = "Command1"
         Me.Command1.Size = New System.Drawing.Size(96, 24)

@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Builds the program if needed and starts it under Mono: Windows paths through MONO_IOMAP, the
+# Windows DLL stand-in preloaded, and the licence record, in its unregistered state, put where the
+# registration check reads it (Environment.SystemDirectory is "" under Mono, so it is
+# /stech202.dll) when none is there.
+set -e
+cd "$(dirname "$0")"
+dotnet build -v q -nologo 011_Main/src/App.vbproj >/dev/null
+[ -f /stech202.dll ] || cp 011_Main/src/Setup/stech202.dll /stech202.dll
+cd 011_Main/src/bin/Debug
+MONO_IOMAP=all LD_PRELOAD="$PWD/libwin32.so" exec mono App.exe "$@"
