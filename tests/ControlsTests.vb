@@ -1,5 +1,9 @@
 ' The small controls: R_Butt's image swap and events, Robo_State's graph, AM_ARE_Trans's sentence
 ' conversion.
+
+' Windows Forms controls are made and shown by one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class ControlsTests
 
     ' Raises one of a control's own protected On... events, as the mouse would.
