@@ -470,7 +470,7 @@ Skip:
         Else
             Label28.Text = "Speech Recognition Disabled"
         End If
-        AIBC.PlugProtect = ("PLUGIN_PROTECT_KEY")
+        AIBC.PlugProtect = ("PLUGIN_KEY_PLACEHOLDER")
         MIVORIX.frmExplore.DefInstance.PluginProtector = ("PLUGIN_PROTECT_KEY")
         AIState = 1
         NameREC = 1
