@@ -149,12 +149,12 @@ NORMAL2:
                 Text2.SelectAll()
             End If
         End If
-        ' Enter sends only non-blank text but is always marked handled, so no newline reaches the
-        ' box.
+        ' Enter sends only non-blank text but its key press is always suppressed, so no newline
+        ' reaches the box.
         If e.KeyCode = Keys.Enter And Trim(Text2.Text) <> "" Then Label16_Click(Label16, New System.EventArgs())
         ' Also runs when the text is blank, so Enter on an empty box is swallowed without sending.
         If e.KeyCode = Keys.Enter Then
-            e.Handled = True
+            e.SuppressKeyPress = True
         End If
 
     End Sub

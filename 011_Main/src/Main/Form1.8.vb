@@ -58,7 +58,7 @@ Partial Friend Class Form1
 Public Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label16.Click
 		Try
 		StopATFforTime = 0
-		If Send_Store.Items.Count <> 0 Then Send_Store.Items.Remove(Send_Store.Items.Count - 1)
+		If Send_Store.Items.Count <> 0 Then Send_Store.Items.RemoveAt(Send_Store.Items.Count - 1)
 		Send_Store.Items.Add(Text2.Text)
 		Send_Store.Items.Add(Text2.Text)
 		Send_Store.SelectedIndex = Send_Store.Items.Count - 1
@@ -216,10 +216,10 @@ Loc_02C0:
 		GoTo Loc_0160
 Loc_02E0:
 		AIBC.YOUAREareyou()
+		If (AIBC.SuccessToFind = True) And (Replace(AIBC.Text1.Text, "<AM>", "") = Trim(" ")) Then AIBC.SuccessTellBef2 = True
+        AIBC.TellingBefore()
 		GetAIBC()
 		Text1.Text = Replace(Text1.Text, "<AM>", "")
-		If (AIBC.SuccessToFind = True) And (Text1.Text = Trim(" ")) Then AIBC.SuccessTellBef2 = True
-        AIBC.TellingBefore()
 Loc_0380: If AIBC.SuccessTellBef = False Then
             AIBC.SaveCurrentTellBef()
             AIBC.NewTellBef()
