@@ -185,8 +185,9 @@ NORMAL2:
             Text2.Font = VB6.FontChangeBold(Text2.Font, False)
         End If
 
-        ' The font size is fixed at 8 points; only the face name comes from the options.
-        Text2.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.YourFo), CSng(8))
+        ' The font size is fixed at 8 points; the face name and the bold/italic style come from
+        ' the options.
+        Text2.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.YourFo), CSng(8), Text2.Font.Style)
         Text6.SelectedRtf = Text2.Rtf
         Text1.SelectAll()
         Text1.SelectionColor = Color.FromArgb(CInt(Trim(OPTIONS.AIFColor)))
@@ -205,7 +206,7 @@ NORMAL2:
         Else
             Text1.Font = VB6.FontChangeBold(Text1.Font, False)
         End If
-        Text1.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.RoboFo), CSng(8))
+        Text1.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.RoboFo), CSng(8), Text1.Font.Style)
         Text6.SelectedRtf = Text1.Rtf
         FlipPage()
         Text2.Focus()

@@ -408,13 +408,16 @@ Skip:
 #End Region
 #Region "Auto Text Flashing Effect"
     Private Sub ATFTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ATFTimer.Tick
-        AIBC.NextTF()
-        ' AIFColor holds an ARGB integer as text.
-        Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
+        If TIPS = 1 Then AIBC.NextTF() : Text3.Text = AIBC.TF
         ' With Option Strict Off the trimmed text is compared numerically. "0" stops the typing
         ' timer and records the current lengths of Text1 and Text2.
         If Trim(OPTIONS.Writing) = 0 Then WTimer.Stop() : Wln1 = Len(Text1.Text) : Wln2 = Len(Text2.Text)
         AIBC.NextATF()
+        ' The auto-talk line joins the page in the AI's colour, as a reply does in ColourDia.
+        PagesBrowser = Text6.Text : Text1.Text = UCase(AIBC.ATF) : Text1.SelectAll()
+        ' AIFColor holds an ARGB integer as text.
+        Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
+        Text6.SelectionStart = Text6.TextLength : Text6.SelectedRtf = Text1.Rtf
         FlipPage()
     End Sub
 #End Region
@@ -472,7 +475,7 @@ Skip:
         End If
         AIBC.PlugProtect = ("PLUGIN_KEY_PLACEHOLDER")
         MIVORIX.frmExplore.DefInstance.PluginProtector = ("PLUGIN_PROTECT_KEY")
-        AIState = 1
+        AIState = 0
         NameREC = 1
         '--Display Character 2 Name
         Label1.Text = Form5.DefInstance.Text2.Text
