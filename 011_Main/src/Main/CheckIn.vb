@@ -154,6 +154,7 @@ Public Class CheckIn
                 Case MsgBoxResult.Yes
                     OPTIONS.DmoCon = 1
                     FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
+                    FileClose(CodeNUM)
                 Case MsgBoxResult.No
                     Exit Sub
 

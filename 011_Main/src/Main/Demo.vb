@@ -32,7 +32,7 @@ Friend Class Demo
 		Command1 = New System.Windows.Forms.Button
 		Label1.ForeColor = System.Drawing.Color.White
 		Label1.Location = New System.Drawing.Point(12, 12)
-		Label1.Size = New System.Drawing.Size(336, 150)
+		Label1.Size = New System.Drawing.Size(336, 158)
 		Label1.Text = "All features of the registered version:" & vbCrLf & vbCrLf & _
 			"- Options: fonts, colours, typing effect, speech and history" & vbCrLf & _
 			"- Media Center" & vbCrLf & _
@@ -41,11 +41,12 @@ Friend Class Demo
 			"- Programs in the launch menu" & vbCrLf & _
 			"- Named explorer windows in the window list" & vbCrLf & vbCrLf & _
 			"The demo version has chat, typed commands and one explorer window."
-		Command1.Location = New System.Drawing.Point(260, 168)
+		Command1.Location = New System.Drawing.Point(260, 174)
 		Command1.Size = New System.Drawing.Size(88, 24)
 		Command1.Text = "Close"
+		Command1.BackColor = System.Drawing.SystemColors.Control
 		Me.BackColor = System.Drawing.Color.Navy
-		Me.ClientSize = New System.Drawing.Size(360, 204)
+		Me.ClientSize = New System.Drawing.Size(360, 210)
 		Me.Controls.Add(Label1)
 		Me.Controls.Add(Command1)
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

@@ -36,6 +36,7 @@ Friend Class Demo2
 		Command1.Location = New System.Drawing.Point(220, 68)
 		Command1.Size = New System.Drawing.Size(88, 24)
 		Command1.Text = "OK"
+		Command1.BackColor = System.Drawing.SystemColors.Control
 		Me.BackColor = System.Drawing.Color.Navy
 		Me.ClientSize = New System.Drawing.Size(320, 104)
 		Me.Controls.Add(Label1)

@@ -272,15 +272,15 @@ NORMAL2:
             Demo2.DefInstance.TopMost = True
             Exit Sub
         End If
-        ' The current character is located by its file name, which is AIname plus ".tjm".
-        File1.SelectedItem = AIname.Text & ".tjm"
+        ' The current character is found by its file name, AIname plus ".tjm", in any case.
+        File1.SelectedIndex = File1.FindStringExact(AIname.Text & ".tjm")
         File1.SelectedIndex = File1.SelectedIndex + 1
         ' Next is disabled once the last file is reached, so the index cannot move past the end.
+        CrctrP.Enabled = True
         If File1.SelectedIndex + 1 = File1.Items.Count Then
             CrctrN.Enabled = False
         Else
             CrctrN.Enabled = True
-            CrctrP.Enabled = True
         End If
         ' The 4-character extension is dropped and the rest uppercased, so "robo.tjm" becomes
         ' "ROBO".
@@ -299,15 +299,15 @@ NORMAL2:
             Demo2.DefInstance.TopMost = True
             Exit Sub
         End If
-        File1.SelectedItem = AIname.Text & ".tjm"
+        File1.SelectedIndex = File1.FindStringExact(AIname.Text & ".tjm")
         ' Mirrors CrctrN_Click, stepping back one file.
         File1.SelectedIndex = File1.SelectedIndex - 1
         ' Previous is disabled at the first file, so the index cannot go below 0.
+        CrctrN.Enabled = True
         If File1.SelectedIndex = 0 Then
             CrctrP.Enabled = False
         Else
             CrctrP.Enabled = True
-            CrctrN.Enabled = True
         End If
         AIname.Text = UCase(Trim(VB.Left(CStr(File1.SelectedItem), Len(File1.SelectedItem) - 4)))
         RoboMatic.RoboName = DPath & "\Data\Anim\" & Trim(CStr(File1.SelectedItem))

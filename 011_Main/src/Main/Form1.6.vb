@@ -327,6 +327,7 @@ Partial Friend Class Form1
             WavFile = "Click"
             PlaySound1()
 1:
+            YourFo.Items.Clear() : RoboFo.Items.Clear()
             For Each objFontFamily In Drawing.FontFamily.Families
                 On Error Resume Next
                 YourFo.Items.Add(objFontFamily.Name)

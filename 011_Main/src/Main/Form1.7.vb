@@ -439,7 +439,7 @@ Partial Friend Class Form1
 	
 	Private Sub Tray_MC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Media.Click
 		systemtray_DoubleClick(sender, New System.EventArgs())
-		B2_3_Click(sender, New System.EventArgs())
+		B2_7_Click(sender, New System.EventArgs())
 	End Sub
 	
 	Private Sub Tray_RMB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_RM_Book.Click

@@ -479,7 +479,7 @@ Skip:
         Label21.Text = Format(Now, "dddd, MMMM dd, yyyy")
         Form11.DefInstance.GuestOrUser()
         File1.Path = DPath & "\Data\Anim\"
-        File1.SelectedItem() = Trim(OPTIONS.Character2)
+        File1.SelectedIndex = File1.FindStringExact(Trim(OPTIONS.Character2))
         RoboMatic.RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
         RoboMatic.loadRobo()
         ' The last four characters of the file name are cut off and the rest is upper-cased;
@@ -498,7 +498,6 @@ Skip:
             CrctrN.Enabled = False
         Else
             CrctrN.Enabled = True
-            CrctrP.Enabled = True
         End If
     End Sub
     ''' <summary>

@@ -111,6 +111,7 @@ Friend Class Form5
 		Form7.DefInstance.Show()
 		Form7.DefInstance.flashBrowser.Start()
 		Form1.DefInstance.Show()
+		Form1.DefInstance.ReservedTimer.Start()
 		Form7.DefInstance.BringToFront()
 	End Sub
 

@@ -84,6 +84,7 @@ Friend Class Form7
 					Form5.DefInstance.TopMost = True
 					
 				Else
+					TransCredits.DefInstance.Close()
 					Form7.DefInstance.Close()
 					Cursor.Show()
 					Form1.DefInstance.TopMost = False
@@ -105,6 +106,7 @@ Friend Class Form7
 				End If
 				
 				Form7.DefInstance.flashBrowser.Stop()
+				TransCredits.DefInstance.Close()
 				Form7.DefInstance.Close()
 				
 				Cursor.Show()
@@ -151,6 +153,7 @@ Friend Class Form7
 						Form7.DefInstance.TopMost = False
 						Form5.DefInstance.TopMost = True
 					Else
+						TransCredits.DefInstance.Close()
 						Form7.DefInstance.close
 						Cursor.Show()
 						Form1.DefInstance.TopMost = False

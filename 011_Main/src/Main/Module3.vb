@@ -76,16 +76,16 @@ Sub ControlRecognition()
 Mybox:
     MsgBox("Failed to activate the grammar. It is possible that your audio device is used by other application.")
 End Sub
-Private Sub RC_Recognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal RecognitionType As SpeechLib.SpeechRecognitionType, ByVal Result As SpeechLib.ISpeechRecoResult)
+Private Sub RC_Recognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal RecognitionType As SpeechLib.SpeechRecognitionType, ByVal Result As SpeechLib.ISpeechRecoResult) Handles RC.Recognition
     RecoResult = Result
     Call Reco_Text()
     Call ControlRecognition()
 End Sub
-Private Sub RC_FalseRecognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Result As SpeechLib.ISpeechRecoResult)
+Private Sub RC_FalseRecognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Result As SpeechLib.ISpeechRecoResult) Handles RC.FalseRecognition
     RecoResult = Result
     Call Reco_Text()
 End Sub
-Private Sub RC_Hypothesis(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Result As SpeechLib.ISpeechRecoResult)
+Private Sub RC_Hypothesis(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Result As SpeechLib.ISpeechRecoResult) Handles RC.Hypothesis
     RecoResult = Result
     Call Reco_Text()
 End Sub
@@ -114,7 +114,7 @@ Private Sub LoadDefaultCnCGrammar()
         ' Try the Application.Path
         On Error GoTo ErrProc2
         ' Falls back to the startup folder when sol.xml is not found in the current one.
-        Grammar.CmdLoadFromFile(DPath & "sol.xml", SpeechLib.SpeechLoadOption.SLOStatic)
+        Grammar.CmdLoadFromFile(DPath & "\sol.xml", SpeechLib.SpeechLoadOption.SLOStatic)
 
     End If
     Grammar.CmdSetRuleIdState(0, SpeechLib.SpeechRuleState.SGDSActive)
@@ -160,7 +160,7 @@ Sub RNFChecker()
     ' "hh" gives a 12-hour value of 1-12, so every check also tests AM/PM. 12 AM is midnight.
     RNHour = Format(Now, "hh")
     RNMinute = Format(Now, "mm")
-    RNAMPM = Format(Now, "tt")
+    RNAMPM = Now.ToString("tt", Globalization.CultureInfo.InvariantCulture)
     RNDay = Format(Now, "dd")
     RNMonth = Format(Now, "MM")
     RNToday = Format(Now, "dddd")
