@@ -1,7 +1,8 @@
 // Stand-in for the character control (CLSID 025e57da-43ea-4bb1-97c6-206eb6e4f668) that the
 // AxSeeMe wrapper hosts: the animated character's renderer and speaker. Plain: it keeps the
-// character file's name and the text to speak, loadRobo checks that the character file exists, and
-// SpeakRobo speaks nothing.
+// character file's name and the text to speak, loadRobo checks that the character file exists
+// (its name in any case, as on Windows), and SpeakRobo speaks nothing.
+using System;
 using System.IO;
 using System.Runtime.InteropServices;
 
@@ -17,7 +18,10 @@ namespace ActiveX
 
 		public void loadRobo()
 		{
-			if (!File.Exists(RoboName))
+			// Windows paths, whose file names ignore case.
+			string name = RoboName.Replace('\\', '/');
+			string folder = Path.GetDirectoryName(name);
+			if (!Directory.Exists(folder) || !Array.Exists(Directory.GetFiles(folder), f => string.Equals(f, name, StringComparison.OrdinalIgnoreCase)))
 			{
 				throw new FileNotFoundException("No character file", RoboName);
 			}

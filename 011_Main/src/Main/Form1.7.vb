@@ -366,6 +366,10 @@ Partial Friend Class Form1
 			DefInstance.Check4.CheckState = 1
 			FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
 			Text2.Focus() : AIname.Text = Trim(CStr(Sender.Text))
+			' The options' file list and next/previous follow the character picked here.
+			File1.SelectedIndex = File1.FindStringExact(Trim(OPTIONS.Character2))
+			CrctrP.Enabled = File1.SelectedIndex > 0
+			CrctrN.Enabled = File1.SelectedIndex + 1 < File1.Items.Count
 		Catch
 		End Try
 	End Sub

@@ -1,0 +1,239 @@
+' The main window's own jobs: options, character, speech, tray, credits, clock, reminders and the
+' demo lock, on a copy of the shipped data (StartTests.Opened).
+<Collection("Main window")>
+Public Class Issue11Tests
+
+    ' A click on a control, as its Click event calls the handler (the handlers are private).
+    Private Shared Sub Click(ByVal F As Main.Form1, ByVal Handler As String, ByVal Sender As Object)
+        GetType(Main.Form1).GetMethod(Handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(F, {Sender, EventArgs.Empty})
+    End Sub
+
+    ' The options read back as the next start reads them, once the program's files are closed as
+    ' its end closes them.
+    Private Shared Function Restarted() As Main.Module6.OPTIONSINFO
+        GetType(FileSystem).GetMethod("CloseAllFiles", BindingFlags.Static Or BindingFlags.NonPublic, Nothing, {GetType([Assembly])}, Nothing).Invoke(Nothing, {GetType(Main.Form1).Assembly})
+        Main.Module6.PrepareAIOptions()
+        Return Main.Module6.OPTIONS
+    End Function
+
+    Private Shared Sub Closed(ByVal F As Main.Form1)
+        F.Close()
+        FileClose()
+    End Sub
+
+    <Fact>
+    Public Sub OptionsAreSavedAppliedAndReadBack()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            F.B2_5_Click(F.B2_5, EventArgs.Empty)
+            F.Check3.Checked = True
+            F.Check4.Checked = True
+            F.File1.SelectedItem = "Robina.TJM"
+            F.Button3.BackColor = Color.Green
+            F.Command2.PerformClick()
+            Assert.True(F.Panel1.Visible)
+            Assert.EndsWith("Robina.TJM", F.RoboMatic.RoboName)
+            Dim Options As Main.Module6.OPTIONSINFO = Restarted()
+            Assert.Equal("1", Trim(Options.Writing))
+            Assert.Equal("Robina.TJM", Trim(Options.Character2))
+            Assert.Equal(CStr(Color.Green.ToArgb()), Trim(Options.AIFColor))
+        Finally
+            Closed(F)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FontListsHoldEachFontOnce()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            F.B2_5_Click(F.B2_5, EventArgs.Empty)
+            F.Command3.PerformClick()
+            F.B2_5_Click(F.B2_5, EventArgs.Empty)
+            Assert.Equal(FontFamily.Families.Length, F.YourFo.Items.Count)
+            Assert.Equal(FontFamily.Families.Length, F.RoboFo.Items.Count)
+        Finally
+            Closed(F)
+        End Try
+    End Sub
+
+    ' Two characters: the shipped one is the last, so only Previous is on at the start.
+    <Fact>
+    Public Sub PreviousAndNextStepThroughTheCharacters()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            Assert.False(F.CrctrN.Enabled)
+            Click(F, "CrctrP_Click", F.CrctrP)
+            Assert.Equal("ROBINA", F.AIname.Text)
+            Assert.EndsWith("Robina.TJM", F.RoboMatic.RoboName)
+            Assert.False(F.CrctrP.Enabled)
+            Assert.True(F.CrctrN.Enabled)
+            Click(F, "CrctrN_Click", F.CrctrN)
+            Assert.Equal("ROBOMATIC", F.AIname.Text)
+            Assert.True(F.CrctrP.Enabled)
+            Assert.False(F.CrctrN.Enabled)
+        Finally
+            Closed(F)
+        End Try
+    End Sub
+
+    ' The tray's character is stored as "<menu text>.Tjm"; next/previous and the next start follow it.
+    <Fact>
+    Public Sub TrayCharacterIsFollowedByNextAndByTheNextStart()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            F.Clone_Tray_Character_Menu()
+            F.Tray_Character.MenuItems(0).PerformClick()
+            Assert.Equal("Robina", F.AIname.Text)
+            Assert.Equal("Robina.TJM", F.File1.SelectedItem)
+            Assert.True(F.CrctrN.Enabled)
+            Click(F, "CrctrN_Click", F.CrctrN)
+            Assert.Equal("ROBOMATIC", F.AIname.Text)
+            F.Tray_Character.MenuItems(0).PerformClick()
+            F.Close()
+            Assert.Equal("Robina.Tjm", Trim(Restarted().Character2))
+            F = Main.Form1.DefInstance
+            F.Show()
+            Assert.Equal("ROBINA", F.AIname.Text)
+            Assert.Equal("Robina.TJM", F.File1.SelectedItem)
+            Assert.False(F.CrctrP.Enabled)
+            Assert.True(F.CrctrN.Enabled)
+        Finally
+            Closed(F)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EachLockedFeatureShowsDemo2()
+        Dim F As Main.Form1 = StartTests.Opened("1")
+        Try
+            For Each Handler As String In {"B2_5_Click", "B2_7_Click", "Button19_Click", "CrctrN_Click", "CrctrP_Click"}
+                Main.Demo2.DefInstance.Close()
+                Click(F, Handler, Nothing)
+                Assert.True(Main.Demo2.DefInstance.Visible, Handler)
+                Assert.True(F.Panel1.Visible, Handler)
+            Next
+            Assert.Equal("ROBOMATIC", F.AIname.Text)
+            F.Label24_Click(F.Label24, EventArgs.Empty)
+            Assert.False(F.Tray_Options.Enabled)
+            Assert.False(F.Tray_Media.Enabled)
+            Assert.False(F.Tray_Chat.Enabled)
+            Assert.False(F.Tray_History.Enabled)
+            Assert.True(F.Tray_Register.Visible)
+            Assert.True(F.Tray_Features.Visible)
+        Finally
+            Main.Demo2.DefInstance.Close()
+            F.SystemTray.Visible = False
+            Closed(F)
+        End Try
+    End Sub
+
+    ' To the tray and back through its items; each option toggle is written at once.
+    <Fact>
+    Public Sub TrayItemsWorkFromTheTray()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            F.Label24_Click(F.Label24, EventArgs.Empty)
+            Assert.False(F.Visible)
+            Assert.True(F.SystemTray.Visible)
+            Assert.False(F.Tray_Register.Visible)
+            Assert.True(F.Tray_Options.Enabled)
+            F.Tray_Dis_TTS.PerformClick()
+            F.Tray_Chat.PerformClick()
+            Dim Options As Main.Module6.OPTIONSINFO = Restarted()
+            Assert.Equal("1", Trim(Options.TTS))
+            Assert.Equal(If(F.Tray_Chat.Checked, "0", "1"), Trim(Options.SpeechRecog))
+            F.Tray_Media.PerformClick()
+            Assert.True(F.Visible)
+            Assert.True(F.Panel4.Visible)
+            Assert.False(F.Panel3.Visible)
+        Finally
+            F.SystemTray.Visible = False
+            Closed(F)
+        End Try
+    End Sub
+
+    ' A phrase recognised by the speech engine, as its Recognition event hands it over.
+    Private Class Phrase
+        Implements SpeechLib.ISpeechRecoResult, SpeechLib.ISpeechPhraseInfo
+        Public ReadOnly Property PhraseInfo As SpeechLib.ISpeechPhraseInfo Implements SpeechLib.ISpeechRecoResult.PhraseInfo
+            Get
+                Return Me
+            End Get
+        End Property
+        Public Function GetText() As String Implements SpeechLib.ISpeechPhraseInfo.GetText
+            Return "hello robo"
+        End Function
+    End Class
+
+    ' The grammar file is in the startup folder only, not in the current one.
+    <Fact>
+    Public Sub RecognisedPhraseIsSent()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Dim Folder As String = Environment.CurrentDirectory
+        Try
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sol.xml"), Main.Module3.DPath & "/sol.xml")
+            Environment.CurrentDirectory = Path.GetTempPath()
+            Main.Module3.SpeechRECPrepare()
+            Main.Module3.ControlRecognition()
+            Dim Recognition As [Delegate] = GetType(SpeechLib.SpSharedRecoContext).GetField("RecognitionEvent", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main.Module3.RC)
+            Recognition.DynamicInvoke(1, Nothing, SpeechLib.SpeechRecognitionType.SRTStandard, New Phrase)
+            Assert.Contains("hello robo", F.Send_Store.Items.Cast(Of String)())
+            Assert.Equal("", F.Text2.Text)
+            Assert.True(Main.Module3.fRecoEnabled)
+        Finally
+            Environment.CurrentDirectory = Folder
+            Closed(F)
+        End Try
+    End Sub
+
+    ' The whole credits sequence runs (about 45 s); a guard ends a sequence that stalls.
+    <Fact>
+    Public Sub CreditsPlayToTheirEnd()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Dim Player As Main.Form7 = Main.Form7.DefInstance
+        Dim Guard As New Timer With {.Interval = 90000}
+        AddHandler Guard.Tick, Sub() Main.TransCredits.DefInstance.Close()
+        Try
+            Guard.Start()
+            F.B2_1_Click(F.B2_1, EventArgs.Empty)
+            Assert.True(Player.IsDisposed)
+            Assert.Equal("", Player.FlashType)
+        Finally
+            Guard.Dispose()
+            Closed(F)
+        End Try
+    End Sub
+
+    ' The login opens the main window with its clock running: time, date and uptime.
+    <Fact>
+    Public Sub ClockRunsFromTheLogin()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Try
+            Main.Form5.DefInstance.Show()
+            Main.Form5.DefInstance.Command1.PerformClick()
+            Dim Until As Date = Now.AddSeconds(2)
+            While Now < Until
+                Application.DoEvents()
+            End While
+            Assert.Matches("^\d\d:\d\d:\d\d ", F.Label17.Text)
+            Assert.Equal(Format(Now, "dd-MM-yyyy"), F.Label21.Text)
+            Assert.EndsWith(" minutes", F.Label22.Text)
+        Finally
+            Closed(F)
+        End Try
+    End Sub
+
+    ' Reminders.txt and RNFChecker write the times in English ("9:01 AM") in every culture.
+    <Fact>
+    Public Sub ReminderClockReadsAmPmInEnglish()
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+            Main.Module3.RNFChecker()
+            Assert.Equal(If(Now.Hour < 12, "AM", "PM"), Main.Module3.RNAMPM)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
+End Class
