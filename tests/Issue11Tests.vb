@@ -3,6 +3,12 @@
 <Collection("Main window")>
 Public Class Issue11Tests
 
+    ' Each test opens a new main window: one that another test used without showing it may fail
+    ' to show under Mono.
+    Public Sub New()
+        Main.Form1.DefInstance.Dispose()
+    End Sub
+
     ' A click on a control, as its Click event calls the handler (the handlers are private).
     Private Shared Sub Click(ByVal F As Main.Form1, ByVal Handler As String, ByVal Sender As Object)
         GetType(Main.Form1).GetMethod(Handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(F, {Sender, EventArgs.Empty})
@@ -15,11 +21,6 @@ Public Class Issue11Tests
         Main.Module6.PrepareAIOptions()
         Return Main.Module6.OPTIONS
     End Function
-
-    Private Shared Sub Closed(ByVal F As Main.Form1)
-        F.Close()
-        FileClose()
-    End Sub
 
     <Fact>
     Public Sub OptionsAreSavedAppliedAndReadBack()
@@ -38,7 +39,7 @@ Public Class Issue11Tests
             Assert.Equal("Robina.TJM", Trim(Options.Character2))
             Assert.Equal(CStr(Color.Green.ToArgb()), Trim(Options.AIFColor))
         Finally
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -52,7 +53,7 @@ Public Class Issue11Tests
             Assert.Equal(FontFamily.Families.Length, F.YourFo.Items.Count)
             Assert.Equal(FontFamily.Families.Length, F.RoboFo.Items.Count)
         Finally
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -72,7 +73,7 @@ Public Class Issue11Tests
             Assert.True(F.CrctrP.Enabled)
             Assert.False(F.CrctrN.Enabled)
         Finally
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -98,7 +99,7 @@ Public Class Issue11Tests
             Assert.False(F.CrctrP.Enabled)
             Assert.True(F.CrctrN.Enabled)
         Finally
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -123,7 +124,7 @@ Public Class Issue11Tests
         Finally
             Main.Demo2.DefInstance.Close()
             F.SystemTray.Visible = False
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -148,7 +149,40 @@ Public Class Issue11Tests
             Assert.False(F.Panel3.Visible)
         Finally
             F.SystemTray.Visible = False
-            Closed(F)
+            F.Close()
+        End Try
+    End Sub
+
+    ' The demo chosen at the start (the question answered Yes), then the tray's Register: the new
+    ' registration dialog reads the same licence record (kept here in the data copy).
+    <Fact>
+    Public Sub RegisterFromTheTrayReadsTheLicenceAgain()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Dim First As New Main.CheckIn With {.FSYS = Main.Module3.DPath}
+        Dim Yes As New Timer With {.Interval = 200}
+        AddHandler Yes.Tick, Sub()
+                                 For Each Box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                     For Each B As Button In Box.Controls.OfType(Of Button)().Where(Function(C) C.Text.Replace("&", "") = "Yes")
+                                         B.PerformClick()
+                                     Next
+                                 Next
+                             End Sub
+        Try
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../011_Main/src/Setup/stech202.dll"), First.FSYS & "/stech202.dll")
+            F.Hide()
+            First.CodeLoad()
+            Yes.Start()
+            GetType(Main.CheckIn).GetMethod("CMD1_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(First, {First.CMD1, EventArgs.Empty})
+            Assert.Equal("1", Trim(Main.Module6.OPTIONS.DmoCon))
+            Dim Second As New Main.CheckIn With {.FSYS = First.FSYS}
+            Second.CodeLoad()
+            Assert.Equal(First.Code.ProgID1, Second.Code.ProgID1)
+        Finally
+            Yes.Dispose()
+            Main.Module6.OPTIONS.DmoCon = "0"
+            Main.Form5.DefInstance.Hide()
+            Main.Form7.DefInstance.Close()
+            F.Close()
         End Try
     End Sub
 
@@ -182,7 +216,7 @@ Public Class Issue11Tests
             Assert.True(Main.Module3.fRecoEnabled)
         Finally
             Environment.CurrentDirectory = Folder
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -200,7 +234,7 @@ Public Class Issue11Tests
             Assert.Equal("", Player.FlashType)
         Finally
             Guard.Dispose()
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
@@ -219,7 +253,7 @@ Public Class Issue11Tests
             Assert.Equal(Format(Now, "dd-MM-yyyy"), F.Label21.Text)
             Assert.EndsWith(" minutes", F.Label22.Text)
         Finally
-            Closed(F)
+            F.Close()
         End Try
     End Sub
 
