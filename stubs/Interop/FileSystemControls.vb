@@ -191,6 +191,8 @@ Namespace HyperCoder.Win.FileSystemControls
         ''' <summary>Selects the node of a folder path, or of "My Computer".</summary>
         Public Sub SelectNodeFromFilePath(ByVal FilePath As String)
             Dim node As TreeNode = Computer
+            ' A Windows path on drive C: is one from the root.
+            If FilePath.ToUpper.StartsWith("C:") Then FilePath = "/" & FilePath.Substring(2).Replace("\"c, "/"c).TrimStart("/"c)
             If UCase(FilePath) <> "MY COMPUTER" Then
                 Fill(Computer)
                 node = Computer.Nodes(0)

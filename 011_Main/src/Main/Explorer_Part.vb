@@ -49,9 +49,10 @@ Module Explorer_Part
         Dim startS As Integer
         Dim IconLabel As Integer
         Call Form1.DefInstance.ConfigureWindow(False)
-        ' Explorer5 always sets FoundInExplorer and shows the tree. After this call the flag is
-        ' True even when no EXPLORE keyword follows.
+        ' Explorer5 always sets FoundInExplorer and shows the tree; the flag is cleared again, so
+        ' the command counts as handled only when an item follows EXPLORE.
         Call Explorer5()
+        FoundInExplorer = False
         Form1.DefInstance.Text2.Text = " " & Form1.DefInstance.Text2.Text & " "
         startS = InStr(UCase(Form1.DefInstance.Text2.Text), " EXPLORE ")
         ' Returns without searching when EXPLORE is missing. The tree pane opened by Explorer5
@@ -99,9 +100,9 @@ Module Explorer_Part
             If Trim(Form1.DefInstance.Text2.SelectedText) = "DESTINATION" Or Trim(Form1.DefInstance.Text2.SelectedText) = "PATH" Then
                 startS = InStr(e + 1, UCase(Form1.DefInstance.Text2.Text), " ")
                 ' The path runs up to the next space. In the example Select(11, 5) gives "C:\X ",
-                ' so a path containing a space is cut at the first space.
+                ' trimmed to "C:\X", so a path containing a space is cut at the first space.
                 Form1.DefInstance.Text2.Select(e, startS - e)
-                Call Form1.DefInstance.FrmExplore1.GetDestination(Form1.DefInstance.Text2.SelectedText)
+                Call Form1.DefInstance.FrmExplore1.GetDestination(Trim(Form1.DefInstance.Text2.SelectedText))
                 ' Exists is read after GetDestination, so it reflects the path just requested.
                 If Form1.DefInstance.FrmExplore1.Exists = False Then
                     Form1.DefInstance.Text1.Text = Form1.DefInstance.Text2.SelectedText & " is invalid path, make sure that this path is exist"
@@ -119,6 +120,7 @@ Module Explorer_Part
         Dim startS As Integer
         Call Form1.DefInstance.ConfigureWindow(False)
         Call Explorer5()
+        FoundInExplorer = False
         Form1.DefInstance.Text2.Text = " " & Form1.DefInstance.Text2.Text & " "
         startS = InStr(UCase(Form1.DefInstance.Text2.Text), " EXPLORE ")
         If startS = 0 Then
@@ -133,7 +135,7 @@ Module Explorer_Part
             If Trim(Form1.DefInstance.Text2.SelectedText) = "DESTINATION" Or Trim(Form1.DefInstance.Text2.SelectedText) = "PATH" Then
                 startS = InStr(e + 1, UCase(Form1.DefInstance.Text2.Text), " ")
                 Form1.DefInstance.Text2.Select(e, startS - e)
-                Call Form1.DefInstance.FrmExplore1.GetDestination(Form1.DefInstance.Text2.SelectedText)
+                Call Form1.DefInstance.FrmExplore1.GetDestination(Trim(Form1.DefInstance.Text2.SelectedText))
                 If Form1.DefInstance.FrmExplore1.Exists = False Then
                     Form1.DefInstance.Text1.Text = Form1.DefInstance.Text2.SelectedText & " is invalid path, make sure that this path is exist"
                 End If
@@ -278,7 +280,7 @@ Module Explorer_Part
     ''' </summary>
     Sub Explorer11()
         Call Form1.DefInstance.ConfigureWindow(False)
-        If Form1.DefInstance.FrmExplore1.Back.Enabled = False Then
+        If Form1.DefInstance.FrmExplore1.Forward.Enabled = False Then
             Form1.DefInstance.Text1.Text = "I can't carry out Forward process as there no Forward destinations saved before"
             Call Form1.DefInstance.ConfigureWindow(True)
             FoundInExplorer = True
@@ -333,7 +335,7 @@ Module Explorer_Part
 
     Sub Explorer16()
         Call Form1.DefInstance.ConfigureWindow(False)
-        Call Form1.DefInstance.FrmExplore1.IconsButtSmall_Click(sender, e)
+        Call Form1.DefInstance.FrmExplore1.IconsButtList_Click(sender, e)
         Call Form1.DefInstance.ConfigureWindow(True)
         FoundInExplorer = True
     End Sub
@@ -530,16 +532,18 @@ Module Explorer_Part
             For f = 0 To Form1.DefInstance.FrmExplore1.lvListView.Items.Count - 1
                 If InStr(startS + 1, UCase(Form1.DefInstance.Text2.Text), " " & UCase(Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text) & " ") <> 0 Then
                     Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Selected = True
+                    ' The reply is written first: a move takes the item out of the list, which the
+                    ' call refreshes.
+                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " MOVE TO PROCESS OPENED"
                     Call Form1.DefInstance.FrmExplore1.ConMnuMoveTo_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs)
                     Call Form1.DefInstance.ConfigureWindow(True)
                     FoundInExplorer = True
                     ' Paste_Failed is checked after ConMnuMoveTo_Click, so its value comes from
-                    ' that call.
+                    ' that call; a move that failed left the list as it was.
                     If Form1.DefInstance.FrmExplore1.Paste_Failed = True Then
                         Form1.DefInstance.Text1.Text = "UNSUCCESSFULL PASTING PROCESS FOR " & Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text
                         Exit For
                     End If
-                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " MOVE TO PROCESS OPENED"
                     Form1.DefInstance.Text2.Text = Trim(Form1.DefInstance.Text2.Text)
                     Exit For
                 End If
@@ -572,11 +576,13 @@ Module Explorer_Part
                         Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " is your Recycle Bin and it can't be renamed"
                         Exit For
                     End If
+                    ' The reply names the item before the rename refreshes the list.
+                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " RENAMED"
                     Call Form1.DefInstance.FrmExplore1.ConMnuRename_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs)
-                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " CUT"
                     Form1.DefInstance.Text2.Text = Trim(Form1.DefInstance.Text2.Text)
                     Call Form1.DefInstance.ConfigureWindow(True)
                     FoundInExplorer = True
+                    Exit For
                 End If
             Next
         End If
@@ -598,9 +604,10 @@ Module Explorer_Part
                 If InStr(startS + 1, UCase(Form1.DefInstance.Text2.Text), " " & UCase(Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text) & " ") <> 0 Then
                     Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Selected = True
                     ' Nothing in this method keeps drives or Recycle Bin out of the delete, unlike
-                    ' cut, copy and rename.
-                    Call Form1.DefInstance.FrmExplore1.ConMnuDelete_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs)
+                    ' cut, copy and rename. The reply names the item before the delete refreshes
+                    ' the list.
                     Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " DELETED"
+                    Call Form1.DefInstance.FrmExplore1.ConMnuDelete_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs)
                     Form1.DefInstance.Text2.Text = Trim(Form1.DefInstance.Text2.Text)
                     Call Form1.DefInstance.ConfigureWindow(True)
                     FoundInExplorer = True
@@ -679,12 +686,11 @@ Module Explorer_Part
                 ' Select(7, 1) takes the character just after "DRIVE ", here "C".
                 Form1.DefInstance.Text2.Select(startS + 5, 1)
                 Drv = Form1.DefInstance.Text2.SelectedText
-                If Asc(Form1.DefInstance.Text2.SelectedText) > 64 Or Asc(Form1.DefInstance.Text2.SelectedText) < 91 Then
-                    endS = InStr(startS, UCase(Form1.DefInstance.Text2.Text), " ")
-                    ' The selection starts right after the letter and uses endS as its length. For
-                    ' " DRIVE C: " that is index 8, which trims to ":". Words typed after the
-                    ' suffix fall inside it and make the test below fail.
-                    Form1.DefInstance.Text2.Select(startS + 6, endS)
+                If Asc(Form1.DefInstance.Text2.SelectedText) > 64 And Asc(Form1.DefInstance.Text2.SelectedText) < 91 Then
+                    endS = InStr(startS + 7, UCase(Form1.DefInstance.Text2.Text), " ")
+                    ' The selection runs from right after the letter up to the next space. For
+                    ' " DRIVE C: " that is index 8, length 1, which gives ":".
+                    Form1.DefInstance.Text2.Select(startS + 6, endS - startS - 7)
                     ' Only ":", ":\", "\" or nothing may follow the letter, so "C", "C:" and "C:\"
                     ' are all accepted.
                     If Trim(Form1.DefInstance.Text2.SelectedText) = ":\" Or Trim(Form1.DefInstance.Text2.SelectedText) = ":" Or Trim(Form1.DefInstance.Text2.SelectedText) = "\" Or Trim(Form1.DefInstance.Text2.SelectedText) = "" Then
@@ -723,7 +729,7 @@ Module Explorer_Part
                 Exit Sub
 10:             Form1.DefInstance.Text2.Select(startS - endS + 1, 1)
                 Drv = Form1.DefInstance.Text2.SelectedText
-                If Asc(Form1.DefInstance.Text2.SelectedText) > 64 Or Asc(Form1.DefInstance.Text2.SelectedText) < 91 Then
+                If Asc(Form1.DefInstance.Text2.SelectedText) > 64 And Asc(Form1.DefInstance.Text2.SelectedText) < 91 Then
                     nextS = InStr(startS - endS + 2, UCase(Form1.DefInstance.Text2.Text), " ")
                     ' Takes the text from after the letter up to the next space. In the example
                     ' nextS is 4, so Select(2, 2) gives ": ", which trims to ":".

@@ -23,7 +23,7 @@ Partial Friend Class Form1
         ' The text is padded with spaces so each pattern with a leading and trailing space also
         ' matches the first and last word.
         Text2.Text = " " & Text2.Text & " "
-        Text2.Text = Replace(Text2.Text, " Open .. ", " Up in explorer ")
+        Text2.Text = Replace(Text2.Text, " OPEN .. ", " Up in explorer ")
         Text2.Text = Trim(Text2.Text)
         ' A trailing "?" is split off its word, so "OK?" becomes "OK ?". If this leaves two spaces
         ' before the "?", the next line collapses them.
