@@ -380,12 +380,12 @@ Partial Public Class frmExplore
             ' backslash added just above is always stripped again here, so "C:\Data" stays
             ' "C:\Data" and "D:\" becomes "D:".
             .pFrom = Strings.Left(Copied_Thing, Len(Copied_Thing) - 1) & vbNullChar & vbNullChar
-            ' Any sender whose Text is not "Paste" takes the folder picked in FolderDia as the
-            ' destination.
+            ' Any sender whose Text is not "Paste" takes Paste_Destination: the folder picked in
+            ' FolderDia, or the one the host chose.
             If sender.text = "Paste" Then
                 .pTo = Strings.Left(lvListView.SelectedItem.FullName, Len(lvListView.SelectedItem.FullName) - 1) & vbNullChar & vbNullChar
             Else
-                .pTo = FolderDia.SelectedPath & vbNullChar & vbNullChar
+                .pTo = Paste_Destination & vbNullChar & vbNullChar
             End If
             .fFlags = &H180
         End With
@@ -413,6 +413,7 @@ Partial Public Class frmExplore
             Exit Sub
         End If
         ' Copied_Thing is set only after a folder was chosen.
+        Paste_Destination = FolderDia.SelectedPath
         Copied_Thing = lvListView.SelectedItem.FullName
         Label4.Text = "Selected Copied"
         Timer1.Start()
@@ -425,6 +426,7 @@ Partial Public Class frmExplore
             Paste_Failed = True
             Exit Sub
         End If
+        Paste_Destination = FolderDia.SelectedPath
         Copied_Thing = lvListView.SelectedItem.FullName
         Label4.Text = "Selected Moved"
         Timer1.Start()

@@ -370,12 +370,13 @@ Next_Drive:
         Dim SlashPosition As Integer = 1
         Dim LastSlash As Integer
         Do
-            SlashPosition = InStr(SlashPosition + 1, CopyingThing, "\")
+            ' Dialogs under Mono give "/" where Windows gives "\".
+            SlashPosition = InStr(SlashPosition + 1, Replace(CopyingThing, "/", "\"), "\")
             If SlashPosition = 0 Then Exit Do
             LastSlash = SlashPosition
         Loop
-        ' With no backslash LastSlash stays 0 and the whole path is kept. A path ending in a
-        ' backslash gives an empty name.
+        ' With no separator LastSlash stays 0 and the whole path is kept. A path ending in a
+        ' separator gives an empty name.
         CopyingOrignal = Right(CopyingThing, Len(CopyingThing) - LastSlash)
     End Sub
     '**************************************************
@@ -417,6 +418,7 @@ Next_Drive:
         If ContinueProcess = False Then
             Call CLEAR_FILES_PROCESSES()
             MainFDLG.Title = "Please, select file to copy"
+            MainFDLG.Multiselect = True
             AllCopyingThings.Items.Clear()
             CopyingOrMoving = "Copy"
             If MainFDLG.ShowDialog() = DialogResult.OK Then
@@ -490,10 +492,12 @@ Show_Result:
                     Exit Sub
                 Else
                     ' Folder copies are handed to FrmExplore1 and are not counted. Copying is True
-                    ' here and False in Operation37.
+                    ' here and False in Operation37. A sender other than the Paste item makes the
+                    ' paste go to Paste_Destination, not to the item selected in the explorer.
                     Form1.DefInstance.FrmExplore1.Copied_Thing = CopyingThing
                     Form1.DefInstance.FrmExplore1.Copying = True
-                    Form1.DefInstance.FrmExplore1.ConMnuPaste_Click(Form1.DefInstance.FrmExplore1.ConMnuPaste, New System.EventArgs())
+                    Form1.DefInstance.FrmExplore1.Paste_Destination = PasteDestination
+                    Form1.DefInstance.FrmExplore1.ConMnuPaste_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs())
                 End If
             Else
                 Form1.DefInstance.Text1.Text = "COMMAND CANCELLED"
@@ -509,6 +513,7 @@ Show_Result:
             Call CLEAR_FILES_PROCESSES()
             CopyingOrMoving = "Move"
             MainFDLG.Title = "Please, select file to move"
+            MainFDLG.Multiselect = True
             AllCopyingThings.Items.Clear()
             If MainFDLG.ShowDialog() = DialogResult.OK Then
                 AllCopyingThings.Items.AddRange(MainFDLG.FileNames)
@@ -533,7 +538,8 @@ Start_NextOne:
         Call ExtractCopyingOrignal()
         ' As in Operation34, exiting on a clash keeps the index and counters for a resume.
         If Fso.FileExists(PasteDestination & CopyingOrignal) = True Then
-            Form1.DefInstance.Text1.Text = "THE PASTE DESTINATION IS ALREADY CONTAIN THE FILE " & CopyingOrignal & ", DO YOU WANT TO OVERWRITE IT ?"
+            Form1.DefInstance.Text1.Text = "THE PASTE DESTINATION IS ALREADY CONTAIN THE FILE " & CopyingOrignal & ", DO YOU WANT TO OVERWRITE IT ?" & _
+            "  YOU CAN CHOOSE : ( YES TO ALL )  ( YES )  ( NO TO ALL )  ( NO )"
             If YesToAll = True Then Call SearchInPEF()
             Exit Sub
         Else
@@ -570,7 +576,8 @@ Show_Result:
                 Else
                     Form1.DefInstance.FrmExplore1.Copied_Thing = CopyingThing
                     Form1.DefInstance.FrmExplore1.Copying = False
-                    Form1.DefInstance.FrmExplore1.ConMnuPaste_Click(Form1.DefInstance.FrmExplore1.ConMnuPaste, New System.EventArgs())
+                    Form1.DefInstance.FrmExplore1.Paste_Destination = PasteDestination
+                    Form1.DefInstance.FrmExplore1.ConMnuPaste_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs())
                 End If
             Else
                 Form1.DefInstance.Text1.Text = "COMMAND CANCELLED"
