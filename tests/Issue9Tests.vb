@@ -106,11 +106,12 @@ Public Class Issue9Tests
         Assert.Equal(Dir("docs"), F.FrmExplore1.lvListView.Folder)
     End Sub
 
+    ' The item the paste named was selected besides the copied one, which, listed first, took it.
     <Fact>
     Public Sub CopyThenPasteIntoAFolder()
         Assert.Equal("notes.txt COPIED", Say("COPY NOTES.TXT"))
-        Assert.EndsWith(" is pasted in docs", Say("PASTE DOCS"))
-        Assert.Equal("new", File.ReadAllText(Dir("docs", "notes.txt")))
+        Assert.EndsWith(" is pasted in pics", Say("PASTE PICS"))
+        Assert.Equal("new", File.ReadAllText(Dir("pics", "notes.txt")))
         Assert.True(File.Exists(Dir("notes.txt")))
     End Sub
 
@@ -214,6 +215,13 @@ Public Class Issue9Tests
         Assert.Equal("TASKBAR HIDDEN", Say("HIDE WINDOW TASKBAR"))
         Assert.Equal("THE TASK BAR IS ALREADY HIDDEN", Say("PLEASE HIDE WINDOW TASKBAR"))
         Assert.Equal("TASKBAR SHOWN", Say("SHOW WINDOW TASKBAR"))
+    End Sub
+
+    ' Under Mono, vbNullString for the window name threw before the call.
+    <Fact>
+    Public Sub DesktopIconsHiddenThenShown()
+        Assert.Equal("DESKTOP ICONS HIDDEN", Say("HIDE WINDOW DESKTOP ICONS"))
+        Assert.Equal("DESKTOP ICONS SHOWN", Say("SHOW WINDOW DESKTOP ICONS"))
     End Sub
 
     ' The free bytes were read into 32 bits.

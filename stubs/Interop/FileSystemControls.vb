@@ -83,6 +83,8 @@ Namespace HyperCoder.Win.FileSystemControls
         Public ShowFolders As Boolean = True
 
         Public Sub New()
+            ' One item at a time is selected: its callers know only SelectedItem.
+            MultiSelect = False
             For Each c As String In New String() {"Name", "Size", "Type", "Modified"}
                 Dim h As New FileListColumnHeader
                 h.Text = c

@@ -21,9 +21,11 @@ Module Operations_Part2
     Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" _
     (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
     ''***********************************
+    ' The window name goes as a plain string: under Mono, vbNullString (no name) cannot be passed
+    ' by reference.
     Private Declare Function FindWindowEx Lib "user32" Alias "FindWindowExA" _
     (ByVal hWnd1 As Integer, ByVal hWnd2 As Integer, _
-    ByVal lpsz1 As String, ByVal lpsz2 As String) As Integer
+    ByVal lpsz1 As String, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpsz2 As String) As Integer
     ''***********************************
     Private Declare Function ShowWindow Lib "user32" _
     (ByVal hWnd As Integer, ByVal nCmdShow As Integer) As Integer
