@@ -83,6 +83,8 @@ Namespace HyperCoder.Win.FileSystemControls
         Public ShowFolders As Boolean = True
 
         Public Sub New()
+            ' One item at a time is selected: its callers know only SelectedItem.
+            MultiSelect = False
             For Each c As String In New String() {"Name", "Size", "Type", "Modified"}
                 Dim h As New FileListColumnHeader
                 h.Text = c
@@ -191,6 +193,8 @@ Namespace HyperCoder.Win.FileSystemControls
         ''' <summary>Selects the node of a folder path, or of "My Computer".</summary>
         Public Sub SelectNodeFromFilePath(ByVal FilePath As String)
             Dim node As TreeNode = Computer
+            ' A Windows path on drive C: is one from the root.
+            If FilePath.ToUpper.StartsWith("C:") Then FilePath = "/" & FilePath.Substring(2).Replace("\"c, "/"c).TrimStart("/"c)
             If UCase(FilePath) <> "MY COMPUTER" Then
                 Fill(Computer)
                 node = Computer.Nodes(0)
