@@ -328,7 +328,9 @@ Private Sub Lnch_SideBar_DrawItem(ByVal sender As Object, ByVal e As System.Wind
     lgBrush.Dispose()
 
     ' The transforms rotate the canvas so the caption reads bottom to top. That is why the
-    ' destination rectangle swaps Top/Left and Height/Width.
+    ' destination rectangle swaps Top/Left and Height/Width. Mono draws the other items with the
+    ' same Graphics, so its state is restored at the end.
+    Dim Unrotated As Drawing2D.GraphicsState = e.Graphics.Save()
     e.Graphics.RotateTransform(270)
     e.Graphics.TranslateTransform(-maxHt, 3)
 
@@ -337,6 +339,7 @@ Private Sub Lnch_SideBar_DrawItem(ByVal sender As Object, ByVal e As System.Wind
     sFormat)
     sFormat.Dispose()
     sFont.Dispose()
+    e.Graphics.Restore(Unrotated)
 End Sub
 
 Private Function MenuHeight(ByVal m As Menu) As Integer

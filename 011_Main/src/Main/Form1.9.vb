@@ -296,11 +296,13 @@ Skip:
     Private Sub Lnch_Doc_Prepare()
         ' Full paths go into ExpWinName and are opened through their shell association by
         ' RecentDocItem_Click.
-        Dim dir As New DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.Recent))
+        ' Where the system names no Recent folder (Mono on Linux) there are no recent documents.
+        Dim Recent As String = Environment.GetFolderPath(Environment.SpecialFolder.Recent)
+        Dim Docs() As FileInfo = If(Recent = "", New FileInfo() {}, New DirectoryInfo(Recent).GetFiles)
         Dim di As FileInfo
         Dim fi As FileInfo
         Dim index As Integer
-        If dir.GetFiles.Length = 1 Then
+        If Docs.Length = 0 Then
             Dim mi As New ODMenuItem
             mi.Text = "(Empty)"
             mi.Enabled = False
@@ -311,7 +313,7 @@ Skip:
             mi.SideBarColor = Color.Khaki
             Lnch_Doc.MenuItems.Add(mi)
         Else
-            For Each di In dir.GetFiles
+            For Each di In Docs
                 fi = di
                 Dim mi As New ODMenuItem
                 ' Checked before an item is filled, so at most 15 files are listed, in GetFiles

@@ -67,6 +67,10 @@ Public Class ODMenuItem
 
         'setOwnerDrawn to True, otherwise none of this stuff works
         Me.OwnerDraw = True
+        ' Mono measures an owner-drawn item only when a MeasureItem handler is attached; this empty
+        ' one lets OnMeasureItem below run there as it does on Windows.
+        AddHandler MeasureItem, Sub(sender As Object, e As MeasureItemEventArgs)
+                                End Sub
 
         'store our Image in our Private var
         m_Image = image
@@ -240,11 +244,12 @@ Public Class ODMenuItem
     'mainmenu is not set to No
     Private ReadOnly Property RTLMenu() As Boolean
         Get
-            ' A context menu takes precedence; otherwise the main menu's setting decides.
+            ' A context menu takes precedence; otherwise the main menu's setting decides. Windows
+            ' resolves Inherit to the control's setting; Mono returns Inherit itself, which is not Yes.
             If IsNothing(MyBase.GetContextMenu) Then
-                Return MyBase.GetMainMenu.RightToLeft <> RightToLeft.No
+                Return MyBase.GetMainMenu.RightToLeft = RightToLeft.Yes
             Else
-                Return Me.GetContextMenu.RightToLeft <> RightToLeft.No
+                Return Me.GetContextMenu.RightToLeft = RightToLeft.Yes
             End If
         End Get
     End Property
