@@ -448,7 +448,7 @@ Public Sub NewExp_Click(ByVal sender As System.Object, ByVal e As System.EventAr
     ' on Mnge_Exp is not updated.
     ExpWinNo = ExpWinNo + 1
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        TmpWindow.PluginProtector = "PLUGIN_PROTECTOR_KEY"
+        TmpWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
         TmpWindow.Name = "WindowExplore" & ExpWinNo.ToString
         TmpWindow.Text = "TextExplorer2"
         Exp_Counter = Exp_Counter + 1

@@ -473,7 +473,7 @@ Skip:
             Label28.Text = "Speech Recognition Disabled"
         End If
         AIBC.PlugProtect = ("PLUGIN_PROTECT_KEY")
-        MIVORIX.frmExplore.DefInstance.PluginProtector = ("PLUGIN_PROTECT_KEY")
+        MIVORIX.frmExplore.DefInstance.PluginProtector = ("SjklsadjasoOIPUSawkld")
         AIState = 1
         NameREC = 1
         '--Display Character 2 Name
