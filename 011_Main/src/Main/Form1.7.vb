@@ -130,6 +130,8 @@ Partial Friend Class Form1
 	
 	Sub B13_11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B13_11.Click
 		RMC.StopMedia()
+		' Stopped is not paused: Play starts the file again.
+		B13_5.Enabled = True
 		RoboMedia.Enabled = False
 		lblPStat.Text = "Playing Status: " & RMC.getPlayingStatus
 	End Sub
