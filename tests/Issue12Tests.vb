@@ -75,18 +75,21 @@ Public Class Issue12Tests
         F.MediaList.SelectedIndex = 0
         Assert.Equal("Length: 00:20", F.lblDF.Text)
         Assert.Equal("Playing Status: playing", F.lblPStat.Text)
-        Press(F.B13_5)
+        ' The tray's Pause; the next file plays though the first was paused.
+        F.Tray_Pause_Music.PerformClick()
         Assert.Equal("Playing Status: paused", F.lblPStat.Text)
-        Press(F.B13_11)
-        Assert.Equal("Playing Status: stopped", F.lblPStat.Text)
-        ' Play after a stop starts the file again, also when it was paused before.
-        Press(F.B13_9)
-        Assert.Equal("Playing Status: playing", F.lblPStat.Text)
         Press(F.B13_7)
         Assert.Equal(1, F.MediaList.SelectedIndex)
         Assert.Equal("Length: 00:30", F.lblDF.Text)
+        Assert.Equal("Playing Status: playing", F.lblPStat.Text)
         Press(F.B13_7)
         Assert.Equal(1, F.MediaList.SelectedIndex)
+        ' Play after a stop starts the file again, also when it was paused before.
+        Press(F.B13_5)
+        Press(F.B13_11)
+        Assert.Equal("Playing Status: stopped", F.lblPStat.Text)
+        Press(F.B13_9)
+        Assert.Equal("Playing Status: playing", F.lblPStat.Text)
         Press(F.B13_3)
         Assert.Equal(0, F.MediaList.SelectedIndex)
     End Sub

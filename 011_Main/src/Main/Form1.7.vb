@@ -107,6 +107,8 @@ Partial Friend Class Form1
 		Else
 			lblBPP.Text = "BPP: " & CStr(RMC.BitsPerPixel)
 		End If
+		' A file just opened is not paused: Play starts it.
+		B13_5.Enabled = True
 		B13_9_Click(sender, e)
 	End Sub
 	
