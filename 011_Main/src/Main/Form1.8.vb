@@ -328,7 +328,9 @@ Private Sub Lnch_SideBar_DrawItem(ByVal sender As Object, ByVal e As System.Wind
     lgBrush.Dispose()
 
     ' The transforms rotate the canvas so the caption reads bottom to top. That is why the
-    ' destination rectangle swaps Top/Left and Height/Width.
+    ' destination rectangle swaps Top/Left and Height/Width. Mono draws the other items with the
+    ' same Graphics, so its state is restored at the end.
+    Dim Unrotated As Drawing2D.GraphicsState = e.Graphics.Save()
     e.Graphics.RotateTransform(270)
     e.Graphics.TranslateTransform(-maxHt, 3)
 
@@ -337,6 +339,7 @@ Private Sub Lnch_SideBar_DrawItem(ByVal sender As Object, ByVal e As System.Wind
     sFormat)
     sFormat.Dispose()
     sFont.Dispose()
+    e.Graphics.Restore(Unrotated)
 End Sub
 
 Private Function MenuHeight(ByVal m As Menu) As Integer
@@ -445,7 +448,7 @@ Public Sub NewExp_Click(ByVal sender As System.Object, ByVal e As System.EventAr
     ' on Mnge_Exp is not updated.
     ExpWinNo = ExpWinNo + 1
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        TmpWindow.PluginProtector = "PLUGIN_PROTECTOR_KEY"
+        TmpWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
         TmpWindow.Name = "WindowExplore" & ExpWinNo.ToString
         TmpWindow.Text = "TextExplorer2"
         Exp_Counter = Exp_Counter + 1
