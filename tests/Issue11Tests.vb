@@ -205,6 +205,9 @@ Public Class Issue11Tests
         Dim F As Main.Form1 = StartTests.Opened()
         Dim Folder As String = Environment.CurrentDirectory
         Try
+            ' Recognition runs in a started chat.
+            Environment.CurrentDirectory = Main.Module3.DPath
+            F.B2_13_Click(F.B2_13, EventArgs.Empty)
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sol.xml"), Main.Module3.DPath & "/sol.xml")
             Environment.CurrentDirectory = Path.GetTempPath()
             Main.Module3.SpeechRECPrepare()
@@ -217,6 +220,7 @@ Public Class Issue11Tests
         Finally
             Environment.CurrentDirectory = Folder
             F.Close()
+            FileClose()
         End Try
     End Sub
 
