@@ -1,10 +1,8 @@
 ' Stand-in for the ActiveX Data Objects type library (ADODB), on the Jet stand-in (stubs/OleDb).
 ' A Connection opens a .Dat database and executes statements. A Recordset holds the rows of a
 ' one-table SELECT with a current position; as in ADO, a record added or changed is written to the
-' table (found by SQLite's rowid) when the cursor leaves it, and Delete removes the current one.
-' Save is ADO's Save without a destination: the rows go to a file named after the Source (in an
-' XML form of this stand-in's, not ADTG), and the first row becomes current. Only the members the
-' program calls.
+' table (found by SQLite's rowid) when the cursor leaves it or on Update, and Delete removes the
+' current one. Only the members the program calls.
 Namespace ADODB
 
     Public Enum CursorTypeEnum
@@ -47,7 +45,6 @@ Namespace ADODB
 
     Public Class Recordset
         Public ReadOnly Fields As New Fields(Me)
-        Private Source As String
         Private Table As String
         Private Con As Connection
         Private Rows As Data.DataTable      ' column 0 is the row's rowid, the fields follow
@@ -64,7 +61,6 @@ Namespace ADODB
             Dim Adapter As New Data.OleDb.OleDbDataAdapter With {.SelectCommand = Select1}
             Adapter.Fill(NewRows)
             Rows = NewRows
-            Me.Source = Source
             Table = Text.RegularExpressions.Regex.Match(Source, "FROM\s+\[?(\w+)", Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value
             Con = ActiveConnection
             Con.Recordsets.Add(Me)
@@ -97,7 +93,7 @@ Namespace ADODB
         End Sub
 
         ' Writes the record being changed or added to the table; an added one becomes current.
-        Private Sub Update()
+        Public Sub Update()
             If Buffer Is Nothing Then Exit Sub
             Dim Names(Rows.Columns.Count - 2) As String
             Dim Cmd As New Data.OleDb.OleDbCommand With {.Connection = Con.Conn}
@@ -133,14 +129,6 @@ Namespace ADODB
             Leave()
             Buffer = Rows.NewRow().ItemArray
             Adding = True
-        End Sub
-
-        Public Sub Save()
-            MoveFirst()
-            Dim Saved As Data.DataTable = Rows.Copy()
-            Saved.Columns.RemoveAt(0)
-            Saved.TableName = Table
-            Saved.WriteXml(Source, Data.XmlWriteMode.WriteSchema)
         End Sub
 
         Public Sub Delete(ByVal AffectRecords As AffectEnum)

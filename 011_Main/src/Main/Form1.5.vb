@@ -750,7 +750,7 @@ Partial Friend Class Form1
             Text6.Text = ""
             Me.TextBox1.Text = ""
             PBrowseRec.AddNew()
-            PBrowseRec.Save()
+            PBrowseRec.Update()
             PBrowseRec.MoveFirst()
         Else
 
@@ -760,12 +760,13 @@ Partial Friend Class Form1
 
         End If
         com.Connection.Close()
-        PBCurrRec = 1
+        GetAllRecBro()
+        PBCurrRec = PageNumber.Maximum
         ShowPageBrowser()
-        ' Modify, next and previous start disabled after every load.
+        ' Modify and next start disabled after every load, and previous when there is one page.
         B8_3.Enabled = False
         B8_7.Enabled = False
-        B8_9.Enabled = False
+        B8_9.Enabled = PBCurrRec > 1
     End Sub
 
     Sub ShowPageBrowser()
@@ -783,7 +784,7 @@ Partial Friend Class Form1
 
         PBrowseRec.Fields.Item(0).Value = Me.Text1.Text
 
-        PBrowseRec.Save()
+        PBrowseRec.Update()
 
         Exit Sub
 ErrorH:

@@ -137,10 +137,10 @@ Partial Friend Class Form1
             ' The full page is stored in its own record before AddNew moves the cursor, so the new
             ' blank record never receives the old text.
             PBrowseRec.Fields(0).Value = PagesBrowser
-            PBrowseRec.Save()
+            PBrowseRec.Update()
             PBrowseRec.AddNew()
             PBrowseRec.MoveLast()
-            PBrowseRec.Save()
+            PBrowseRec.Update()
             GetAllRecBro()
             PBCurrRec = PBCurrRec + 1
             B2_134.Text = PBCurrRec
