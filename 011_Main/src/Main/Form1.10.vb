@@ -237,8 +237,8 @@ NORMAL2:
         ATFTimer.Stop()
         ' The current record is saved first only when the History option is 0.
         If Trim(OPTIONS.History) = 0 Then Form11.DefInstance.SaveAEHCurrentRecord()
-        ' ShowDialog blocks, so the calls below run only after Form11 closes.
-        Form11.DefInstance.ShowDialog(DefInstance)
+        ' The last page, its operations and states and the page buttons are shown afresh on each
+        ' opening; closing (Form11.Button1) puts the current records back on the last page.
         Form11.DefInstance.ShowAEHCurrentRecord()
         Form11.DefInstance.ScrollRecogOP()
         Form11.DefInstance.ShowAEHOpCurrentRecord()
@@ -253,6 +253,7 @@ NORMAL2:
         End If
 
         Form11.DefInstance.Button3_Click(Form11.DefInstance.Button3, New System.EventArgs())
+        Form11.DefInstance.ShowDialog(DefInstance)
 
     End Sub
 

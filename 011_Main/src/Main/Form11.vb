@@ -492,7 +492,9 @@ Friend Class Form11
         End If
         GuestOrUser()
         ShowAEHCurrentRecord()
+        ScrollRecogOP()
         ShowAEHOpCurrentRecord()
+        ScrollRecogST()
         ShowAEHStCurrentRecord()
         ' After clearing there is only one page, so both page buttons are turned off.
         HISBUTTON5.Enabled = False
@@ -508,10 +510,19 @@ Friend Class Form11
         Button2.Enabled = False
         Panel2.Visible = False
         Panel3.Visible = True
+        ' A user's files, opened here by Form5.UserAccess, give way to the guest's.
+        FileClose(AEHFileNum, AEHOpFileNum, AEHStFileNum)
+        Form5.DefInstance.Check2.Checked = True
+        GuestOrUser()
 
         AEHCurrentRecord = 1
+        PrepareGuest()
 
         ShowAEHCurrentRecord()
+        ScrollRecogOP()
+        ShowAEHOpCurrentRecord()
+        ScrollRecogST()
+        ShowAEHStCurrentRecord()
     End Sub
 
     Private Sub HISBUTTON8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HISButton8.Click
@@ -593,9 +604,9 @@ Friend Class Form11
 
         If Form5.DefInstance.Check2.Checked = True Then
 
-            ' One page disables both buttons, page 1 disables Previous, any page before the last
-            ' enables Next, and any page after the first enables Previous.
-            If AEHLastRecord = 1 Then
+            ' The last page disables both buttons, page 1 disables Previous, any page before the
+            ' last enables Next, and any page after the first enables Previous.
+            If AEHCurrentRecord = AEHLastRecord Then
                 HISBUTTON5.Enabled = False
                 HISBUTTON2.Enabled = False
             End If
@@ -627,7 +638,7 @@ Friend Class Form11
 
         If Form5.DefInstance.Check1.Checked = True Then
 
-            If AEHLastRecord = 1 Then
+            If AEHCurrentRecord = AEHLastRecord Then
                 HISBUTTON5.Enabled = False
                 HISBUTTON2.Enabled = False
             End If
@@ -692,13 +703,14 @@ Friend Class Form11
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The files are reopened before hiding because the form is only hidden and DefInstance
-        ' keeps using it. GuestOrUser also puts the current records back on the last page.
+        ' The files are reopened before closing because the dialog is only hidden and DefInstance
+        ' keeps using it. GuestOrUser also puts the current records back on the last page. The
+        ' dialog result ends the dialog, which enables the main window again (Hide does not).
         FileClose(AEHFileNum)
         FileClose(AEHOpFileNum)
         FileClose(AEHStFileNum)
         GuestOrUser()
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
