@@ -96,6 +96,10 @@ Friend Class Form5
 			Form11.DefInstance.GuestOrUser()
 			Form11.DefInstance.PrepareUser()
 			Form11.DefInstance.ShowAEHCurrentRecord()
+			Form11.DefInstance.ScrollRecogOP()
+			Form11.DefInstance.ShowAEHOpCurrentRecord()
+			Form11.DefInstance.ScrollRecogST()
+			Form11.DefInstance.ShowAEHStCurrentRecord()
 			Exit Sub
 		End If
 		StartChat()
@@ -145,7 +149,7 @@ Friend Class Form5
 		USERS.Password = Text1.Text
 		USERSNUM = FreeFile()
 		FileOpen(USERSNUM, DPath & "\Data\Users\Users.dat", OpenMode.Random, , , Len(USERS))
-		FilePut(USERSNUM, USERS, FileLen(DPath & "\Data\Users\Users.dat") / Len(USERS) + 1)
+		FilePut(USERSNUM, USERS, FileLen(DPath & "\Data\Users\Users.dat") \ Len(USERS) + 1)
 		FileClose(USERSNUM)
 		ADDINGUSERS()
 		UserCombo.SelectedItem = Trim(USERS.UserName)
