@@ -55,6 +55,7 @@ Public Class Issue8Tests
     Public Sub EnterSendsAndTheReplyJoinsThePage()
         Assert.Equal("HELLO, NICE TO MEET YOU.", Say("hello"))
         Assert.Equal("HELLO" & vbLf & "HELLO, NICE TO MEET YOU." & vbLf, F.Text6.Text)
+        Assert.Equal({"HELLO", "HELLO, NICE TO MEET YOU."}, F.Text1.Lines.Take(2))
         Assert.Equal("1", F.Label8.Text)
         Assert.Equal("0", Trim(F.Label11.Text))
         Assert.Equal("HELLO, NICE TO MEET YOU.", F.RoboMatic.ConvertTTS)
@@ -165,14 +166,17 @@ Public Class Issue8Tests
         Assert.Contains("My Computer", F.Openlist.Items.Cast(Of Object)().Select(Function(I) CStr(I.Text)))
     End Sub
 
-    ' With the page at line 18 the next exchange stores it and starts a new page with itself. (The
-    ' page is filled through Text: Mono's SelectedRtf appends a paragraph without a line break.)
+    ' Each exchange adds two lines to the page; the one that brings it to line 18 stores the page and
+    ' starts a new page with itself.
     <Fact>
     Public Sub FullPageFlipsToANewOne()
-        F.Text6.Text = String.Join(vbLf, Enumerable.Repeat("LINE", 19))
-        Dim Reply As String = Say("hello")
+        For N As Integer = 1 To 8
+            Say("what is " & N & " plus 1")
+        Next
+        Assert.Equal("1", F.B2_134.Text)
+        Dim Reply As String = Say("what is 9 plus 1")
         Assert.Equal("2", F.B2_134.Text)
-        Assert.Equal("HELLO" & vbLf & Reply & vbLf, F.Text6.Text)
+        Assert.Equal("WHAT IS 9 PLUS 1" & vbLf & Reply & vbLf, F.Text6.Text)
     End Sub
 
     ' The transcript keeps the bold and italic options (all on in the shipped options).

@@ -189,6 +189,9 @@ NORMAL2:
         ' the options.
         Text2.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.YourFo), CSng(8), Text2.Font.Style)
         Text6.SelectedRtf = Text2.Rtf
+        ' Under Mono the paragraph mark SelectedRtf appends stays inside the last line, so the next
+        ' text would join it (Rtf and GetLineFromCharIndex see one line); typed again, it splits.
+        Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
         Text1.SelectAll()
         Text1.SelectionColor = Color.FromArgb(CInt(Trim(OPTIONS.AIFColor)))
         ' The caret is reset so the reply's RTF lands after the user's line, keeping user-then-AI
@@ -208,6 +211,7 @@ NORMAL2:
         End If
         Text1.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.RoboFo), CSng(8), Text1.Font.Style)
         Text6.SelectedRtf = Text1.Rtf
+        Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
         FlipPage()
         Text2.Focus()
 

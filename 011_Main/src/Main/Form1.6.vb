@@ -159,11 +159,13 @@ Partial Friend Class Form1
                 Text2.SelectionColor = Color.FromArgb(Trim(OPTIONS.YourFColor))
                 Text6.SelectionStart = Text6.TextLength
                 Text6.SelectedRtf = Text2.Rtf
+                Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
             End If
             Text1.SelectAll()
             Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
             Text6.SelectionStart = Text6.TextLength
             Text6.SelectedRtf = Text1.Rtf
+            Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
             SaveHis = SaveHis & Text6.Text
             Text1.Rtf = Text6.Rtf
             Text2.Text = ""

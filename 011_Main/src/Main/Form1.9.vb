@@ -420,6 +420,7 @@ Skip:
         ' AIFColor holds an ARGB integer as text.
         Text1.SelectionColor = Color.FromArgb(Trim(OPTIONS.AIFColor))
         Text6.SelectionStart = Text6.TextLength : Text6.SelectedRtf = Text1.Rtf
+        Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
         FlipPage()
     End Sub
 #End Region

@@ -196,6 +196,7 @@ Sub SayRNF()
     Form1.DefInstance.Text6.SelectionStart = Form1.DefInstance.Text6.TextLength
     ' Caret is moved to the end so the formatted reminder is appended to Text6, not inserted.
     Form1.DefInstance.Text6.SelectedRtf = Form1.DefInstance.Text1.Rtf
+    Form1.DefInstance.Text6.Select(Form1.DefInstance.Text6.TextLength - 1, 1) : Form1.DefInstance.Text6.SelectedText = vbLf
     If Trim(OPTIONS.TTS) = 0 Then Form1.DefInstance.RoboMatic.ConvertTTS = Form1.DefInstance.Text1.Text : Form1.DefInstance.RoboMatic.SpeakRobo()
     Form1.DefInstance.FlipPage()
     RiskRNF = RNMinute
