@@ -242,6 +242,29 @@ Public Class Issue11Tests
         End Try
     End Sub
 
+    ' A restart from the tray, answered Yes: the old window goes with its tray icon, a new one shows.
+    <Fact>
+    Public Sub RestartFromTheTrayLeavesOneWindow()
+        Dim F As Main.Form1 = StartTests.Opened()
+        Dim Answer As New Timer With {.Interval = 500}
+        AddHandler Answer.Tick, Sub()
+                                    For Each Box As Form In Application.OpenForms
+                                        If Box.GetType().Name = "MessageBoxForm" Then Box.DialogResult = DialogResult.Yes : Exit For
+                                    Next
+                                End Sub
+        Try
+            F.Label24_Click(F.Label24, EventArgs.Empty)
+            Answer.Start()
+            F.Tray_Restart.PerformClick()
+            Assert.True(F.IsDisposed)
+            Assert.False(F.SystemTray.Visible)
+            Assert.True(Main.Form1.DefInstance.Visible)
+        Finally
+            Answer.Dispose()
+            Main.Form1.DefInstance.Close()
+        End Try
+    End Sub
+
     ' The login opens the main window with its clock running: time, date and uptime.
     <Fact>
     Public Sub ClockRunsFromTheLogin()

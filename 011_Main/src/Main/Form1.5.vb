@@ -537,6 +537,9 @@ Partial Friend Class Form1
             ' This is cleared before Close, so any code that runs during closing sees ExitConfirm
             ' as False.
             ExitConfirm = False
+            ' A restart from the tray takes the old window's tray icon with it (Mono keeps it after
+            ' the window is disposed, and its Restore would then show a disposed window).
+            SystemTray.Visible = False
 
             ' Close disposes this form because it was shown with Show. Each Form1.DefInstance call
             ' below therefore hits the IsDisposed check and gets a new Form1, so the steps that
