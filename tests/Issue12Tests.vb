@@ -65,6 +65,21 @@ Public Class Issue12Tests
         Assert.Equal(1, F.ExpMnu.MenuItems.Count)
     End Sub
 
+    ' An entry hidden (Programs, in the demo) draws nothing in its row of no height, as on Windows.
+    <Fact>
+    Public Sub HiddenLaunchEntryDrawsNothing()
+        F.Lnch_Prog.Visible = False
+        Using Row As New Bitmap(200, 30), G As Graphics = Graphics.FromImage(Row)
+            G.Clear(Color.White)
+            GetType(Main.ODMenuItem).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(F.Lnch_Prog, {New DrawItemEventArgs(G, F.Font, New Rectangle(0, 10, 200, 0), 0, DrawItemState.None)})
+            For X As Integer = 0 To 199
+                For Y As Integer = 0 To 29
+                    Assert.Equal(Color.White.ToArgb(), Row.GetPixel(X, Y).ToArgb())
+                Next
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MediaCentrePlaysPausesStopsAndSteps()
         F.B2_7_Click(F.B2_7, EventArgs.Empty)

@@ -317,6 +317,8 @@ Public Class ODMenuItem
     Protected Overrides Sub OnDrawItem(ByVal e As DrawItemEventArgs)
         'let our base processing happen
         MyBase.OnDrawItem(e)
+        ' Mono still draws a hidden item, in a row of no height, over the next one; Windows does not.
+        If Not Me.Visible Then Exit Sub
 
         'temp var used to draw shadow
         Dim iconShadow As Pen = SystemPens.GrayText
