@@ -102,6 +102,9 @@ Friend Class Form5
 			Form11.DefInstance.ShowAEHStCurrentRecord()
 			Exit Sub
 		End If
+		' The main window shows who is talking; its first name answers "what is my name" and <N>.
+		Form1.DefInstance.Label10.Text = Trim(USERS.UserName)
+		SrchFirstName()
 		StartChat()
 	End Sub
 
