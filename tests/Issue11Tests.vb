@@ -186,6 +186,31 @@ Public Class Issue11Tests
         End Try
     End Sub
 
+    ' A second start finds the first copy's registration dialog, hidden after the check, among the
+    ' display's windows; the first found none. The licence record is where the check reads it
+    ' (Environment.SystemDirectory is "" under Mono), as the start command puts it.
+    <Fact>
+    Public Sub SecondCopyFindsTheFirst()
+        Dim RMOpened As FieldInfo = GetType(Main.CheckIn).GetField("RMOpened", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim Placed As Boolean = Not File.Exists("/stech202.dll")
+        Main.Module3.DPath = ChatEngineTests.DataCopy()
+        Directory.CreateDirectory(Main.Module3.DPath & "/Data/Users")
+        If Placed Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../011_Main/src/Setup/stech202.dll"), "/stech202.dll")
+        Dim First As New Main.CheckIn
+        Try
+            First.Show()
+            First.Hide()
+            Application.DoEvents()
+            Dim Second As New Main.CheckIn
+            Second.Search_Open_State()
+            Assert.False(RMOpened.GetValue(First))
+            Assert.True(RMOpened.GetValue(Second))
+        Finally
+            First.Dispose()
+            If Placed Then File.Delete("/stech202.dll")
+        End Try
+    End Sub
+
     ' A phrase recognised by the speech engine, as its Recognition event hands it over.
     Private Class Phrase
         Implements SpeechLib.ISpeechRecoResult, SpeechLib.ISpeechPhraseInfo

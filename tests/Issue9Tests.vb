@@ -224,6 +224,22 @@ Public Class Issue9Tests
         Assert.Equal("DESKTOP ICONS SHOWN", Say("SHOW WINDOW DESKTOP ICONS"))
     End Sub
 
+    ' The windows of the display: a shown form with a title is listed, a hidden one is not.
+    <Fact>
+    Public Sub OpenWindowsAreListed()
+        Dim Shown As New Form With {.Text = "Shown window"}
+        Dim Hidden As New Form With {.Text = "Hidden window"}
+        Try
+            Shown.Show() : Hidden.Show() : Hidden.Hide()
+            Application.DoEvents()
+            Dim Reply As String = Say("WHICH WINDOWS ARE OPEN")
+            Assert.Contains(vbCr & "Shown window", Reply)
+            Assert.DoesNotContain("Hidden window", Reply)
+        Finally
+            Shown.Dispose() : Hidden.Dispose()
+        End Try
+    End Sub
+
     ' The free bytes were read into 32 bits.
     <Fact>
     Public Sub PartitionsDetailsGiveTheFreeBytes()

@@ -302,20 +302,139 @@ int ExtractIconEx(const char *file, int index, void **large, void **small, int c
 
 int SHEmptyRecycleBinA(int hwnd, const char *root, int flags) { (void)hwnd; (void)root; (void)flags; return 0; }
 
-/* user32: the desktop shell is the host's. No foreign window is found, the taskbar and desktop
- * calls change nothing, and only the mouse-button and screen-saver settings are kept. */
+/* user32: the desktop's windows are those of the X display, where Mono's Windows Forms draws
+ * every form: EnumWindows lists its top-level windows (a window manager's frame as the window it
+ * holds), GetWindowTextA gives a window's name (WM_NAME) and IsWindowVisible whether it is mapped.
+ * None has a parent, an owner or an extended style here. The rest of the desktop shell is the
+ * host's: the taskbar and desktop icons that FindWindow looks for do not exist, the taskbar and
+ * desktop calls change nothing, and only the mouse-button and screen-saver settings are kept. */
 typedef int (*WNDENUMPROC)(int hwnd, int lparam);
 static int swapped, screenSaver = 1;
 
-int EnumWindows(WNDENUMPROC callback, int lparam) { (void)callback; (void)lparam; return 1; }
-int GetWindowTextA(int hwnd, char *text, int size) { (void)hwnd; if (text && size > 0) text[0] = 0; return 0; }
+/* The Xlib types and calls used, as Xlib.h declares them, so that the build needs no X headers;
+ * libX11 is loaded when a window is first asked for. */
+typedef unsigned long XWindow;
+typedef struct {
+    int x, y, width, height, border_width, depth;
+    void *visual;
+    XWindow root;
+    int class, bit_gravity, win_gravity, backing_store;
+    unsigned long backing_planes, backing_pixel;
+    int save_under;
+    unsigned long colormap;
+    int map_installed, map_state;
+    long all_event_masks, your_event_mask, do_not_propagate_mask;
+    int override_redirect;
+    void *screen;
+} XWindowAttributes;
+typedef int (*XErrorHandler)(void *display, void *event);
+
+static struct {
+    void *display;
+    unsigned long wmState;
+    XWindow (*root)(void *);
+    int (*tree)(void *, XWindow, XWindow *, XWindow *, XWindow **, unsigned *);
+    int (*fetchName)(void *, XWindow, char **);
+    int (*attributes)(void *, XWindow, XWindowAttributes *);
+    int (*property)(void *, XWindow, unsigned long, long, long, int, unsigned long, unsigned long *,
+                    int *, unsigned long *, unsigned long *, unsigned char **);
+    int (*free)(void *);
+    XErrorHandler (*onError)(XErrorHandler), programOnError;
+} x;
+
+/* A window that closes while it is asked about gives an X error, which is not fatal here. */
+static int ignoreError(void *display, void *event) { (void)display; (void)event; return 0; }
+
+/* Opens the display (DISPLAY) once and sets the program's X error handler aside until done() puts
+ * it back. Returns 0 without a display. */
+static int xopen(void)
+{
+    static int tried;
+    if (!tried) {
+        void *lib = dlopen("libX11.so.6", RTLD_LAZY);
+        void *(*open)(const char *) = lib ? dlsym(lib, "XOpenDisplay") : NULL;
+        unsigned long (*atom)(void *, const char *, int) = lib ? dlsym(lib, "XInternAtom") : NULL;
+        tried = 1;
+        if (!open || !atom || !(x.display = open(NULL))) return 0;
+        x.wmState = atom(x.display, "WM_STATE", 0);
+        x.root = dlsym(lib, "XDefaultRootWindow");
+        x.tree = dlsym(lib, "XQueryTree");
+        x.fetchName = dlsym(lib, "XFetchName");
+        x.attributes = dlsym(lib, "XGetWindowAttributes");
+        x.property = dlsym(lib, "XGetWindowProperty");
+        x.free = dlsym(lib, "XFree");
+        x.onError = dlsym(lib, "XSetErrorHandler");
+    }
+    if (!x.display) return 0;
+    x.programOnError = x.onError(ignoreError);
+    return 1;
+}
+
+static void done(void) { x.onError(x.programOnError); }
+
+/* The window that a window manager's frame holds: the first window under it with WM_STATE. */
+static XWindow held(XWindow w)
+{
+    XWindow root, parent, *children = NULL, found = 0;
+    unsigned long type = 0, count, after;
+    unsigned char *data = NULL;
+    int format;
+    unsigned n, i;
+    if (x.property(x.display, w, x.wmState, 0, 0, 0, 0, &type, &format, &count, &after, &data) == 0 && data)
+        x.free(data);
+    if (type) return w;
+    if (!x.tree(x.display, w, &root, &parent, &children, &n)) return 0;
+    for (i = 0; i < n && !found; i++) found = held(children[i]);
+    if (children) x.free(children);
+    return found;
+}
+
+int EnumWindows(WNDENUMPROC callback, int lparam)
+{
+    XWindow root, parent, *children = NULL, *windows;
+    unsigned n = 0, i;
+    if (!xopen()) return 1;
+    if (!x.tree(x.display, x.root(x.display), &root, &parent, &children, &n)) n = 0;
+    windows = calloc(n + 1, sizeof *windows);
+    for (i = 0; i < n; i++)
+        if (!(windows[i] = held(children[i]))) windows[i] = children[i];
+    if (children) x.free(children);
+    done();
+    for (i = 0; i < n && callback((int)windows[i], lparam); i++) {}
+    free(windows);
+    return 1;
+}
+
+int GetWindowTextA(int hwnd, char *text, int size)
+{
+    char *name = NULL;
+    if (!text || size <= 0) return 0;
+    text[0] = 0;
+    if (!xopen()) return 0;
+    if (x.fetchName(x.display, (XWindow)(unsigned)hwnd, &name) && name) {
+        snprintf(text, size, "%s", name);
+        x.free(name);
+    }
+    done();
+    return (int)strlen(text);
+}
+
+int IsWindowVisible(int hwnd)
+{
+    XWindowAttributes a;
+    int mapped;
+    if (!xopen()) return 0;
+    mapped = x.attributes(x.display, (XWindow)(unsigned)hwnd, &a) && a.map_state != 0;
+    done();
+    return mapped;
+}
+
 int FindWindowA(const char *cls, const char *name) { (void)cls; (void)name; return 0; }
 int FindWindowExA(int parent, int after, const char *cls, const char *name) { (void)parent; (void)after; (void)cls; (void)name; return 0; }
 int SetWindowPos(int hwnd, int after, int x, int y, int cx, int cy, int flags) { (void)hwnd; (void)after; (void)x; (void)y; (void)cx; (void)cy; (void)flags; return hwnd != 0; }
 int ShowWindow(int hwnd, int show) { (void)hwnd; (void)show; return 0; }
 int GetWindow(int hwnd, int cmd) { (void)hwnd; (void)cmd; return 0; }
 int GetWindowLongA(int hwnd, int index) { (void)hwnd; (void)index; return 0; }
-int IsWindowVisible(int hwnd) { (void)hwnd; return 0; }
 int GetParent(int hwnd) { (void)hwnd; return 0; }
 void keybd_event(unsigned char vk, unsigned char scan, int flags, int extra) { (void)vk; (void)scan; (void)flags; (void)extra; }
 int DestroyIcon(void *icon) { (void)icon; return 1; }
