@@ -106,6 +106,15 @@ Public Class Issue9Tests
         Assert.Equal(Dir("docs"), F.FrmExplore1.lvListView.Folder)
     End Sub
 
+    ' Sent as typed, the path is upper-cased; the folder, in lower case, is found in any case.
+    <Fact>
+    Public Sub OpenPathInAnyCase()
+        File.WriteAllText(Dir("docs", "memo.txt"), "")
+        Say("open path " & Dir("docs"))
+        Assert.Equal({"memo.txt"}, F.FrmExplore1.lvListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Equal(UCase(Dir("none")) & "  is invalid path, make sure that this path is exist", Say("open path " & Dir("none")))
+    End Sub
+
     ' The item the paste named was selected besides the copied one, which, listed first, took it.
     <Fact>
     Public Sub CopyThenPasteIntoAFolder()

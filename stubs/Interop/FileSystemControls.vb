@@ -201,8 +201,9 @@ Namespace HyperCoder.Win.FileSystemControls
                 For Each part As String In Path.GetFullPath(FilePath).Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries)
                     Fill(node)
                     Dim found As TreeNode = Nothing
+                    ' Names ignore case, as on Windows; the name as written wins.
                     For Each n As TreeNode In node.Nodes
-                        If n.Text = part Then found = n
+                        If n.Text = part OrElse (found Is Nothing AndAlso UCase(n.Text) = UCase(part)) Then found = n
                     Next
                     If found Is Nothing Then Exit For
                     node = found

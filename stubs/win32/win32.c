@@ -2,11 +2,15 @@
  * the assemblies' .config files map those DLL names to. Drive C: is the root "/"; other drive
  * letters have no root. It is also preloaded (LD_PRELOAD) so that native fopen, as libgdiplus
  * uses for Image.FromFile and New Bitmap, maps "\" to "/" the way MONO_IOMAP does for managed IO,
- * and so that managed IO finds the drive root (stat and lstat below).
+ * so that managed IO finds the drive root (stat and lstat below), and so that a path is found in
+ * any case, as Windows finds it (anycase below).
  * Build: gcc -shared -fPIC -o libwin32.so win32.c -ldl */
 #define _GNU_SOURCE
 #include <dirent.h>
 #include <dlfcn.h>
+#include <errno.h>
+#include <fcntl.h>
+#include <stdarg.h>
 #include <limits.h>
 #include <mntent.h>
 #include <stdio.h>
@@ -32,12 +36,85 @@ static char *winpath(const char *p, char *out)
 
 /* ---- preload ---- */
 
+/* Windows names ignore case, Linux names do not. A path that does not exist as written is looked
+ * up again into out one name at a time, each name that is not in its folder as written matched
+ * ignoring case against the folder's entries (the first match wins). With folderOnly, the last
+ * name (a file being created) is kept as written. Returns NULL, errno unchanged, when a name is
+ * there in no case or the path is found as written. */
+static const char *anycase(const char *path, char *out, int folderOnly)
+{
+    static int (*lstatAsWritten)(const char *, struct stat *);
+    static DIR *(*opendirAsWritten)(const char *);
+    const char *name, *end, *last;
+    int error = errno, changed = 0;
+    size_t len, n;
+    struct stat st;
+    struct dirent *e = NULL;
+    DIR *d;
+    if (!lstatAsWritten) lstatAsWritten = (int (*)(const char *, struct stat *))dlsym(RTLD_NEXT, "lstat");
+    if (!opendirAsWritten) opendirAsWritten = (DIR *(*)(const char *))dlsym(RTLD_NEXT, "opendir");
+    if (!path || error != ENOENT || strlen(path) >= PATH_MAX) return NULL;
+    last = folderOnly && strrchr(path, '/') ? strrchr(path, '/') + 1 : path + strlen(path);
+    len = snprintf(out, PATH_MAX, "%s", *path == '/' ? "/" : "");
+    for (name = path; name < last; name = *end ? end + 1 : end) {
+        end = strchrnul(name, '/');
+        if (!(n = end - name)) continue;
+        len += snprintf(out + len, PATH_MAX - len, "%s%.*s", len && out[len - 1] != '/' ? "/" : "", (int)n, name);
+        if (lstatAsWritten(out, &st) == 0) continue;
+        out[len -= n] = 0;
+        if ((d = opendirAsWritten(len ? out : "."))) {
+            while ((e = readdir(d)) && (strlen(e->d_name) != n || strncasecmp(e->d_name, name, n))) {}
+            if (e) len += snprintf(out + len, PATH_MAX - len, "%s", e->d_name);
+            closedir(d);
+        }
+        errno = error;
+        if (!d || !e) return NULL;
+        changed = 1;
+    }
+    if (*last) snprintf(out + len, PATH_MAX - len, "%s%s", len && out[len - 1] != '/' ? "/" : "", last);
+    errno = error;
+    return changed ? out : NULL;
+}
+
 FILE *fopen(const char *path, const char *mode)
 {
     static FILE *(*real)(const char *, const char *);
-    char buf[PATH_MAX];
+    char buf[PATH_MAX], found[PATH_MAX];
+    const char *p = path && strchr(path, '\\') && winpath(path, buf) ? buf : path;
+    FILE *f;
     if (!real) real = (FILE *(*)(const char *, const char *))dlsym(RTLD_NEXT, "fopen");
-    return real(path && strchr(path, '\\') ? winpath(path, buf) ? buf : path : path, mode);
+    f = real(p, mode);
+    if (!f && anycase(p, found, mode[0] != 'r')) f = real(found, mode);
+    return f;
+}
+
+int open(const char *path, int flags, ...)
+{
+    static int (*real)(const char *, int, ...);
+    char found[PATH_MAX];
+    mode_t mode = 0;
+    va_list args;
+    int fd;
+    if (!real) real = (int (*)(const char *, int, ...))dlsym(RTLD_NEXT, "open");
+    if (flags & O_CREAT) {
+        va_start(args, flags);
+        mode = va_arg(args, mode_t);
+        va_end(args);
+    }
+    fd = real(path, flags, mode);
+    if (fd < 0 && anycase(path, found, (flags & O_CREAT) != 0)) fd = real(found, flags, mode);
+    return fd;
+}
+
+DIR *opendir(const char *path)
+{
+    static DIR *(*real)(const char *);
+    char found[PATH_MAX];
+    DIR *d;
+    if (!real) real = (DIR *(*)(const char *))dlsym(RTLD_NEXT, "opendir");
+    d = real(path);
+    if (!d && anycase(path, found, 0)) d = real(found);
+    return d;
 }
 
 /* Managed IO takes a drive root "C:\" for a name in the current folder ("<cwd>/C:\"), as Mono's
@@ -52,17 +129,21 @@ static const char *drivepath(const char *p, char *out)
 int stat(const char *path, struct stat *st)
 {
     static int (*real)(const char *, struct stat *);
-    char buf[PATH_MAX];
+    char buf[PATH_MAX], found[PATH_MAX];
+    const char *p = drivepath(path, buf);
     if (!real) real = (int (*)(const char *, struct stat *))dlsym(RTLD_NEXT, "stat");
-    return real(drivepath(path, buf), st);
+    if (real(p, st) == 0) return 0;
+    return anycase(p, found, 0) ? real(found, st) : -1;
 }
 
 int lstat(const char *path, struct stat *st)
 {
     static int (*real)(const char *, struct stat *);
-    char buf[PATH_MAX];
+    char buf[PATH_MAX], found[PATH_MAX];
+    const char *p = drivepath(path, buf);
     if (!real) real = (int (*)(const char *, struct stat *))dlsym(RTLD_NEXT, "lstat");
-    return real(drivepath(path, buf), st);
+    if (real(p, st) == 0) return 0;
+    return anycase(p, found, 0) ? real(found, st) : -1;
 }
 
 /* ---- kernel32 ---- */
