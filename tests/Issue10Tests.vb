@@ -100,6 +100,38 @@ Public Class Issue10Tests
         Assert.False(F.DeletingPagesBrowser.Visible)
         Click(F.B8_7)
         Assert.Equal("THREE", F.Text1.Text.Trim())
+        ' The page shown before the delete was not saved over the first.
+        Click(F.B8_9)
+        Assert.Equal("ONE", F.Text1.Text.Trim())
+    End Sub
+
+    ' The learning file itself, picked in the dialog (which writes its path with "/"), is neither
+    ' imported nor backed up over itself: each is refused with its message and the file is kept.
+    <Fact>
+    Public Sub LearningFileIsNotCopiedOverItself()
+        Dim Learned As String = Main.Module3.DPath & "/Data/Dialogue/Learned.Dat"
+        Dim Kept As String = File.ReadAllText(Learned)
+        Dim Said As New List(Of String)
+        Dim Answer As EventHandler = Sub()
+                                         Dim d As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(o) o.Visible)
+                                         If d.GetType().Name = "MessageBoxForm" Then
+                                             Said.Add(d.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d))
+                                             d.DialogResult = DialogResult.Yes
+                                         ElseIf d.GetType().Name = "DialogForm" Then
+                                             GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main.Module3.MainSDLG).Text = Learned
+                                             GetType(FileDialog).GetField("openSaveButton", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main.Module3.MainSDLG).PerformClick()
+                                         End If
+                                     End Sub
+        AddHandler Application.Idle, Answer
+        Try
+            Click(F.Button12)
+            Click(F.Button11)
+        Finally
+            RemoveHandler Application.Idle, Answer
+        End Try
+        Assert.Equal(Kept, File.ReadAllText(Learned))
+        Assert.Contains("You can't import over the original file, choose another name or different path.", Said)
+        Assert.Equal("You can't backup over the original file, choose another name or different path.", Said.Last())
     End Sub
 
     <Fact>

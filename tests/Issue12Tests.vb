@@ -105,6 +105,9 @@ Public Class Issue12Tests
         Assert.Equal("Playing Status: stopped", F.lblPStat.Text)
         Press(F.B13_9)
         Assert.Equal("Playing Status: playing", F.lblPStat.Text)
+        ' Pause, Play (resuming), Stop: Play is not left disabled.
+        Press(F.B13_5) : Press(F.B13_9) : Press(F.B13_11)
+        Assert.True(F.B13_9.Enabled)
         Press(F.B13_3)
         Assert.Equal(0, F.MediaList.SelectedIndex)
     End Sub

@@ -269,6 +269,8 @@ Partial Friend Class Form1
             End If
         End If
         ShowPageBrowser()
+        ' The page shown with the writing effect on is TextBox1.
+        TextBox1.Rtf = Text1.Rtf
 
 	End Sub
 
@@ -279,9 +281,9 @@ Partial Friend Class Form1
         MainSDLG.OverwritePrompt = False
 
 		If MainSDLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
-			' Only a path string exactly equal to Learned.Dat is rejected. The copy replaces
+			' Learned.Dat itself is rejected, however the dialog writes its path. The copy replaces
 			' Learned.Dat without keeping the old one.
-			If MainSDLG.FileName = DPath & "\Data\Dialogue\Learned.Dat" Then
+			If Path.GetFullPath(MainSDLG.FileName) = Path.GetFullPath(DPath & "\Data\Dialogue\Learned.Dat") Then
 				MsgBox("You can't import over the original file, choose another name or different path.", MsgBoxStyle.Critical, "Error")
 				Exit Sub
 			End If
@@ -298,7 +300,7 @@ Partial Friend Class Form1
         MainSDLG.OverwritePrompt = True
 
 		If MainSDLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
-			If MainSDLG.FileName = DPath & "\Data\Dialogue\Learned.Dat" Then
+			If Path.GetFullPath(MainSDLG.FileName) = Path.GetFullPath(DPath & "\Data\Dialogue\Learned.Dat") Then
 				MsgBox("You can't backup over the original file, choose another name or different path.", MsgBoxStyle.Critical, "Error")
 				Exit Sub
 			End If

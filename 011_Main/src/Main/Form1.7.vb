@@ -134,6 +134,7 @@ Partial Friend Class Form1
 		RMC.StopMedia()
 		' Stopped is not paused: Play starts the file again.
 		B13_5.Enabled = True
+		B13_9.Enabled = True
 		RoboMedia.Enabled = False
 		lblPStat.Text = "Playing Status: " & RMC.getPlayingStatus
 	End Sub
