@@ -3,9 +3,9 @@ Public Class ChatEngineTests
 
     ' A copy of the shipped Data folder, so that learning writes to the copy.
     Friend Shared Function DataCopy() As String
-        ' The forms and fonts that earlier tests left are finalized now, while this thread waits:
-        ' libgdiplus, which deletes them, is not safe while this thread builds new ones (the host
-        ' was seen to abort in GdipDeleteFont on the finalizer thread, then hang).
+        ' The forms and fonts that earlier tests left are finalized now, while this thread waits,
+        ' not while it builds the next window (the host was seen to abort in libgdiplus's
+        ' GdipDeleteFont on the finalizer thread then, and hang).
         GC.Collect()
         GC.WaitForPendingFinalizers()
         Dim Source As String = AppDomain.CurrentDomain.BaseDirectory
