@@ -233,7 +233,8 @@ Public Class Issue9Tests
         Assert.Equal("DESKTOP ICONS SHOWN", Say("SHOW WINDOW DESKTOP ICONS"))
     End Sub
 
-    ' The windows of the display: a shown form with a title is listed, a hidden one is not.
+    ' The windows of the display: a shown form with a title is listed, a hidden one is not. Each
+    ' title is a line: Mono's RichTextBox breaks no line at a lone CR.
     <Fact>
     Public Sub OpenWindowsAreListed()
         Dim Shown As New Form With {.Text = "Shown window"}
@@ -242,18 +243,19 @@ Public Class Issue9Tests
             Shown.Show() : Hidden.Show() : Hidden.Hide()
             Application.DoEvents()
             Dim Reply As String = Say("WHICH WINDOWS ARE OPEN")
-            Assert.Contains(vbCr & "Shown window", Reply)
+            Assert.Contains("Shown window", F.Text1.Lines)
             Assert.DoesNotContain("Hidden window", Reply)
         Finally
             Shown.Dispose() : Hidden.Dispose()
         End Try
     End Sub
 
-    ' The free bytes were read into 32 bits.
+    ' The free bytes were read into 32 bits. Each detail is a line.
     <Fact>
     Public Sub PartitionsDetailsGiveTheFreeBytes()
         Dim Reply As String = Say("GET ALL PARTITIONS DETAILS")
-        Dim Free As Long = CLng(Split(Split(Reply, "Number Of Bytes  :  ")(1), vbCr)(0))
+        Assert.Contains("Drive Letter : C:\", F.Text1.Lines)
+        Dim Free As Long = CLng(Split(Split(Reply, "Number Of Bytes  :  ")(1), vbLf)(0))
         Assert.InRange(Free, New DriveInfo("/").TotalFreeSpace - 100000000, New DriveInfo("/").TotalFreeSpace + 100000000)
     End Sub
 

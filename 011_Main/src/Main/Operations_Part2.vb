@@ -204,7 +204,7 @@ Module Operations_Part2
         Dim sWindowCaption As New System.Text.StringBuilder(255)
         GetWindowText(hWnd, sWindowCaption, 255)
         If ProcessIsActiveWindow(hWnd) Then
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & sWindowCaption.ToString
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & sWindowCaption.ToString
         End If
         ' Always True, so every top-level window is offered to the filter.
         Return True
@@ -289,14 +289,14 @@ Module Operations_Part2
             Form1.DefInstance.B8_1_Click(Form1.DefInstance.B8_1, New System.EventArgs())
         End If
         ' This assignment replaces whatever the paging block left in Text1.
-        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & vbCr
+        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & vbLf
 ' This label is the top of a GoTo loop over DriveLetter, running from its current value up to "Z"
 ' within one call.
 Start_to_Look:
         ' PARTITIONTYPE still holds the previous letter's type here. A blank line goes in only
         ' after a recognized drive. The first pass starts from "Unrecognized" and adds none.
         If InStr(" " & PARTITIONTYPE & " ", " Unrecognized") = 0 Then
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf
         End If
         Dim parti As MIVORIX.DriveInfo.CDrive
         ' This runs for every letter, before GetDriveType has said whether the letter is a drive.
@@ -337,16 +337,16 @@ Start_to_Look:
         Dim TotalFreeBytes As Long
         GetDiskFreeSpaceEx(RootPathEx, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
 
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Drive Letter : " & Chr(DriveLetter) & ":\"
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Drive Label : " & parti.Label.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Drive Type : " & PARTITIONTYPE.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "File System: " & parti.FileSystem.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Free Space: " & parti.FreeSpace.Text.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Letter : " & Chr(DriveLetter) & ":\"
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Label : " & parti.Label.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Type : " & PARTITIONTYPE.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "File System: " & parti.FileSystem.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Free Space: " & parti.FreeSpace.Text.ToString
         ' The free bytes of the drive, from GetDiskFreeSpaceEx.
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Bytes  :  " & TotalFreeBytes.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Number Of Bytes  :  " & TotalFreeBytes.ToString
         ' Of the four values from GetDiskFreeSpace, only the free cluster count is shown.
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Clusters  :  " & FreeClusters.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Serial Number: " & parti.SerialNumber.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Number Of Clusters  :  " & FreeClusters.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Serial Number: " & parti.SerialNumber.ToString
 Next_Drive:
         ' DriveLetter is public and kept between calls. After "Z" it wraps to 65 ("A"), and
         ' PARTITIONTYPE and PARTITIONNO are reset, so the next call starts a fresh scan from A.
@@ -355,7 +355,7 @@ Next_Drive:
             DriveLetter = Asc("A")
             PARTITIONTYPE = "Unrecognized"
             PARTITIONNO = 0
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "                                     Press Previous Page Button"
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "                                     Press Previous Page Button"
         Else
             GoTo Start_to_Look
         End If
