@@ -211,6 +211,7 @@ Public Class Issue10Tests
         Dim L As Main.Form5 = AddUser("ANN", "pw")
         ControlsTests.Fire(L.Command1, "Click", EventArgs.Empty)
         F = Main.Form1.DefInstance
+        F.ExitConfirm = False
         Main.Form7.DefInstance.Close()
         Assert.True(F.Visible)
         Turn("ONE")

@@ -93,6 +93,7 @@ Public Class Issue11Tests
             F.Close()
             Assert.Equal("Robina.Tjm", Trim(Restarted().Character2))
             F = Main.Form1.DefInstance
+            F.ExitConfirm = False
             F.Show()
             Assert.Equal("ROBINA", F.AIname.Text)
             Assert.Equal("Robina.TJM", F.File1.SelectedItem)
@@ -286,6 +287,7 @@ Public Class Issue11Tests
             Assert.True(Main.Form1.DefInstance.Visible)
         Finally
             Answer.Dispose()
+            Main.Form1.DefInstance.ExitConfirm = False
             Main.Form1.DefInstance.Close()
         End Try
     End Sub

@@ -93,6 +93,11 @@ Public Class Issue12Tests
         ' The tray's Pause; the next file plays though the first was paused.
         F.Tray_Pause_Music.PerformClick()
         Assert.Equal("Playing Status: paused", F.lblPStat.Text)
+        ' The tray's Pause when paused resumes, and the next one pauses again.
+        F.Tray_Pause_Music.PerformClick()
+        Assert.Equal("Playing Status: playing", F.lblPStat.Text)
+        F.Tray_Pause_Music.PerformClick()
+        Assert.Equal("Playing Status: paused", F.lblPStat.Text)
         Press(F.B13_7)
         Assert.Equal(1, F.MediaList.SelectedIndex)
         Assert.Equal("Length: 00:30", F.lblDF.Text)
@@ -110,6 +115,12 @@ Public Class Issue12Tests
         Assert.True(F.B13_9.Enabled)
         Press(F.B13_3)
         Assert.Equal(0, F.MediaList.SelectedIndex)
+        ' Removing the entries: the next one plays, and with none left playback stops.
+        Press(F.B13_17)
+        Assert.Equal("Length: 00:30", F.lblDF.Text)
+        Press(F.B13_17)
+        Assert.Equal(0, F.MediaList.Items.Count)
+        Assert.Equal("Playing Status: stopped", F.lblPStat.Text)
     End Sub
 
     <Fact>

@@ -12,6 +12,8 @@ Public Class StartTests
         File.WriteAllText(Main.Module3.DPath & "/Data/AI Options/AIOptions.dat", Demo.PadRight(2) & Options.Substring(2))
         FileClose()
         Main.Module6.PrepareAIOptions()
+        ' Closed by the test as the restart closes it: the program's exit would end the test host.
+        Main.Form1.DefInstance.ExitConfirm = False
         Main.Form1.DefInstance.Show()
         Application.DoEvents()
         Return Main.Form1.DefInstance

@@ -97,7 +97,9 @@ Partial Friend Class Form1
 		
 		
 		' Every selection change, whether from a click, Next, Previous or Remove, reopens the file
-		' and starts playing it.
+		' and starts playing it. A change that leaves nothing selected (the selected entry
+		' removed) stops playback instead, as Remove does with nothing selected.
+		If MediaList.SelectedItem = "" Then B13_11_Click(sender, e) : Exit Sub
 		RMC.MediaFile = MediaList.SelectedItem
 		lblFilename.Text = "Filename: " & MediaList.SelectedItem
 		RMC.OpenMediaWin((VduScrn.Handle).ToInt32)
@@ -125,6 +127,9 @@ Partial Friend Class Form1
 			lblPStat.Text = "Playing Status: " & RMC.getPlayingStatus
 			Exit Sub
 		End If
+		' Resumed as Play resumes, so the next Pause pauses again.
+		B13_5.Enabled = True
+		B13_9.Enabled = False
 		RMC.resumeMovie()
 		RoboMedia.Enabled = True
 		lblPStat.Text = "Playing Status: " & RMC.getPlayingStatus
@@ -502,8 +507,8 @@ Partial Friend Class Form1
         End If
     End Sub
     Private Sub Form1_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' The first close only sets ExitConfirm and does not cancel. A later close runs the full
-        ' exit in Label20_Click.
+        ' A close runs the full exit in Label20_Click. The restart's close, with ExitConfirm
+        ' cleared, only sets it again, for the next window.
         If ExitConfirm = False Then
             ExitConfirm = True
         Else

@@ -331,9 +331,10 @@ Partial Friend Class Form1
     ''' </summary>
     Protected htmlDocActiveX As IHTMLDocument2
     ''' <summary>
-    ''' This starts as False until it is set.
+    ''' True: closing the window exits the program. The restart clears it before it closes the
+    ''' window.
     ''' </summary>
-    Public ExitConfirm As Boolean
+    Public ExitConfirm As Boolean = True
     Dim ExpWinNo As Integer
     Dim LastFocusedWindow As String
     Dim LastFocusedWindowNo As String
@@ -362,7 +363,7 @@ Partial Friend Class Form1
     ''' IntPtr.Zero for phiconLarge asks for no large icons. Every handle that comes back belongs to
     ''' the caller and must be passed to DestroyIcon exactly once.
     ''' </summary>
-    <DllImport("shell32.dll", EntryPoint:="ExtractIconEx", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport("shell32.dll", EntryPoint:="ExtractIconEx", CallingConvention:=CallingConvention.StdCall)>
     Private Shared Function ExtractSmallIconEx(ByVal lpszFile As String, ByVal nIconIndex As Integer, ByVal phiconLarge As IntPtr, ByVal phiconSmall() As IntPtr, ByVal nIcons As Integer) As Boolean
     End Function
     ''' <summary>
@@ -370,7 +371,7 @@ Partial Friend Class Form1
     ''' or has been cloned. Icon.FromHandle does not take ownership, so destroying the handle first
     ''' leaves that Icon pointing at a freed handle.
     ''' </summary>
-    <DllImport("user32", EntryPoint:="DestroyIcon", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport("user32", EntryPoint:="DestroyIcon", CallingConvention:=CallingConvention.StdCall)>
     Private Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
     End Function
 
