@@ -128,6 +128,10 @@ Namespace Global.System.Data.OleDb
             Return Rdr.Read()
         End Function
 
+        Public Sub Close()
+            Rdr.Close()
+        End Sub
+
         Default Public ReadOnly Property Item(ByVal Name As String) As Object
             Get
                 Return Rdr(Name)

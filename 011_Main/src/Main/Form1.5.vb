@@ -725,9 +725,9 @@ Partial Friend Class Form1
 
     Sub PagesBrowserLoad()
 
-        ' With Resume Next, any failure below is skipped silently and the rest still runs. That
-        ' includes a missing file, a bad connection or a missing table, and the page buttons still
-        ' get disabled.
+        ' With Resume Next, any failure below is skipped and the rest still runs. That includes a
+        ' missing file, a bad connection or a missing table, and the page buttons still get
+        ' disabled; the last failure is shown at the end.
         On Error Resume Next
 
         ' The row count uses its own OleDb connection, which is closed again below. PBrowseCon
@@ -770,6 +770,7 @@ Partial Friend Class Form1
         B8_3.Enabled = False
         B8_7.Enabled = False
         B8_9.Enabled = PBCurrRec > 1
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
     End Sub
 
     Sub ShowPageBrowser()
@@ -782,7 +783,7 @@ Partial Friend Class Form1
     End Sub
 
     Sub SavePageBrowser()
-        ' Any error ends the sub without a message, so a failed save is not reported to the user.
+        ' Any error ends the sub and is shown to the user.
         On Error GoTo ErrorH
 
         PBrowseRec.Fields.Item(0).Value = Me.Text1.Text
@@ -791,7 +792,7 @@ Partial Friend Class Form1
 
         Exit Sub
 ErrorH:
-
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
     End Sub
 
     Private Sub PageNumber_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PageNumber.Click

@@ -277,8 +277,10 @@ Partial Friend Class Form1
 	Private Sub Button12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button12.Click
         MsgBox("Before importing another Learning file, the current Learning file will be replaced." & Chr(13) & "If you want to save current file, choose (Backup Learning File)", MsgBoxStyle.OkOnly, "Before importing ...")
 		MainSDLG.Title = "Please select the path of Learning file to import"
-        ' The chosen file is the copy source here, so no overwrite prompt is needed.
+        ' The chosen file is the copy source here, so no overwrite prompt is needed, and it must
+        ' exist.
         MainSDLG.OverwritePrompt = False
+        MainSDLG.CheckFileExists = True
 
 		If MainSDLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			' Learned.Dat itself is rejected, however the dialog writes its path. The copy replaces
@@ -298,6 +300,7 @@ Partial Friend Class Form1
         ' The chosen file is the copy target and File.Copy overwrites it, so the dialog asks
         ' first.
         MainSDLG.OverwritePrompt = True
+        MainSDLG.CheckFileExists = False
 
 		If MainSDLG.ShowDialog() = Windows.Forms.DialogResult.OK Then
 			If Path.GetFullPath(MainSDLG.FileName) = Path.GetFullPath(DPath & "\Data\Dialogue\Learned.Dat") Then

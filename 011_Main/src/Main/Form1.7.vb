@@ -231,13 +231,16 @@ Partial Friend Class Form1
         Prepare_Tray_Options()
         Dim MyRobotIcon As New Icon(DPath & "\Data\AI Options\Robo.ico")
         Dim MyRobotDisabledIcon As New Icon(DPath & "\Data\AI Options\Robo Disabled.ico")
+        ' The icon shown before and the one not shown are freed.
+        Dim OldIcon As Icon = SystemTray.Icon
         ' SpeechRecog "1" means recognition is off. Tray_Chat_Click stores "1" when it unchecks
         ' chat.
         If Trim(OPTIONS.SpeechRecog) = 1 Then
-            SystemTray.Icon = MyRobotDisabledIcon
+            SystemTray.Icon = MyRobotDisabledIcon : MyRobotIcon.Dispose()
         Else
-            SystemTray.Icon = MyRobotIcon
+            SystemTray.Icon = MyRobotIcon : MyRobotDisabledIcon.Dispose()
         End If
+        If Not OldIcon Is Nothing Then OldIcon.Dispose()
         Form5.DefInstance.ScreenProp.RestoreDisplayMode()
         ' With DmoCon "1", chat, options, media and history are locked, and Features and Register
         ' are shown instead.
@@ -364,8 +367,8 @@ Partial Friend Class Form1
 	
 	Private Sub CharacterMenu_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs)
 		
-		' Any failure, for example in loadRobo, is swallowed. Fields already changed stay changed
-		' in memory, but FilePut is skipped.
+		' A failure, for example in loadRobo, is shown, and the options are read back as they were
+		' saved.
 		Try
 			OPTIONS.Character1 = CStr(1)
 			' The ".Tjm" suffix is added back to the menu text. Windows file names ignore case, so
@@ -380,28 +383,33 @@ Partial Friend Class Form1
 			File1.SelectedIndex = File1.FindStringExact(Trim(OPTIONS.Character2))
 			CrctrP.Enabled = File1.SelectedIndex > 0
 			CrctrN.Enabled = File1.SelectedIndex + 1 < File1.Items.Count
-		Catch
+		Catch ex As Exception
+			FileGet(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
+			MsgBox(ex.Message)
 		End Try
 	End Sub
 	
 	Private Sub Tray_Chat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Chat.Click
 		Dim MyRobotIcon As New Icon(DPath & "\Data\AI Options\Robo.ico")
 		Dim MyRobotDisabledIcon As New Icon(DPath & "\Data\AI Options\Robo Disabled.ico")
+		' The icon shown before and the one not shown are freed.
+		Dim OldIcon As Icon = SystemTray.Icon
 		' A checked item means recognition is on, so this branch turns it off and stores "1".
 		If Tray_Chat.Checked = True Then
 			Tray_Chat.Checked = False
-			SystemTray.Icon = MyRobotDisabledIcon
+			SystemTray.Icon = MyRobotDisabledIcon : MyRobotIcon.Dispose()
             SpeechRECPrepare() : fRecoEnabled = False
             OPTIONS.SpeechRecog = CStr(1)
             Grammar.DictationSetState(SpeechLib.SpeechRuleState.SGDSInactive)
         Else
             Tray_Chat.Checked = True
-            SystemTray.Icon = MyRobotIcon
+            SystemTray.Icon = MyRobotIcon : MyRobotDisabledIcon.Dispose()
             OPTIONS.SpeechRecog = CStr(0)
             fRecoEnabled = True : SpeechRECPrepare()
             ' ControlRecognition runs only while Panel1_1 is shown.
             If Panel1_1.Visible = True Then ControlRecognition()
 		End If
+		If Not OldIcon Is Nothing Then OldIcon.Dispose()
 		FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
         Text2.Focus()
     End Sub

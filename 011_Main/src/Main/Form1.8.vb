@@ -402,6 +402,8 @@ Private Sub ShellIcon(ByVal StartIndex As Integer, ByVal qty As Integer)
         ' Convert each icon handle into an icon object and add
         ' it to the image list
         ShellImages.Images.Add(System.Drawing.Icon.FromHandle(icons(i)))
+        ' The image list keeps its own copy, so the handle is freed.
+        DestroyIcon(icons(i))
     Next
 End Sub
 

@@ -451,6 +451,7 @@ Skip:
                 AddHandler OP_Menu.Click, AddressOf OperationItem_Click
             End If
         Loop
+        DR.Close() : OFConn.Close()
     End Sub
 
     Private Sub OperationItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
