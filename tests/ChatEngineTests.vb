@@ -82,6 +82,8 @@ Public Class ChatEngineTests
     Public Sub CalculatorWorksOutTheSumAndRefusesAHalfOne()
         Dim AI As AIBC.AIBC = Engine()
         Assert.Equal("2+3 = 5", Ask(AI, "WHAT IS 2 PLUS 3"))
+        Assert.Equal("16+2 = 18", Ask(AI, "WHAT IS SIXTEEN PLUS TWO"))
+        Assert.Equal("1+2+3 = 6", Ask(AI, "WHAT IS 1 PLUS 2 PLUS 3"))
         Assert.Equal("I CAN'T CALCULATE THIS EQUATION, BE SURE THAT YOU TYPED IT RIGHT.", Ask(AI, "5 PLUS"))
     End Sub
 

@@ -1438,7 +1438,8 @@ ExtraConv:
     End Sub
 
     ''' <summary>
-    ''' Order matters: TIMES is replaced before TIME, otherwise TIMES would become "*S". Each pass
+    ''' Order matters: TIMES is replaced before TIME, otherwise TIMES would become "*S", and the teen
+    ''' and tens words before the units, otherwise SIXTEEN would become "6TEEN". Each pass
     ''' upper-cases first, so mixed-case input is converted too. These are plain substring matches
     ''' and also fire inside longer words.
     ''' </summary>
@@ -1450,16 +1451,6 @@ ExtraConv:
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "TIME", "*")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "DIVIDE", "/")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "POWER", "^")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "ZERO", "0")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "ONE", "1")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "TWO", "2")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "THREE", "3")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "FOUR", "4")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "FIVE", "5")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "SIX", "6")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "SEVEN", "7")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "EIGHT", "8")
-        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "NINE", "9")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "TEN", "10")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "ELEVEN", "11")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "TWELVE", "12")
@@ -1478,6 +1469,16 @@ ExtraConv:
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "SEVENTY", "70")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "EIGHTY", "80")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "NINETY", "90")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "ZERO", "0")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "ONE", "1")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "TWO", "2")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "THREE", "3")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "FOUR", "4")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "FIVE", "5")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "SIX", "6")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "SEVEN", "7")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "EIGHT", "8")
+        MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "NINE", "9")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "HUNDRED", "100")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "THOUSAND", "1000")
         MathText.Text = System.Text.RegularExpressions.Regex.Replace(UCase(MathText.Text), "MILLION", "1000000")
@@ -1497,10 +1498,10 @@ ExtraConv:
 
     ''' <summary>
     ''' Reads the converted input left to right. Digits build the current number; the first operator
-    ''' stores the number before it in MathRes; the calculation runs once the last character is
-    ''' reached. "12 PLUS 5" becomes "12 + 5", giving MathReq "12+5" and MathRes "17". An exception,
-    ''' such as an operator with no number on one side, ends the pass without setting SpecOP or
-    ''' MathCheck.
+    ''' stores the number before it in MathRes; each later operator first applies the pending one, and
+    ''' the last runs once the last character is reached. "12 PLUS 5" becomes "12 + 5", giving
+    ''' MathReq "12+5" and MathRes "17". An exception, such as an operator with no number on one
+    ''' side, ends the pass without setting SpecOP or MathCheck.
     ''' </summary>
     Public Sub MathEngine()
         Dim number As Char
@@ -1527,6 +1528,7 @@ LoopMath:
                     End If
                     If SecNo = True Then
                         If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
+                            MathConv()
                             M_o = number.ToString
                             M_f = ""
                         Else
