@@ -78,6 +78,12 @@ Public Class ChatEngineTests
         Assert.Equal("DO YOU WANT ME TO BE TIRED", Ask(AI, "ARE YOU TIRED"))
     End Sub
 
+    ' "YOU," is no whole word, so only the loose pass finds each word of "HOW OLD YOU" on its own.
+    <Fact>
+    Public Sub LoosePassFindsEachRequestWordApart()
+        Assert.Equal("I AM AS OLD AS THIS PROGRAM.", Ask(Engine(), "HOW OLD ARE YOU, FRIEND"))
+    End Sub
+
     <Fact>
     Public Sub CalculatorWorksOutTheSumAndRefusesAHalfOne()
         Dim AI As AIBC.AIBC = Engine()

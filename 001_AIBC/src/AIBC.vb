@@ -550,9 +550,9 @@ NEWREQ:
                         Breq = Dreq - Areq
                     Else
                         AIText.SelectionStart = Areq - 1
-                        Breq = Dreq - Areq - 1
+                        Breq = Dreq - Areq
                     End If
-                    Areq = Dreq
+                    Areq = Dreq + 1
                 Else
                     If Areq = 1 Then
                         AIText.SelectionStart = 0
