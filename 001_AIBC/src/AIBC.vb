@@ -460,6 +460,7 @@ NEWREQ:
             AIConn.Close()
 
         Catch ex As Exception
+            AIConn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -523,6 +524,7 @@ NEWREQ:
             AIConn.Close()
 
         Catch ex As Exception
+            AIConn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -581,6 +583,7 @@ NEWREQ:
             AIConn.Close()
 
         Catch ex As Exception
+            AIConn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -641,6 +644,7 @@ NEWREQ:
             AIConn.Close()
 
         Catch ex As Exception
+            AIConn.Close()
             MsgBox(ex.Message)
         End Try
     End Sub
@@ -2184,11 +2188,11 @@ EXT:
 
         AIText.Text = Thing_Opposited
 
+        If Opposite_Thing = "" Then Opposite_Tools("INFRA", "ULTRA") Else Exit Sub
         If Opposite_Thing = "" Then Opposite_Tools("IN", "OUT") Else Exit Sub
         If Opposite_Thing = "" Then Opposite_Tools("UP", "DOWN") Else Exit Sub
         If Opposite_Thing = "" Then Opposite_Tools("LEFT", "RIGHT") Else Exit Sub
         If Opposite_Thing = "" Then Opposite_Tools("ON", "OFF") Else Exit Sub
-        If Opposite_Thing = "" Then Opposite_Tools("INFRA", "ULTRA") Else Exit Sub
         If Opposite_Thing = "" Then Opposite_Tools("OVER", "BELOW") Else Exit Sub
         If Opposite_Thing = "" Then Text1.Text = "I THINK I CAN'T KNOW WHAT IS THE OPPOSITE OF " & Thing_Opposited & " AS I'M NOT ENGLISH PROFESSOR I AM JUST A BOT, YEA I KNOW THE OPPOSITE OF BAD IS GOOD, HUGE IS TINY BUT NOT TO THAT FAR LIMIT "
 
