@@ -78,10 +78,18 @@ Public Class ChatEngineTests
         Assert.Equal("DO YOU WANT ME TO BE TIRED", Ask(AI, "ARE YOU TIRED"))
     End Sub
 
+    ' "YOU," is no whole word, so only the loose pass finds each word of "HOW OLD YOU" on its own.
+    <Fact>
+    Public Sub LoosePassFindsEachRequestWordApart()
+        Assert.Equal("I AM AS OLD AS THIS PROGRAM.", Ask(Engine(), "HOW OLD ARE YOU, FRIEND"))
+    End Sub
+
     <Fact>
     Public Sub CalculatorWorksOutTheSumAndRefusesAHalfOne()
         Dim AI As AIBC.AIBC = Engine()
         Assert.Equal("2+3 = 5", Ask(AI, "WHAT IS 2 PLUS 3"))
+        Assert.Equal("16+2 = 18", Ask(AI, "WHAT IS SIXTEEN PLUS TWO"))
+        Assert.Equal("1+2+3 = 6", Ask(AI, "WHAT IS 1 PLUS 2 PLUS 3"))
         Assert.Equal("I CAN'T CALCULATE THIS EQUATION, BE SURE THAT YOU TYPED IT RIGHT.", Ask(AI, "5 PLUS"))
     End Sub
 
@@ -90,7 +98,8 @@ Public Class ChatEngineTests
         Dim AI As AIBC.AIBC = Engine()
         Assert.Equal("YES, THE CAPITAL OF FRANCE IS PARIS", Ask(AI, "IS PARIS THE CAPITAL OF FRANCE"))
         Assert.Equal("NO, THE CAPITAL OF ITALY IS ROME", Ask(AI, "WHAT IS THE CAPITAL OF ITALY"))
-        Assert.Contains("THE COUNTRY OF PARIS IS FRANCE", Ask(AI, "WHAT IS THE COUNTRY OF PARIS"))
+        Assert.Equal("YES, THE COUNTRY OF PARIS IS FRANCE", Ask(AI, "IS FRANCE THE COUNTRY OF PARIS"))
+        Assert.Equal("NO, THE COUNTRY OF PARIS IS FRANCE", Ask(AI, "WHAT IS THE COUNTRY OF PARIS"))
         Assert.Contains("THE COLOR OF THE SKY", Ask(AI, "WHAT IS THE COLOR OF THE SKY"))
         Assert.Contains("BLUE", Ask(AI, "WHAT IS THE COLOR OF THE SKY"))
         Assert.Contains("IS BAD", Ask(AI, "WHAT IS THE OPPOSITE OF GOOD"))
