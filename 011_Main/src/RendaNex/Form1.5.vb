@@ -348,6 +348,7 @@ Partial Friend Class Form1
         Label19.Image = IMChange1
         Label20.Image = IMChange13
         Label24.Image = IMChange15
+        Label5.Text = "Start RoboMatic Media Center"
         WavFile = "M_Move"
         PlaySound1()
     End Sub

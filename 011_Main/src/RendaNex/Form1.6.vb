@@ -179,9 +179,8 @@ Partial Friend Class Form1
 		PAGERECORDLEN = Len(SHEAT_RenamedPAGE)
 		PAGEFILENUM = FreeFile()
 		
-		' This is a relative path, resolved against the current directory. The delete code
-		' rebuilds the file under VB6.GetPath, so both refer to one file only when the current
-		' directory is the application folder.
+		' This is a relative path, resolved against the current directory, as in the delete and
+		' exit code.
 		FileOpen(PAGEFILENUM, "RMWP.TIC", OpenMode.Random, , , PAGERECORDLEN)
 		
 		PAGECURRENTRECORD = 1
@@ -439,12 +438,12 @@ Partial Friend Class Form1
 			CLOSEFERERR(0) = PAGEFILENUM
 			' Each file number is closed before Kill or Rename touches its file.
 			FileClose(CLOSEFERERR)
-			Kill(VB6.GetPath & "\" & "RMWP.TIC")
+			Kill("RMWP.TIC")
 			CLOSEFERERR(0) = PageBTMPFILENUM
 			FileClose(CLOSEFERERR)
-			Rename(VB6.GetPath & "\" & "RMWP.TMP", VB6.GetPath & "\" & "RMWP.Tic")
+			Rename(VB6.GetPath & "\" & "RMWP.TMP", "RMWP.TIC")
 			PAGEFILENUM = FreeFile()
-			FileOpen(PAGEFILENUM, VB6.GetPath & "\" & "RMWP.Tic", OpenMode.Random, , , PAGERECORDLEN)
+			FileOpen(PAGEFILENUM, "RMWP.TIC", OpenMode.Random, , , PAGERECORDLEN)
 			PAGELASTRECORD = PAGELASTRECORD - 1
 			
 			' At least one record is always kept, so ShowPageBrowser has a record to read.
@@ -490,10 +489,13 @@ Partial Friend Class Form1
 			VisualShutdown = True
 			VisualTitle.Text = "Please wait while searching your system fonts ..."
 			
+			' AllFonts is used up as the loop reads it, so it is kept here and given back after
+			' the loop; the lists are filled afresh on each opening.
+			Dim FontList As String = FontCounter1.AllFonts
+			YourFo.Items.Clear() : RoboFo.Items.Clear()
 			Do
 				' Font names are separated by " + ". When no separator is left, i is 0 and the
-				' whole remainder is taken as the last name. AllFonts is used up as the loop reads
-				' it.
+				' whole remainder is taken as the last name.
 				i = InStr(i + 1, FontCounter1.AllFonts, " + ")
 				Dim xx As Integer = i
 				If i = 0 Then xx = Len(FontCounter1.AllFonts) + 3
@@ -506,6 +508,7 @@ Partial Friend Class Form1
 				' The list was just shortened, so the search starts again from the beginning.
 				i = 0
 			Loop 
+			FontCounter1.AllFonts = FontList
 			ShowAIOptions()
 			File1.Path = VB6.GetPath & "\Data\Anim\"
 			File1.SelectedItem = Trim(OPTIONS.Character2)

@@ -194,8 +194,9 @@ SAIB:
 				If SuccessToFind = True And Text1.Text = Trim(" ") Then SuccessTellBef2 = True
 				TellingBefore()
 			End If
-			' A hit with an empty reply resets the rank and searches the AIBase again.
-			If SuccessToFind = True And Text1.Text = Trim(" ") Then RespondRank = 1 : GoTo OpsF
+			' A hit with an empty reply resets the rank and searches the AIBase again, when the
+			' record has a first reply for that search to give; else it would never end.
+			If SuccessToFind = True And Text1.Text = Trim(" ") And Trim(TMPAI.Respond1) <> "" Then RespondRank = 1 : GoTo OpsF
 
 
 			Trim(Label10.Text)

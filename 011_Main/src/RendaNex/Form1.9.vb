@@ -44,7 +44,8 @@ Partial Friend Class Form1
         If DAATI = 0 Then MouseOver()
     End Sub
     ''' <summary>
-    ''' The first close request only sets ExitConfirm; Label20_Click runs only on a later request.
+    ''' ExitConfirm starts True, so a close runs the exit in Label20_Click. Only the restart sets it
+    ''' False before closing the old window, and that close just sets it back.
     ''' </summary>
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         If ExitConfirm = False Then

@@ -133,7 +133,7 @@ Recoerror:
         ' fGrammarLoaded stays False.
         If Err.Number Then
             On Error GoTo GramError
-            Grammar.CmdLoadFromFile(GetPath() + "sol.xml", SpeechLoadOption.SLODynamic)
+            Grammar.CmdLoadFromFile(GetPath() + "\sol.xml", SpeechLoadOption.SLODynamic)
         End If
         ' Rule id 0 applies to all top-level rules, so command rules stay inactive and only
         ' dictation is used.
@@ -342,9 +342,9 @@ ThisIsTheRespond:
     End Sub
     Public TheLastSearch As Boolean = False
     ''' <summary>
-    ''' A record matches only when every one of Request1 to Request9 is found in Text2 as a whole
-    ''' word. Padding both the sentence and each keyword with spaces is what keeps "IT" from
-    ''' matching inside "WAIT".
+    ''' A record matches only when Request1 and every other keyword that is not blank are found in
+    ''' Text2 as whole words. Padding both the sentence and each keyword with spaces is what keeps
+    ''' "IT" from matching inside "WAIT".
     ''' </summary>
     Public Sub SearchLevels()
         ' A file shorter than one record still has record 1 read.
@@ -352,14 +352,14 @@ ThisIsTheRespond:
         For AIRECNUM = 1 To AILASTRECORD
             FileGet(AINUM, TMPAI, AIRECNUM)
             If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request1)) & " ", CompareMethod.Text) Then
-                If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request2)) & " ", CompareMethod.Text) Then
-                    If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request3)) & " ", CompareMethod.Text) Then
-                        If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request4)) & " ", CompareMethod.Text) Then
-                            If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request5)) & " ", CompareMethod.Text) Then
-                                If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request6)) & " ", CompareMethod.Text) Then
-                                    If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request7)) & " ", CompareMethod.Text) Then
-                                        If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request8)) & " ", CompareMethod.Text) Then
-                                            If InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request9)) & " ", CompareMethod.Text) Then
+                If Trim(TMPAI.Request2) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request2)) & " ", CompareMethod.Text) Then
+                    If Trim(TMPAI.Request3) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request3)) & " ", CompareMethod.Text) Then
+                        If Trim(TMPAI.Request4) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request4)) & " ", CompareMethod.Text) Then
+                            If Trim(TMPAI.Request5) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request5)) & " ", CompareMethod.Text) Then
+                                If Trim(TMPAI.Request6) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request6)) & " ", CompareMethod.Text) Then
+                                    If Trim(TMPAI.Request7) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request7)) & " ", CompareMethod.Text) Then
+                                        If Trim(TMPAI.Request8) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request8)) & " ", CompareMethod.Text) Then
+                                            If Trim(TMPAI.Request9) = "" Or InStr(" " & UCase(Form1.DefInstance.Text2.Text) & " ", " " & UCase(Trim(TMPAI.Request9)) & " ", CompareMethod.Text) Then
                                                 SuccessToFind = -1
                                                 Exit For
                                             End If

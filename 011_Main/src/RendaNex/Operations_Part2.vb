@@ -45,7 +45,7 @@ Module Operations_Part2
     Declare Function GetParent Lib "user32.dll" (ByVal hwnd As Integer) As Integer
     Public Declare Function GetVersionEx Lib "kernel32.dll" Alias "GetVersionExA" (ByRef osvi As OSVersionInfo) As Boolean
     Declare Ansi Function GetDiskFreeSpace Lib "kernel32" Alias "GetDiskFreeSpaceA" (ByVal lpRootPathName As String, ByRef lpSectorsPerCluster As Integer, ByRef lpBytesPerSector As Integer, ByRef lpNumberOfFreeClusters As Integer, ByRef lpTotalNumberOfClusters As Integer) As Integer
-    Declare Ansi Function GetDiskFreeSpaceEx Lib "kernel32" Alias "GetDiskFreeSpaceExA" (ByVal lpRootPathName As String, ByRef lpFreeBytesAvailableToCaller As Integer, ByRef lpTotalNumberOfBytes As Integer, ByRef lpTotalNumberOfFreeBytes As UInteger) As Integer
+    Declare Ansi Function GetDiskFreeSpaceEx Lib "kernel32" Alias "GetDiskFreeSpaceExA" (ByVal lpRootPathName As String, ByRef lpFreeBytesAvailableToCaller As Long, ByRef lpTotalNumberOfBytes As Long, ByRef lpTotalNumberOfFreeBytes As Long) As Integer
     Declare Ansi Function GetDriveType Lib "kernel32" Alias "GetDriveTypeA" (ByVal nDrive As String) As Integer
     Private Declare Ansi Sub keybd_event Lib "user32" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
 
@@ -285,8 +285,8 @@ LOOPPART:
         Dim Rvalue As Integer = GetDiskFreeSpace(Drive, Ty, Sc, Np, Ly)
         Dim Result1 As Integer
         Dim Drive1 As String = Chr(DriveLetter) & ":\"
-        Dim Fc, Bn As Integer
-        Dim Lp As UInteger
+        Dim Fc, Bn As Long
+        Dim Lp As Long
         ' Lp receives the total free bytes; Fc and Bn receive the caller's free bytes and the
         ' total size.
         Result1 = GetDiskFreeSpaceEx(Drive1, Fc, Bn, Lp)
@@ -544,6 +544,7 @@ DONE:
         ' The Windows key is pressed first and released last so that M arrives as Win+M.
         keybd_event(VK_LWIN, 0, 0, 0)
         keybd_event(VK_M, 0, 0, 0)
+        keybd_event(VK_M, 0, KEYEVENTF_KEYUP, 0)
         keybd_event(VK_LWIN, 0, KEYEVENTF_KEYUP, 0)
     End Sub
 
