@@ -115,7 +115,7 @@ ReSp:
 		Text2.Text = Replace(Text2.Text, "WE 'RE", "WE'RE")
 		Text2.Text = Replace(Text2.Text, "YOU 'RE", "YOU'RE")
 		Text2.Text = Replace(Text2.Text, "I 'D", "I'D")
-		Text2.Text = Replace(Text2.Text, "LETS", "LET'S")
+		Text2.Text = Trim(Replace(" " & Text2.Text & " ", " LETS ", " LET'S "))
 		' Blank or "." input skips all replies but is still cleared below.
 		If Trim(Text2.Text) = Trim(" ") Or Trim(Text2.Text) = "." Then
 		Else
@@ -199,7 +199,7 @@ SAIB:
 			If SuccessToFind = True And Text1.Text = Trim(" ") And Trim(TMPAI.Respond1) <> "" Then RespondRank = 1 : GoTo OpsF
 
 
-			Trim(Label10.Text)
+			Label10.Text = Trim(Label10.Text)
 			' FirstName is the text before the first space, or the whole label when it has no
 			' space.
 			If InStr(Label10.Text, " ") <> 0 Then

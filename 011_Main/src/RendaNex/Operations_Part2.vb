@@ -460,6 +460,9 @@ DONE:
 YES:
         CopyingThing = AllCopyingThings.Items.Item(CopyingThingNo)
         Form1.DefInstance.FolderDia1.Description = "Please, select destination to paste"
+        If ContinueProcess Then
+            GoTo CONTINUEHERE
+        End If
         ' Only the first item shows the destination dialog; at later indexes the previously
         ' selected path is reused.
         If CopyingThingNo > 0 Then
