@@ -115,7 +115,7 @@ ReSp:
 		Text2.Text = Replace(Text2.Text, "WE 'RE", "WE'RE")
 		Text2.Text = Replace(Text2.Text, "YOU 'RE", "YOU'RE")
 		Text2.Text = Replace(Text2.Text, "I 'D", "I'D")
-		Text2.Text = Replace(Text2.Text, "LETS", "LET'S")
+		Text2.Text = Trim(Replace(" " & Text2.Text & " ", " LETS ", " LET'S "))
 		' Blank or "." input skips all replies but is still cleared below.
 		If Trim(Text2.Text) = Trim(" ") Or Trim(Text2.Text) = "." Then
 		Else
@@ -194,11 +194,12 @@ SAIB:
 				If SuccessToFind = True And Text1.Text = Trim(" ") Then SuccessTellBef2 = True
 				TellingBefore()
 			End If
-			' A hit with an empty reply resets the rank and searches the AIBase again.
-			If SuccessToFind = True And Text1.Text = Trim(" ") Then RespondRank = 1 : GoTo OpsF
+			' A hit with an empty reply resets the rank and searches the AIBase again, when the
+			' record has a first reply for that search to give; else it would never end.
+			If SuccessToFind = True And Text1.Text = Trim(" ") And Trim(TMPAI.Respond1) <> "" Then RespondRank = 1 : GoTo OpsF
 
 
-			Trim(Label10.Text)
+			Label10.Text = Trim(Label10.Text)
 			' FirstName is the text before the first space, or the whole label when it has no
 			' space.
 			If InStr(Label10.Text, " ") <> 0 Then
