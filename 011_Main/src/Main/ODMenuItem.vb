@@ -36,11 +36,11 @@ Public Class ODMenuItem
     Private m_RTLMenu As Boolean
 
     'Declarations for XP Specific colors
-    <DllImport("uxtheme.dll", EntryPoint:="IsAppThemed", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport("uxtheme.dll", EntryPoint:="IsAppThemed", CallingConvention:=CallingConvention.StdCall)>
     Private Shared Function IsAppThemed() As Boolean
     End Function
 
-    <DllImport("user32.dll", EntryPoint:="GetSysColor", CallingConvention:=CallingConvention.Cdecl)>
+    <DllImport("user32.dll", EntryPoint:="GetSysColor", CallingConvention:=CallingConvention.StdCall)>
     Private Shared Function GetSysColor(ByVal index As Integer) As Integer
     End Function
 
@@ -58,9 +58,8 @@ Public Class ODMenuItem
     Public Sub New(ByVal [text] As String, ByVal image As Image,
     ByVal [onClick] As EventHandler, ByVal shortcut As Shortcut)
 
-        ' Some versions of pinvoke.net's declarations do not include the required "CallingConvention"
-        ' add ", CallingConvention = System.Runtime.InteropServices.CallingConvention.Cdecl" after  
-        ' "EntryPoint:="IsAppThemed"" in list above.
+        ' IsAppThemed and GetSysColor, like the other Windows API functions, use the stdcall
+        ' convention, which their declarations above name.
 
         'call MyBase (MenuItem) passing the Text, Onclick and Shortcut
         MyBase.New([text], [onClick], shortcut)
