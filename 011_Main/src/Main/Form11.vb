@@ -496,8 +496,9 @@ Friend Class Form11
         ShowAEHOpCurrentRecord()
         ScrollRecogST()
         ShowAEHStCurrentRecord()
-        ' After clearing there is only one page, so both page buttons are turned off.
-        HISBUTTON5.Enabled = False
+        ' The view is on the last page: one page after the guest's history is cleared, while a
+        ' user's pages stay, so Previous is on only when pages come before it.
+        HISBUTTON5.Enabled = AEHCurrentRecord > 1
         HISBUTTON2.Enabled = False
     End Sub
 

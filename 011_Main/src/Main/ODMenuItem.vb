@@ -75,8 +75,7 @@ Public Class ODMenuItem
         m_Image = image
 
         'For WinXP, get different MenuBar and Highlight Colors
-        If Environment.OSVersion.Version.Major >= 5 _
-        And Environment.OSVersion.Version.Minor >= 1 Then
+        If Environment.OSVersion.Version >= New Version(5, 1) Then
             If IsAppThemed() Then
                 Dim clrTmp As Color = Color.FromArgb(GetSysColor(ODMenuItem.COLOR_MENUBAR))
                 ' GetSysColor returns a COLORREF laid out as 0x00BBGGRR, which FromArgb reads as
@@ -170,8 +169,7 @@ Public Class ODMenuItem
     ''' hold it; this check, ResetHiliteColor and the constructor must derive the same color.
     ''' </summary>
     Private Function ShouldSerializeHiliteColor() As Boolean
-        If Environment.OSVersion.Version.Major >= 5 _
-        And Environment.OSVersion.Version.Minor >= 1 Then
+        If Environment.OSVersion.Version >= New Version(5, 1) Then
             If IsAppThemed() Then
                 Dim clrTmp As Color = Color.FromArgb(GetSysColor(ODMenuItem.COLOR_MENUHILIGHT))
                 Dim clrDefault = Color.FromArgb(255, clrTmp.B, clrTmp.G, clrTmp.R)
@@ -187,8 +185,7 @@ Public Class ODMenuItem
     Private Sub ResetHiliteColor()
         Dim clrDefault As Color = SystemColors.Highlight
         'For WinXP, get different Highlight Color
-        If Environment.OSVersion.Version.Major >= 5 _
-        And Environment.OSVersion.Version.Minor >= 1 Then
+        If Environment.OSVersion.Version >= New Version(5, 1) Then
             If IsAppThemed() Then
                 Dim clrTmp As Color = Color.FromArgb(GetSysColor(ODMenuItem.COLOR_MENUHILIGHT))
                 clrDefault = Color.FromArgb(255, clrTmp.B, clrTmp.G, clrTmp.R)
@@ -397,6 +394,7 @@ Public Class ODMenuItem
         'redraw bounds for window menu
         If Me.WindowMenu Then
             ' Main-menu items have no side bar, so the full width is filled with the bar color.
+            myBackBrush.Dispose()
             myBackBrush = New SolidBrush(m_BarColor)
             myBounds.X -= 24
             myBounds.Width += 24
@@ -609,12 +607,14 @@ Public Class ODMenuItem
         'change forecolor if selected or coming to focus
         If (e.State And DrawItemState.Selected) <> 0 _
         Or (e.State And DrawItemState.HotLight) <> 0 Then
+            myBrush.Dispose()
             myBrush = New SolidBrush(SystemColors.HighlightText)
         End If
 
         'change FORECOLOR when menu item is disabled
         If (e.State And DrawItemState.Disabled) Then
             ' Checked after the selection test, so a disabled item is gray even while selected.
+            myBrush.Dispose()
             myBrush = New SolidBrush(SystemColors.GrayText)
         End If
 

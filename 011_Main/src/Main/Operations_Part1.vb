@@ -16,6 +16,8 @@ Module Operations_Part1
 	Private FOUNDCD As Boolean
 	
 	Private Sub CheckCD()
+		' A drive found by an earlier scan may be gone, so each scan starts from none.
+		FOUNDCD = False
 Start: 
 		' GetDriveType returns 5 for a CD-ROM drive; the scan covers every letter from A (65) to Z
 		' (90).
