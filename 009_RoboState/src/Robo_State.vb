@@ -29,7 +29,9 @@ Partial Public Class Robo_State
         End If
         ' Lines drawn this way are lost on repaint; the Refresh below clears the trace once it
         ' passes the right edge.
-        Label1.CreateGraphics.DrawLine(pen, x1, y1, x2, y2)
+        Using G As Graphics = Label1.CreateGraphics
+            G.DrawLine(pen, x1, y1, x2, y2)
+        End Using
         x1 = x2
         y1 = y2
         If x1 > Label1.Width Then
