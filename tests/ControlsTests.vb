@@ -91,6 +91,16 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub AmAreTakesTheWordAfterTheVerbAndItsPronoun()
+        Dim t As New WindowsControlLibrary1.AM_ARE_Trans
+        t.PlugProtect = "SjklsadjasoOIPUSawkld"
+        t.Text2.Text = "IS SHE HAPPY"
+        t.Text1.Text = "SHE IS <AM>."
+        t.AM_ARE()
+        Assert.Equal("SHE IS HAPPY.", t.Text1.Text)
+    End Sub
+
+    <Fact>
     Public Sub AmAreQuestionNeedsNoKey()
         Dim t As New WindowsControlLibrary1.AM_ARE_Trans
         t.Text2.Text = "I AM TIRED"

@@ -60,6 +60,45 @@ Partial Public Class AM_ARE_Trans
             End If
         End If
 
+        ' For two-word keywords, SlctLen1 is the offset of the second word. The space search then
+        ' skips the inner space: "IS SHE" at position p is searched from p+3, the "S" of SHE.
+        SlctLen1 = 3
+        SrchFor1 = "AM I"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SrchFor1 = "IS SHE"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SrchFor1 = "IS HE"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SrchFor1 = "IS IT"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SlctLen1 = 4
+        SrchFor1 = "ARE YOU"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SrchFor1 = "ARE THEY"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
+        SrchFor1 = "ARE WE"
+        Convert_AM()
+        If AMfound Then
+            GoTo AM_EXT
+        End If
         ' With offset 0, the search for the following space starts at the keyword itself. A
         ' single-word keyword has no inner space, so the space found is the one right after it.
         SlctLen1 = 0
@@ -171,45 +210,6 @@ Partial Public Class AM_ARE_Trans
             GoTo AM_EXT
         End If
         SrchFor1 = "HE'S"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        ' For two-word keywords, SlctLen1 is the offset of the second word. The space search then
-        ' skips the inner space: "IS SHE" at position p is searched from p+3, the "S" of SHE.
-        SlctLen1 = 3
-        SrchFor1 = "AM I"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SrchFor1 = "IS SHE"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SrchFor1 = "IS HE"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SrchFor1 = "IS IT"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SlctLen1 = 4
-        SrchFor1 = "ARE YOU"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SrchFor1 = "ARE THEY"
-        Convert_AM()
-        If AMfound Then
-            GoTo AM_EXT
-        End If
-        SrchFor1 = "ARE WE"
         Convert_AM()
         If AMfound Then
             GoTo AM_EXT
