@@ -363,7 +363,7 @@ Partial Public Class frmExplore
         Dim Ret As Integer
 
         With struc
-            .hwnd = Me.Handle.ToInt32
+            .hwnd = Me.Handle
             ' Copied_Thing keeps the added backslash afterwards. Adding and then stripping it
             ' again gives the same pFrom on every later paste.
             If Strings.Right(Copied_Thing, 1) <> "\" Then

@@ -27,9 +27,10 @@ Public Const FOF_FILESONLY = &H80
 Public Const FOF_SIMPLEPROGRESS = &H100
 Public Const FOF_NOCONFIRMMKDIR = &H200
 
-'Structure that is used by the File Operation API
+'Structure that is used by the File Operation API, as shellapi.h lays it out for a 64-bit process
+'(this AnyCPU build runs as one on 64-bit Windows; 32-bit Windows packs it to 1 byte)
 Public Structure SHFILEOPSTRUCT
-Public hwnd As Integer 'Needed to display dialogue boxes
+Public hwnd As IntPtr 'Needed to display dialogue boxes
 Public wFunc As Integer 'File function code
 ''' <summary>
 ''' The list must end with two null characters, even for a single path.
@@ -37,9 +38,9 @@ Public wFunc As Integer 'File function code
 Public pFrom As String 'String containing the source file/directory
 '(can be delimited for multiple files by NULL and ended by 2 NULLs)
 Public pTo As String 'String containing the destination file/directory
-Public fFlags As Integer 'Flags that determine the file operations
+Public fFlags As Short 'Flags that determine the file operations
 Public fAnyOperationsAborted As Integer 'Used to check if the operation failed
-Public hNameMappings As Integer 'Used for renaming files (Destination names)
+Public hNameMappings As IntPtr 'Used for renaming files (Destination names)
 Public lpszProgressTitle As String 'Progress bar title
 End Structure
 

@@ -160,10 +160,11 @@ int GetDriveType(const char *root)
 }
 
 /* The file system's type from the mount table (the mount point that holds the path), its
- * identifier as the serial number. Linux keeps no volume label here, so the label is empty. The
- * flags come as a value, as the code declares them, and are not written. */
+ * identifier as the serial number. Linux keeps no volume label here, so the label is empty. A name
+ * that does not fit its buffer fails the call, as on Windows (ERROR_BAD_LENGTH). The file system
+ * flags are not written (nothing reads them). */
 int GetVolumeInformation(const char *root, char *label, int labelSize, unsigned *serial,
-                         unsigned *maxComponent, int flags, char *fsName, int fsNameSize)
+                         unsigned *maxComponent, unsigned *flags, char *fsName, int fsNameSize)
 {
     char buf[PATH_MAX], type[64] = "";
     size_t best = 0;
@@ -182,7 +183,7 @@ int GetVolumeInformation(const char *root, char *label, int labelSize, unsigned 
         endmntent(mounts);
     }
     if (label && labelSize > 0) label[0] = 0;
-    if (fsName && fsNameSize > 0) snprintf(fsName, fsNameSize, "%s", type);
+    if (fsName && fsNameSize > 0 && snprintf(fsName, fsNameSize, "%s", type) >= fsNameSize) return 0;
     if (serial) *serial = (unsigned)vfs.f_fsid;
     if (maxComponent) *maxComponent = (unsigned)vfs.f_namemax;
     (void)flags;
@@ -211,14 +212,23 @@ int CreateDirectoryA(const char *path, struct SECURITY_ATTRIBUTES sa)
 
 /* ---- shell32 ---- */
 
-/* SHFILEOPSTRUCT as the code's Structure marshals it: Integer hwnd and wFunc, String pointers,
- * Integer flags, in sequential layout with the platform's alignment. */
+/* SHFILEOPSTRUCTA as shellapi.h defines it: a 16-bit FILEOP_FLAGS, pointer-sized handles, packed
+ * to 1 byte on 32-bit Windows only, natural alignment on 64-bit. */
+#if __SIZEOF_POINTER__ == 4
+#pragma pack(push, 1)
+#endif
 struct SHFILEOPSTRUCT {
-    int hwnd, wFunc;
+    void *hwnd;
+    unsigned wFunc;
     const char *pFrom, *pTo;
-    int fFlags, fAnyOperationsAborted, hNameMappings;
+    unsigned short fFlags;
+    int fAnyOperationsAborted;
+    void *hNameMappings;
     const char *lpszProgressTitle;
 };
+#if __SIZEOF_POINTER__ == 4
+#pragma pack(pop)
+#endif
 
 #define FO_MOVE 1
 #define FO_COPY 2

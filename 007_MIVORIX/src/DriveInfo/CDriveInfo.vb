@@ -40,7 +40,7 @@ Public Class CDriveInfo
           ByVal VolumeSize As Integer, _
           ByRef VolumeSerialNumber As Integer, _
           ByRef maxComponentLength As Integer, _
-          ByVal FileSysFlags As Integer, _
+          ByRef FileSysFlags As Integer, _
           ByVal FileSystemName As StringBuilder, _
           ByVal FileSystemNameSize As Integer _
          ) As Boolean
@@ -105,10 +105,10 @@ Public Class CDriveInfo
         Dim sLabelBuffer, sFileSystemBuffer As StringBuilder
         Dim oDriveInfo As CDrive
 
-        ' Each buffer is passed with its own current Capacity as the size. The label and
-        ' file-system name the API writes are limited to what each buffer holds.
-        sLabelBuffer = New StringBuilder("")
-        sFileSystemBuffer = New StringBuilder("")
+        ' Each buffer is passed with its own Capacity as the size: MAX_PATH + 1, the most the API
+        ' writes (a name that does not fit fails the whole call).
+        sLabelBuffer = New StringBuilder(261)
+        sFileSystemBuffer = New StringBuilder(261)
 
         ' The raw type code is cast to CDrive.eDriveTypes below. Its members use the same numbers
         ' as the API's codes.
