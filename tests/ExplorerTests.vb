@@ -69,6 +69,22 @@ Public Class ExplorerTests
         Assert.Equal("My Computer", X.lblPath.Text)
     End Sub
 
+    ' The user's music folder is set outside the documents folder (XDG user-dirs, which Mono reads).
+    <Fact>
+    Public Sub MyDocumentsGoesToTheDocumentsFolder()
+        Dim Config As String = Directory.CreateDirectory(Path.Combine(Root, "config")).FullName
+        Directory.CreateDirectory(Path.Combine(Root, "Media", "Music"))
+        File.WriteAllText(Path.Combine(Config, "user-dirs.dirs"), "XDG_MUSIC_DIR=""" & Path.Combine(Root, "Media", "Music") & """" & vbLf)
+        Dim Before As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Config)
+        Try
+            X.GetDestination("My Documents")
+        Finally
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Before)
+        End Try
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), X.lvListView.Folder)
+    End Sub
+
     <Fact>
     Public Sub BackAndForwardFollowTheHistory()
         X.GetDestination(Path.Combine(Root, "sub"))

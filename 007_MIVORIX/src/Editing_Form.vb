@@ -51,7 +51,7 @@ Partial Public Class Editing_Form
 #End Region
 	''' <summary>
 	''' Editing_Type 0 deletes a file; any other value deletes a folder and everything in it.
-	''' Errors are ignored, and the explorer refresh and close run either way.
+	''' An error is shown, and the explorer refresh and close run either way.
 	''' </summary>
 	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 		Try
@@ -62,19 +62,21 @@ Partial Public Class Editing_Form
 				Dim dirItem As System.IO.DirectoryInfo = New System.IO.DirectoryInfo(Me.Editing_Full_Name)
 				dirItem.Delete(True)
 			End If
-		Catch
+		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 		End Try
 		frmExplore.DefInstance.ConMnuRefresh_Click(sender, e)
 		Call Me.Button2_Click(sender, e)
 	End Sub
 	
 	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-		Editing_Form.DefInstance.Close()
+		' The modal dialog closes on its result; Close would raise Closing again from Editing_Form_Closing.
+		Editing_Form.DefInstance.DialogResult = System.Windows.Forms.DialogResult.Cancel
 	End Sub
 	
 	''' <summary>
 	''' The new name is joined to Editing_Parent with a backslash. A folder target also gets a
-	''' trailing backslash. Errors are ignored, and the refresh and close still run.
+	''' trailing backslash. An error is shown, and the refresh and close still run.
 	''' </summary>
 	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 		Try
@@ -83,7 +85,8 @@ Partial Public Class Editing_Form
 			Else
 				Rename(Me.Editing_Full_Name, Me.Editing_Parent & "\" & Me.TextBox1.Text & "\")
 			End If
-		Catch
+		Catch ex As Exception
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 		End Try
 		frmExplore.DefInstance.ConMnuRefresh_Click(sender, e)
 		Call Me.Button2_Click(sender, e)

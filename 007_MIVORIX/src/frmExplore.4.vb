@@ -138,8 +138,7 @@ Partial Public Class frmExplore
                 Destination = Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
             End If
             If (UCase(Destination) = "MY DOCUMENTS") Then
-                lblPath.Text = Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
-                Call ExtractParentPath()
+                lblPath.Text = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
                 Destination = lblPath.Text
             End If
             ' A file is opened with its associated program, not navigated to. Exists stays False,
@@ -160,7 +159,8 @@ Partial Public Class frmExplore
             Else
                 lblPath.Text = lvListView.Folder
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Public Sub ConMnuPro_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConMnuPro.Click
@@ -235,8 +235,11 @@ Partial Public Class frmExplore
                 Exit Sub
             End If
         Catch ex As Exception
+            ' A branch that throws leaves the form partly filled: it is not shown.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Properties_Form.DefInstance.Dispose()
+            Exit Sub
         End Try
-        ' This also runs when a branch above throws, so the form may show partly filled labels.
         Properties_Form.DefInstance.Text = lvListView.SelectedItem.Name & " Properties"
         Properties_Form.DefInstance.ShowDialog(Me)
         Properties_Form.DefInstance.Dispose()
