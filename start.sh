@@ -5,11 +5,11 @@
 # /stech202.dll) when none is there.
 set -e
 cd "$(dirname "$0")"
-dotnet build -v q -nologo 011_Main/src/App.vbproj >/dev/null
-[ -f /stech202.dll ] || cp 011_Main/src/Setup/stech202.dll /stech202.dll
+dotnet build -v q -nologo Main/src/App.vbproj >/dev/null
+[ -f /stech202.dll ] || cp Main/src/Setup/stech202.dll /stech202.dll
 # The Windows programs the launch menu starts get stand-ins (stubs/win32): Control Panel on the
 # PATH, Internet Explorer where the menu looks for it.
 [ -f "/Internet Explorer/IEXPLORE.EXE" ] || install -D stubs/win32/IEXPLORE.EXE "/Internet Explorer/IEXPLORE.EXE"
 export PATH="$PATH:$PWD/stubs/win32"
-cd 011_Main/src/bin/Debug
+cd Main/src/bin/Debug
 MONO_IOMAP=all LD_PRELOAD="$PWD/libwin32.so" exec mono App.exe "$@"

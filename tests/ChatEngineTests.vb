@@ -9,10 +9,10 @@ Public Class ChatEngineTests
         GC.Collect()
         GC.WaitForPendingFinalizers()
         Dim Source As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not Directory.Exists(Path.Combine(Source, "011_Main", "src", "Data"))
+        While Not Directory.Exists(Path.Combine(Source, "Main", "src", "Data"))
             Source = Path.GetDirectoryName(Source)
         End While
-        Source = Path.Combine(Source, "011_Main", "src", "Data")
+        Source = Path.Combine(Source, "Main", "src", "Data")
         Dim Root As String = Path.Combine(Path.GetTempPath(), "chat" & Guid.NewGuid().ToString("N"))
         For Each F As String In Directory.GetFiles(Source, "*", SearchOption.AllDirectories)
             Dim Target As String = Path.Combine(Root, "Data", F.Substring(Source.Length + 1))

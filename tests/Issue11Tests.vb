@@ -169,7 +169,7 @@ Public Class Issue11Tests
                                  Next
                              End Sub
         Try
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../011_Main/src/Setup/stech202.dll"), First.FSYS & "/stech202.dll")
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../Main/src/Setup/stech202.dll"), First.FSYS & "/stech202.dll")
             F.Hide()
             First.CodeLoad()
             Yes.Start()
@@ -196,7 +196,7 @@ Public Class Issue11Tests
         Dim Placed As Boolean = Not File.Exists("/stech202.dll")
         Main.Module3.DPath = ChatEngineTests.DataCopy()
         Directory.CreateDirectory(Main.Module3.DPath & "/Data/Users")
-        If Placed Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../011_Main/src/Setup/stech202.dll"), "/stech202.dll")
+        If Placed Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../Main/src/Setup/stech202.dll"), "/stech202.dll")
         Dim First As New Main.CheckIn
         Try
             First.Show()
