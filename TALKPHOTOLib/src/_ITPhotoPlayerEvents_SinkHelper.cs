@@ -64,11 +64,11 @@ namespace TALKPHOTOLib
         /// The four arguments are passed through unchanged and in the same order; their meaning is
         /// set by the player control.
         /// </summary>
-        public void WordPosition(int a, int b, string c, int d)
+        public void WordPosition(int nFlag, int nPos, string szWord, int nSize)
         {
             if (m_WordPositionDelegate != null)
             {
-                m_WordPositionDelegate(a, b, c, d);
+                m_WordPositionDelegate(nFlag, nPos, szWord, nSize);
             }
         }
 
@@ -76,59 +76,59 @@ namespace TALKPHOTOLib
         /// The mouse events take two shorts, then two ints, matching the event interface signature.
         /// Reordering or retyping them would break the match with the delegate.
         /// </summary>
-        public void MouseUp(short a, short b, int c, int d)
+        public void MouseUp(short Button, short Shift, int posX, int posY)
         {
             if (m_MouseUpDelegate != null)
             {
-                m_MouseUpDelegate(a, b, c, d);
+                m_MouseUpDelegate(Button, Shift, posX, posY);
             }
         }
 
-        public void MouseMove(short a, short b, int c, int d)
+        public void MouseMove(short Button, short Shift, int posX, int posY)
         {
             if (m_MouseMoveDelegate != null)
             {
-                m_MouseMoveDelegate(a, b, c, d);
+                m_MouseMoveDelegate(Button, Shift, posX, posY);
             }
         }
 
-        public void MouseDown(short a, short b, int c, int d)
+        public void MouseDown(short Button, short Shift, int posX, int posY)
         {
             if (m_MouseDownDelegate != null)
             {
-                m_MouseDownDelegate(a, b, c, d);
+                m_MouseDownDelegate(Button, Shift, posX, posY);
             }
         }
 
-        public void KeyUp(short a, short b)
+        public void KeyUp(short keycode, short shiftcode)
         {
             if (m_KeyUpDelegate != null)
             {
-                m_KeyUpDelegate(a, b);
+                m_KeyUpDelegate(keycode, shiftcode);
             }
         }
 
-        public void KeyPress(short a)
+        public void KeyPress(short key)
         {
             if (m_KeyPressDelegate != null)
             {
-                m_KeyPressDelegate(a);
+                m_KeyPressDelegate(key);
             }
         }
 
-        public void KeyDown(short a, short b)
+        public void KeyDown(short keycode, short shiftcode)
         {
             if (m_KeyDownDelegate != null)
             {
-                m_KeyDownDelegate(a, b);
+                m_KeyDownDelegate(keycode, shiftcode);
             }
         }
 
-        public void DblClick(int a, int b)
+        public void DblClick(int nPosX, int nPosY)
         {
             if (m_DblClickDelegate != null)
             {
-                m_DblClickDelegate(a, b);
+                m_DblClickDelegate(nPosX, nPosY);
             }
         }
 
@@ -140,27 +140,27 @@ namespace TALKPHOTOLib
             }
         }
 
-        public void StartPlay(int a)
+        public void StartPlay(int nWords)
         {
             if (m_StartPlayDelegate != null)
             {
-                m_StartPlayDelegate(a);
+                m_StartPlayDelegate(nWords);
             }
         }
 
-        public void TpsChange(string a)
+        public void TpsChange(string szName)
         {
             if (m_TpsChangeDelegate != null)
             {
-                m_TpsChangeDelegate(a);
+                m_TpsChangeDelegate(szName);
             }
         }
 
-        public void TjmChange(string a)
+        public void TjmChange(string szName)
         {
             if (m_TjmChangeDelegate != null)
             {
-                m_TjmChangeDelegate(a);
+                m_TjmChangeDelegate(szName);
             }
         }
 
@@ -172,19 +172,19 @@ namespace TALKPHOTOLib
             }
         }
 
-        public void Pause(int a)
+        public void Pause(int nWords)
         {
             if (m_PauseDelegate != null)
             {
-                m_PauseDelegate(a);
+                m_PauseDelegate(nWords);
             }
         }
 
-        public void Stop(int a)
+        public void Stop(int nWords)
         {
             if (m_StopDelegate != null)
             {
-                m_StopDelegate(a);
+                m_StopDelegate(nWords);
             }
         }
 
