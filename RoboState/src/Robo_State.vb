@@ -15,7 +15,7 @@ Partial Public Class Robo_State
     Dim x1, y1, x2, y2 As Integer
     Dim a As Boolean = True
     Public Nerve1, Nerve2 As Integer
-    Private Sub Timer1_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Think.Elapsed
+    Private Sub Think_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Think.Elapsed
 
         x2 += RND.Next(2, 4)
         If a Then
