@@ -13,19 +13,19 @@ Partial Public Class Robo_State
     Dim RND As New Random
     Public pen As New Pen(Color.LawnGreen, 1)
     Dim x1, y1, x2, y2 As Integer
-    Dim a As Boolean = True
+    Dim SwingUp As Boolean = True
     Public Nerve1, Nerve2 As Integer
     Private Sub Think_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Think.Elapsed
 
         x2 += RND.Next(2, 4)
-        If a Then
+        If SwingUp Then
             ' Nerve1 must not exceed Nerve2, or Random.Next throws; Nerve2 is exclusive, so 5 and
             ' 10 swing 5 to 9 pixels about y=30.
             y2 = 30 - RND.Next(Nerve1, Nerve2)
-            a = False
+            SwingUp = False
         Else
             y2 = 30 + RND.Next(Nerve1, Nerve2)
-            a = True
+            SwingUp = True
         End If
         ' Lines drawn this way are lost on repaint; the Refresh below clears the trace once it
         ' passes the right edge.
