@@ -9,9 +9,9 @@ namespace SeeMe
     /// ComImport with this Guid makes new RoboMaticClass() create the COM object;
     /// ComSourceInterfaces names __RoboMatic as the event source.
     /// </summary>
-    [TypeLibType(((short)(32)))]
+    [TypeLibType(TypeLibTypeFlags.FControl)]
     [Guid("025e57da-43ea-4bb1-97c6-206eb6e4f668")]
-    [ClassInterface(((short)(0)))]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComSourceInterfaces("SeeMe.__RoboMatic\0\0")]
     [ComImport()]
     public class RoboMaticClass : _RoboMatic, RoboMatic, __RoboMatic_Event

@@ -5,7 +5,7 @@ namespace SeeMe
     using System.Runtime.InteropServices;
     
     [ComImport()]
-    [TypeLibType(((short)(4304)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     [Guid("4CD0D335-35E9-4380-AB5D-7C351CCA0882")]
     public interface _RoboMatic
     {

@@ -9,7 +9,7 @@ namespace SeeMe
     [ComImport()]
     [Guid("35AA01D6-20BB-459B-9F85-75A6E8622722")]
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-    [TypeLibType(((short)(4240)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface __RoboMatic
     {
     }

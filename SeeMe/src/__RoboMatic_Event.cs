@@ -3,7 +3,7 @@ namespace SeeMe
     using System.Runtime.InteropServices;
     
     [ComEventInterface(typeof(__RoboMatic), typeof(__RoboMatic_EventProvider))]
-    [TypeLibType(((short)(16)))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
     [ComVisible(false)]
     public interface __RoboMatic_Event
     {
