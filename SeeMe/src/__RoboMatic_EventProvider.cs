@@ -16,7 +16,7 @@ namespace SeeMe
             // finds nothing.
             Guid eventInterfaceId = new Guid(new byte[] { 214, 1, 170, 53, 187, 32, 155, 69, 159, 133, 117, 166, 232, 98, 39, 34 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out connectionPoint);
-            this.m_ConnectionPoint = (UCOMIConnectionPoint)connectionPoint;
+            this.m_ConnectionPoint = connectionPoint;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         public __RoboMatic_EventProvider(object RCWObj)
