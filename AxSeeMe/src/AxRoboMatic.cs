@@ -14,7 +14,7 @@ namespace AxSeeMe
 	[AxHost.Clsid("{025e57da-43ea-4bb1-97c6-206eb6e4f668}")]
 	public class AxRoboMatic : AxHost
 	{
-		private SeeMe._RoboMatic  ocx;
+		private SeeMe._RoboMatic ocx;
 		private AxRoboMaticEventMulticaster eventMulticaster;
 		private AxHost.ConnectionPointCookie cookie;
 
@@ -77,8 +77,7 @@ namespace AxSeeMe
 			{
 				throw new AxHost.InvalidActiveXStateException("loadRobo", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			 ocx.loadRobo();
-		
+			ocx.loadRobo();
 		}
 
 		public virtual void SpeakRobo()
@@ -87,8 +86,7 @@ namespace AxSeeMe
 			{
 				throw new AxHost.InvalidActiveXStateException("SpeakRobo", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			 ocx.SpeakRobo();
-		
+			ocx.SpeakRobo();
 		}
 
 		/// <summary>
