@@ -346,7 +346,7 @@ HavRespond:
                     AICommand.Connection = AIConn
                     AIDR = AICommand.ExecuteReader
                     While AIDR.Read
-                        AIText.Text = AIDR("Respond".ToString)
+                        AIText.Text = AIDR("Respond")
                         For Cres = 1 To RespondRank
                             Dres = InStr(Ares, AIText.Text, "**")
                             If Dres > Ares Then
@@ -413,7 +413,7 @@ SHOWSTR:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
 NEWREQ:
                 ' Position of the space that ends the current word; 0 means this is the last word.
                 Dreq = InStr(Areq, AIText.Text, " ", vbTextCompare)
@@ -437,7 +437,7 @@ NEWREQ:
                     ' not match inside "THIS".
                     If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -479,7 +479,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
                 Do While True
                     Dreq = InStr(Areq, AIText.Text, "**", vbTextCompare)
                     If Dreq > Areq Then
@@ -498,7 +498,7 @@ NEWREQ:
                         AIText.SelectionLength = Len(AIText.Text)
                         If UCase(Trim(Text2.Text)) = UCase(Trim(AIText.SelectedText)) Then
                             SuccessToFind = True
-                            CurRec = AIDR("ID".ToString)
+                            CurRec = AIDR("ID")
                         End If
                         If SuccessToFind = True Then
                             AIConn.Close()
@@ -515,7 +515,7 @@ NEWREQ:
                     End If
                     If UCase(Trim(Text2.Text)) = UCase(Trim(AIText.SelectedText)) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                         AIConn.Close()
                         Exit Sub
                     End If
@@ -543,7 +543,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
 NEWREQ:
                 Dreq = InStr(Areq, AIText.Text, " ")
                 If Dreq > Areq Then
@@ -564,7 +564,7 @@ NEWREQ:
                     AIText.SelectionLength = Len(AIText.Text)
                     If InStr(UCase(Trim(Text2.Text)), UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -602,7 +602,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
                 Do While True
                     Dreq = InStr(Areq, AIText.Text, "**")
                     If Dreq > Areq Then
@@ -619,7 +619,7 @@ NEWREQ:
                         AIText.Select(Areq, Len(AIText.Text))
                         If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                             SuccessToFind = True
-                            CurRec = AIDR("ID".ToString)
+                            CurRec = AIDR("ID")
                         End If
                         If SuccessToFind = True Then
                             AIConn.Close()
@@ -635,7 +635,7 @@ NEWREQ:
                     End If
                     If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                         AIConn.Close()
                         Exit Sub
                     End If
@@ -1297,7 +1297,7 @@ ExtraConv:
             ATFConn.Open()
             Dim ATFDR As OleDb.OleDbDataReader = ATFCommand.ExecuteReader
             While ATFDR.Read
-                ATF = CStr(ATFDR("AutoTalk".ToString))
+                ATF = CStr(ATFDR("AutoTalk"))
             End While
             ATFConn.Close()
         Catch ex As Exception
@@ -1366,7 +1366,7 @@ ExtraConv:
             TFConn.Open()
             Dim TFDR As OleDb.OleDbDataReader = TFCommand.ExecuteReader
             While TFDR.Read
-                TF = CStr(TFDR("Tips".ToString))
+                TF = CStr(TFDR("Tips"))
             End While
             TFConn.Close()
         Catch ex As Exception
@@ -2018,8 +2018,8 @@ EXT:
             Dim ColorDR As OleDb.OleDbDataReader = T_CLCommand.ExecuteReader
 
             While ColorDR.Read
-                If UCase(ColorDR("The_Thing".ToString)) = UCase(Trim(Thing_Colored)) Then
-                    Color_Thing = CStr(ColorDR("The_Color".ToString))
+                If UCase(ColorDR("The_Thing")) = UCase(Trim(Thing_Colored)) Then
+                    Color_Thing = CStr(ColorDR("The_Color"))
                     Extract_True_Colors()
                 End If
             End While
@@ -2160,13 +2160,13 @@ EXT:
             Dim OpositeDR As OleDb.OleDbDataReader = T_OPSTCommand.ExecuteReader
 
             While OpositeDR.Read
-                If UCase(OpositeDR("The_Word".ToString)) = UCase(Trim(Thing_Opposited)) Then
-                    Opposite_Thing = CStr(OpositeDR("The_Opposite".ToString))
+                If UCase(OpositeDR("The_Word")) = UCase(Trim(Thing_Opposited)) Then
+                    Opposite_Thing = CStr(OpositeDR("The_Opposite"))
                     Extract_True_Opposites()
                 End If
                 If Opposite_Thing = "" Then
-                    If UCase(OpositeDR("The_Opposite".ToString)) = UCase(Trim(Thing_Opposited)) Then
-                        Opposite_Thing = CStr(OpositeDR("The_Word".ToString))
+                    If UCase(OpositeDR("The_Opposite")) = UCase(Trim(Thing_Opposited)) Then
+                        Opposite_Thing = CStr(OpositeDR("The_Word"))
                         Extract_True_Opposites()
                     End If
                 End If
@@ -2300,8 +2300,8 @@ EXT:
             Dim CapitalDR As OleDb.OleDbDataReader = T_CAPCommand.ExecuteReader
 
             While CapitalDR.Read
-                If UCase(CapitalDR("The_Country".ToString)) = UCase(Trim(Country)) Then
-                    Capital = CStr(CapitalDR("The_Capital".ToString))
+                If UCase(CapitalDR("The_Country")) = UCase(Trim(Country)) Then
+                    Capital = CStr(CapitalDR("The_Capital"))
                     If InStr(UCase(Text2.Text), Capital) Then
                         Capital_Equal = True
                     End If
@@ -2394,8 +2394,8 @@ EXT:
             Dim CapitalDR As OleDb.OleDbDataReader = T_CAPCommand.ExecuteReader
 
             While CapitalDR.Read
-                If UCase(CapitalDR("The_Capital".ToString)) = UCase(Trim(Capital)) Then
-                    Country = CStr(CapitalDR("The_Country".ToString))
+                If UCase(CapitalDR("The_Capital")) = UCase(Trim(Capital)) Then
+                    Country = CStr(CapitalDR("The_Country"))
                     If InStr(UCase(Text2.Text), Country) Then
                         Country_Equal = True
                     End If
@@ -2491,7 +2491,7 @@ SecondExtract:
             AICommand.Connection = AIConn
             Dim AIDR As OleDb.OleDbDataReader = AICommand.ExecuteReader
             While AIDR.Read
-                AIText.Text = AIDR(STRDFieldRes.ToString)
+                AIText.Text = AIDR(STRDFieldRes)
                 For Cres = 1 To RespondRank
                     Dres = InStr(Ares, AIText.Text, "**")
                     If Dres > Ares Then
@@ -2542,7 +2542,7 @@ SHOWSTR:
         AIDR = AICommand.ExecuteReader
         While AIDR.Read
             Areq = 1
-            AIText.Text = AIDR(STRDFieldReq.ToString)
+            AIText.Text = AIDR(STRDFieldReq)
             Do While True
                 Dreq = InStr(Areq, AIText.Text, "**")
                 If Dreq > Areq Then
@@ -2560,7 +2560,7 @@ SHOWSTR:
                     AIText.SelectionLength = Len(AIText.Text)
                     If InStr(" " & UCase(Trim(Text2.Text)), " " & UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -2577,7 +2577,7 @@ SHOWSTR:
                 End If
                 If InStr(" " & UCase(Trim(Text2.Text)), " " & UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                     SuccessToFind = True
-                    CurRec = AIDR("ID".ToString)
+                    CurRec = AIDR("ID")
                     AIConn.Close()
                     Exit Sub
                 End If
