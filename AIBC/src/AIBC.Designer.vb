@@ -22,7 +22,7 @@ Partial Class AIBC
         '
         'Text2
         '
-        Me.Text2.Anchor = CType(0, System.Windows.Forms.AnchorStyles)
+        Me.Text2.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.Text2.BackColor = System.Drawing.Color.Red
         Me.Text2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Text2.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -35,7 +35,7 @@ Partial Class AIBC
         '
         'Text1
         '
-        Me.Text1.Anchor = CType(0, System.Windows.Forms.AnchorStyles)
+        Me.Text1.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.Text1.BackColor = System.Drawing.Color.LimeGreen
         Me.Text1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Text1.Font = New System.Drawing.Font("Arial", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
