@@ -1623,7 +1623,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1640,7 +1639,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1785,7 +1783,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As New DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1820,7 +1817,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As New DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
