@@ -1888,43 +1888,43 @@ LoopMath:
     ''' by a comma or OR, and at the end of the text, where the empty selection counts as a space.
     ''' </summary>
     Private Sub Extract_True_Colors()
-        Dim Mm As Integer
-        Dim LetterCount As Integer
-        For LetterCount = 1 To 5
-            True_Colors(LetterCount) = ""
+        Dim Pos As Integer
+        Dim WordNo As Integer
+        For WordNo = 1 To 5
+            True_Colors(WordNo) = ""
         Next
         Color_Equal = False
-        LetterCount = 1
+        WordNo = 1
         AIText.Text = UCase(Color_Thing)
 NewSrch10:
-        AIText.Select(Mm, 1)
+        AIText.Select(Pos, 1)
         If AIText.SelectedText = " " Or AIText.SelectedText = "" Then
-            LetterCount = LetterCount + 1
-            Mm = Mm + 1
-            AIText.Select(Mm, 1)
+            WordNo = WordNo + 1
+            Pos = Pos + 1
+            AIText.Select(Pos, 1)
             If AIText.SelectedText = "," Then
-                Mm = Mm + 2
+                Pos = Pos + 2
                 GoTo NewSrch10
             ElseIf AIText.SelectedText = "O" Then
-                AIText.Select(Mm, 2)
+                AIText.Select(Pos, 2)
                 If AIText.SelectedText = "OR" Then
-                    Mm = Mm + 3
+                    Pos = Pos + 3
                     GoTo NewSrch10
                 End If
 
             End If
         Else
-            True_Colors(LetterCount) = True_Colors(LetterCount) & AIText.SelectedText
-            Mm = Mm + 1
+            True_Colors(WordNo) = True_Colors(WordNo) & AIText.SelectedText
+            Pos = Pos + 1
             GoTo NewSrch10
         End If
 
 Last_Point:
 
-        For LetterCount = 1 To 5
-            If True_Colors(LetterCount) = "" Then Exit For
+        For WordNo = 1 To 5
+            If True_Colors(WordNo) = "" Then Exit For
             ' Substring test, so a colour also counts inside a longer word of the input.
-            If InStr(UCase(Text2.Text), True_Colors(LetterCount)) Then
+            If InStr(UCase(Text2.Text), True_Colors(WordNo)) Then
                 Color_Equal = True
             End If
         Next
@@ -2079,42 +2079,42 @@ EXT:
     ''' Same splitting as Extract_True_Colors, applied to the stored opposite.
     ''' </summary>
     Private Sub Extract_True_Opposites()
-        Dim Mm As Integer
-        Dim LetterCount As Integer
-        For LetterCount = 1 To 5
-            True_Opposites(LetterCount) = ""
+        Dim Pos As Integer
+        Dim WordNo As Integer
+        For WordNo = 1 To 5
+            True_Opposites(WordNo) = ""
         Next
         Opposite_Equal = False
-        LetterCount = 1
+        WordNo = 1
         AIText.Text = UCase(Opposite_Thing)
 NewSrch20:
-        AIText.Select(Mm, 1)
+        AIText.Select(Pos, 1)
         If AIText.SelectedText = " " Or AIText.SelectedText = "" Then
-            LetterCount = LetterCount + 1
-            Mm = Mm + 1
-            AIText.Select(Mm, 1)
+            WordNo = WordNo + 1
+            Pos = Pos + 1
+            AIText.Select(Pos, 1)
             If AIText.SelectedText = "," Then
-                Mm = Mm + 2
+                Pos = Pos + 2
                 GoTo NewSrch20
             ElseIf AIText.SelectedText = "O" Then
-                AIText.Select(Mm, 2)
+                AIText.Select(Pos, 2)
                 If AIText.SelectedText = "OR" Then
-                    Mm = Mm + 3
+                    Pos = Pos + 3
                     GoTo NewSrch20
                 End If
 
             End If
         Else
-            True_Opposites(LetterCount) = True_Opposites(LetterCount) & AIText.SelectedText
-            Mm = Mm + 1
+            True_Opposites(WordNo) = True_Opposites(WordNo) & AIText.SelectedText
+            Pos = Pos + 1
             GoTo NewSrch20
         End If
 
 Last_Point:
 
-        For LetterCount = 1 To 5
-            If True_Opposites(LetterCount) = "" Then Exit For
-            If InStr(UCase(Text2.Text), True_Opposites(LetterCount)) Then
+        For WordNo = 1 To 5
+            If True_Opposites(WordNo) = "" Then Exit For
+            If InStr(UCase(Text2.Text), True_Opposites(WordNo)) Then
                 Opposite_Equal = True
             End If
         Next
