@@ -1508,7 +1508,7 @@ ExtraConv:
     ''' side, ends the pass without setting SpecOP or MathCheck.
     ''' </summary>
     Public Sub MathEngine()
-        Dim number As Char
+        Dim Character As Char
         Try
 LoopMath:
             MathReq = ""
@@ -1519,28 +1519,28 @@ LoopMath:
             M_a = 0
             MathRes = ""
             SecNo = False
-            For Each number In MathText.Text
+            For Each Character In MathText.Text
                 M_a = M_a + 1
-                If Char.IsDigit(number) Then
-                    M_f = M_f & number.ToString
+                If Char.IsDigit(Character) Then
+                    M_f = M_f & Character.ToString
                     ' MathReq keeps only digits and operators for the <MREQ> tag; spaces and words
                     ' are dropped.
-                    MathReq = MathReq & number.ToString
+                    MathReq = MathReq & Character.ToString
                 Else
-                    If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
-                        MathReq = MathReq & number.ToString
+                    If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
+                        MathReq = MathReq & Character.ToString
                     End If
                     If SecNo = True Then
-                        If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
+                        If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
                             MathConv()
-                            M_o = number.ToString
+                            M_o = Character.ToString
                             M_f = ""
                         Else
 
                         End If
                     Else
-                        If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
-                            M_o = number.ToString
+                        If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
+                            M_o = Character.ToString
                             MathRes = Int(M_f)
                             M_f = ""
                             SecNo = True
