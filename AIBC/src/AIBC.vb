@@ -346,7 +346,7 @@ HavRespond:
                     AICommand.Connection = AIConn
                     AIDR = AICommand.ExecuteReader
                     While AIDR.Read
-                        AIText.Text = AIDR("Respond".ToString)
+                        AIText.Text = AIDR("Respond")
                         For Cres = 1 To RespondRank
                             Dres = InStr(Ares, AIText.Text, "**")
                             If Dres > Ares Then
@@ -413,7 +413,7 @@ SHOWSTR:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
 NEWREQ:
                 ' Position of the space that ends the current word; 0 means this is the last word.
                 Dreq = InStr(Areq, AIText.Text, " ", vbTextCompare)
@@ -437,7 +437,7 @@ NEWREQ:
                     ' not match inside "THIS".
                     If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -479,7 +479,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
                 Do While True
                     Dreq = InStr(Areq, AIText.Text, "**", vbTextCompare)
                     If Dreq > Areq Then
@@ -498,7 +498,7 @@ NEWREQ:
                         AIText.SelectionLength = Len(AIText.Text)
                         If UCase(Trim(Text2.Text)) = UCase(Trim(AIText.SelectedText)) Then
                             SuccessToFind = True
-                            CurRec = AIDR("ID".ToString)
+                            CurRec = AIDR("ID")
                         End If
                         If SuccessToFind = True Then
                             AIConn.Close()
@@ -515,7 +515,7 @@ NEWREQ:
                     End If
                     If UCase(Trim(Text2.Text)) = UCase(Trim(AIText.SelectedText)) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                         AIConn.Close()
                         Exit Sub
                     End If
@@ -543,7 +543,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
 NEWREQ:
                 Dreq = InStr(Areq, AIText.Text, " ")
                 If Dreq > Areq Then
@@ -564,7 +564,7 @@ NEWREQ:
                     AIText.SelectionLength = Len(AIText.Text)
                     If InStr(UCase(Trim(Text2.Text)), UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -602,7 +602,7 @@ NEWREQ:
 
             While AIDR.Read
                 Areq = 1
-                AIText.Text = AIDR("Request".ToString)
+                AIText.Text = AIDR("Request")
                 Do While True
                     Dreq = InStr(Areq, AIText.Text, "**")
                     If Dreq > Areq Then
@@ -619,7 +619,7 @@ NEWREQ:
                         AIText.Select(Areq, Len(AIText.Text))
                         If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                             SuccessToFind = True
-                            CurRec = AIDR("ID".ToString)
+                            CurRec = AIDR("ID")
                         End If
                         If SuccessToFind = True Then
                             AIConn.Close()
@@ -635,7 +635,7 @@ NEWREQ:
                     End If
                     If InStr(" " & UCase(Trim(Text2.Text)) & " ", " " & UCase(Trim(AIText.SelectedText)) & " ", vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                         AIConn.Close()
                         Exit Sub
                     End If
@@ -1297,7 +1297,7 @@ ExtraConv:
             ATFConn.Open()
             Dim ATFDR As OleDb.OleDbDataReader = ATFCommand.ExecuteReader
             While ATFDR.Read
-                ATF = CStr(ATFDR("AutoTalk".ToString))
+                ATF = CStr(ATFDR("AutoTalk"))
             End While
             ATFConn.Close()
         Catch ex As Exception
@@ -1366,7 +1366,7 @@ ExtraConv:
             TFConn.Open()
             Dim TFDR As OleDb.OleDbDataReader = TFCommand.ExecuteReader
             While TFDR.Read
-                TF = CStr(TFDR("Tips".ToString))
+                TF = CStr(TFDR("Tips"))
             End While
             TFConn.Close()
         Catch ex As Exception
@@ -1508,7 +1508,7 @@ ExtraConv:
     ''' side, ends the pass without setting SpecOP or MathCheck.
     ''' </summary>
     Public Sub MathEngine()
-        Dim number As Char
+        Dim Character As Char
         Try
 LoopMath:
             MathReq = ""
@@ -1519,28 +1519,28 @@ LoopMath:
             M_a = 0
             MathRes = ""
             SecNo = False
-            For Each number In MathText.Text
+            For Each Character In MathText.Text
                 M_a = M_a + 1
-                If Char.IsDigit(number) Then
-                    M_f = M_f & number.ToString
+                If Char.IsDigit(Character) Then
+                    M_f = M_f & Character.ToString
                     ' MathReq keeps only digits and operators for the <MREQ> tag; spaces and words
                     ' are dropped.
-                    MathReq = MathReq & number.ToString
+                    MathReq = MathReq & Character.ToString
                 Else
-                    If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
-                        MathReq = MathReq & number.ToString
+                    If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
+                        MathReq = MathReq & Character.ToString
                     End If
                     If SecNo = True Then
-                        If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
+                        If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
                             MathConv()
-                            M_o = number.ToString
+                            M_o = Character.ToString
                             M_f = ""
                         Else
 
                         End If
                     Else
-                        If number.ToString = "+" Or number.ToString = "-" Or number.ToString = "*" Or number.ToString = "/" Or number.ToString = "^" Then
-                            M_o = number.ToString
+                        If Character.ToString = "+" Or Character.ToString = "-" Or Character.ToString = "*" Or Character.ToString = "/" Or Character.ToString = "^" Then
+                            M_o = Character.ToString
                             MathRes = Int(M_f)
                             M_f = ""
                             SecNo = True
@@ -1623,7 +1623,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1640,7 +1639,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1785,7 +1783,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As New DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1820,7 +1817,6 @@ LoopMath:
         Dim myConnection As New OleDbConnection
         Dim myCommand As New OleDbCommand
         Dim myDataAdapter As New OleDbDataAdapter
-        Dim myDataTable As New DataTable
         Dim mydataTable2 As New DataTable
         myDataAdapter.SelectCommand = myCommand
         myCommand.Connection = myConnection
@@ -1892,43 +1888,43 @@ LoopMath:
     ''' by a comma or OR, and at the end of the text, where the empty selection counts as a space.
     ''' </summary>
     Private Sub Extract_True_Colors()
-        Dim Mm As Integer
-        Dim LetterCount As Integer
-        For LetterCount = 1 To 5
-            True_Colors(LetterCount) = ""
+        Dim Pos As Integer
+        Dim WordNo As Integer
+        For WordNo = 1 To 5
+            True_Colors(WordNo) = ""
         Next
         Color_Equal = False
-        LetterCount = 1
+        WordNo = 1
         AIText.Text = UCase(Color_Thing)
 NewSrch10:
-        AIText.Select(Mm, 1)
+        AIText.Select(Pos, 1)
         If AIText.SelectedText = " " Or AIText.SelectedText = "" Then
-            LetterCount = LetterCount + 1
-            Mm = Mm + 1
-            AIText.Select(Mm, 1)
+            WordNo = WordNo + 1
+            Pos = Pos + 1
+            AIText.Select(Pos, 1)
             If AIText.SelectedText = "," Then
-                Mm = Mm + 2
+                Pos = Pos + 2
                 GoTo NewSrch10
             ElseIf AIText.SelectedText = "O" Then
-                AIText.Select(Mm, 2)
+                AIText.Select(Pos, 2)
                 If AIText.SelectedText = "OR" Then
-                    Mm = Mm + 3
+                    Pos = Pos + 3
                     GoTo NewSrch10
                 End If
 
             End If
         Else
-            True_Colors(LetterCount) = True_Colors(LetterCount) & AIText.SelectedText
-            Mm = Mm + 1
+            True_Colors(WordNo) = True_Colors(WordNo) & AIText.SelectedText
+            Pos = Pos + 1
             GoTo NewSrch10
         End If
 
 Last_Point:
 
-        For LetterCount = 1 To 5
-            If True_Colors(LetterCount) = "" Then Exit For
+        For WordNo = 1 To 5
+            If True_Colors(WordNo) = "" Then Exit For
             ' Substring test, so a colour also counts inside a longer word of the input.
-            If InStr(UCase(Text2.Text), True_Colors(LetterCount)) Then
+            If InStr(UCase(Text2.Text), True_Colors(WordNo)) Then
                 Color_Equal = True
             End If
         Next
@@ -2018,8 +2014,8 @@ EXT:
             Dim ColorDR As OleDb.OleDbDataReader = T_CLCommand.ExecuteReader
 
             While ColorDR.Read
-                If UCase(ColorDR("The_Thing".ToString)) = UCase(Trim(Thing_Colored)) Then
-                    Color_Thing = CStr(ColorDR("The_Color".ToString))
+                If UCase(ColorDR("The_Thing")) = UCase(Trim(Thing_Colored)) Then
+                    Color_Thing = CStr(ColorDR("The_Color"))
                     Extract_True_Colors()
                 End If
             End While
@@ -2083,42 +2079,42 @@ EXT:
     ''' Same splitting as Extract_True_Colors, applied to the stored opposite.
     ''' </summary>
     Private Sub Extract_True_Opposites()
-        Dim Mm As Integer
-        Dim LetterCount As Integer
-        For LetterCount = 1 To 5
-            True_Opposites(LetterCount) = ""
+        Dim Pos As Integer
+        Dim WordNo As Integer
+        For WordNo = 1 To 5
+            True_Opposites(WordNo) = ""
         Next
         Opposite_Equal = False
-        LetterCount = 1
+        WordNo = 1
         AIText.Text = UCase(Opposite_Thing)
 NewSrch20:
-        AIText.Select(Mm, 1)
+        AIText.Select(Pos, 1)
         If AIText.SelectedText = " " Or AIText.SelectedText = "" Then
-            LetterCount = LetterCount + 1
-            Mm = Mm + 1
-            AIText.Select(Mm, 1)
+            WordNo = WordNo + 1
+            Pos = Pos + 1
+            AIText.Select(Pos, 1)
             If AIText.SelectedText = "," Then
-                Mm = Mm + 2
+                Pos = Pos + 2
                 GoTo NewSrch20
             ElseIf AIText.SelectedText = "O" Then
-                AIText.Select(Mm, 2)
+                AIText.Select(Pos, 2)
                 If AIText.SelectedText = "OR" Then
-                    Mm = Mm + 3
+                    Pos = Pos + 3
                     GoTo NewSrch20
                 End If
 
             End If
         Else
-            True_Opposites(LetterCount) = True_Opposites(LetterCount) & AIText.SelectedText
-            Mm = Mm + 1
+            True_Opposites(WordNo) = True_Opposites(WordNo) & AIText.SelectedText
+            Pos = Pos + 1
             GoTo NewSrch20
         End If
 
 Last_Point:
 
-        For LetterCount = 1 To 5
-            If True_Opposites(LetterCount) = "" Then Exit For
-            If InStr(UCase(Text2.Text), True_Opposites(LetterCount)) Then
+        For WordNo = 1 To 5
+            If True_Opposites(WordNo) = "" Then Exit For
+            If InStr(UCase(Text2.Text), True_Opposites(WordNo)) Then
                 Opposite_Equal = True
             End If
         Next
@@ -2160,13 +2156,13 @@ EXT:
             Dim OpositeDR As OleDb.OleDbDataReader = T_OPSTCommand.ExecuteReader
 
             While OpositeDR.Read
-                If UCase(OpositeDR("The_Word".ToString)) = UCase(Trim(Thing_Opposited)) Then
-                    Opposite_Thing = CStr(OpositeDR("The_Opposite".ToString))
+                If UCase(OpositeDR("The_Word")) = UCase(Trim(Thing_Opposited)) Then
+                    Opposite_Thing = CStr(OpositeDR("The_Opposite"))
                     Extract_True_Opposites()
                 End If
                 If Opposite_Thing = "" Then
-                    If UCase(OpositeDR("The_Opposite".ToString)) = UCase(Trim(Thing_Opposited)) Then
-                        Opposite_Thing = CStr(OpositeDR("The_Word".ToString))
+                    If UCase(OpositeDR("The_Opposite")) = UCase(Trim(Thing_Opposited)) Then
+                        Opposite_Thing = CStr(OpositeDR("The_Word"))
                         Extract_True_Opposites()
                     End If
                 End If
@@ -2300,8 +2296,8 @@ EXT:
             Dim CapitalDR As OleDb.OleDbDataReader = T_CAPCommand.ExecuteReader
 
             While CapitalDR.Read
-                If UCase(CapitalDR("The_Country".ToString)) = UCase(Trim(Country)) Then
-                    Capital = CStr(CapitalDR("The_Capital".ToString))
+                If UCase(CapitalDR("The_Country")) = UCase(Trim(Country)) Then
+                    Capital = CStr(CapitalDR("The_Capital"))
                     If InStr(UCase(Text2.Text), Capital) Then
                         Capital_Equal = True
                     End If
@@ -2394,8 +2390,8 @@ EXT:
             Dim CapitalDR As OleDb.OleDbDataReader = T_CAPCommand.ExecuteReader
 
             While CapitalDR.Read
-                If UCase(CapitalDR("The_Capital".ToString)) = UCase(Trim(Capital)) Then
-                    Country = CStr(CapitalDR("The_Country".ToString))
+                If UCase(CapitalDR("The_Capital")) = UCase(Trim(Capital)) Then
+                    Country = CStr(CapitalDR("The_Country"))
                     If InStr(UCase(Text2.Text), Country) Then
                         Country_Equal = True
                     End If
@@ -2491,7 +2487,7 @@ SecondExtract:
             AICommand.Connection = AIConn
             Dim AIDR As OleDb.OleDbDataReader = AICommand.ExecuteReader
             While AIDR.Read
-                AIText.Text = AIDR(STRDFieldRes.ToString)
+                AIText.Text = AIDR(STRDFieldRes)
                 For Cres = 1 To RespondRank
                     Dres = InStr(Ares, AIText.Text, "**")
                     If Dres > Ares Then
@@ -2542,7 +2538,7 @@ SHOWSTR:
         AIDR = AICommand.ExecuteReader
         While AIDR.Read
             Areq = 1
-            AIText.Text = AIDR(STRDFieldReq.ToString)
+            AIText.Text = AIDR(STRDFieldReq)
             Do While True
                 Dreq = InStr(Areq, AIText.Text, "**")
                 If Dreq > Areq Then
@@ -2560,7 +2556,7 @@ SHOWSTR:
                     AIText.SelectionLength = Len(AIText.Text)
                     If InStr(" " & UCase(Trim(Text2.Text)), " " & UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                         SuccessToFind = True
-                        CurRec = AIDR("ID".ToString)
+                        CurRec = AIDR("ID")
                     End If
                     If SuccessToFind = True Then
                         AIConn.Close()
@@ -2577,7 +2573,7 @@ SHOWSTR:
                 End If
                 If InStr(" " & UCase(Trim(Text2.Text)), " " & UCase(Trim(AIText.SelectedText)), vbTextCompare) Then
                     SuccessToFind = True
-                    CurRec = AIDR("ID".ToString)
+                    CurRec = AIDR("ID")
                     AIConn.Close()
                     Exit Sub
                 End If
