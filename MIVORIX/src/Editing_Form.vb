@@ -55,7 +55,7 @@ Partial Public Class Editing_Form
 	''' </summary>
 	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 		Try
-			If Me.Editing_Type = 0 Then
+			If Me.Editing_Type = FileListItem.ItemTypes.File Then
 				Dim fileItem As System.IO.FileInfo = New System.IO.FileInfo(Me.Editing_Full_Name)
 				fileItem.Delete()
 			Else
@@ -80,7 +80,7 @@ Partial Public Class Editing_Form
 	''' </summary>
 	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 		Try
-			If Me.Editing_Type = 0 Then
+			If Me.Editing_Type = FileListItem.ItemTypes.File Then
 				Rename(Me.Editing_Full_Name, Me.Editing_Parent & "\" & Me.TextBox1.Text)
 			Else
 				Rename(Me.Editing_Full_Name, Me.Editing_Parent & "\" & Me.TextBox1.Text & "\")

@@ -375,9 +375,9 @@ Partial Public Class frmExplore
             ' Copy when the item was copied, move when it was cut or sent through Move To. Cut
             ' leaves Copying False.
             If Copying = True Then
-                .wFunc = &H2
+                .wFunc = FO_COPY
             Else
-                .wFunc = &H1
+                .wFunc = FO_MOVE
             End If
             ' The shell expects a list of paths ended by two null characters. The trailing
             ' backslash added just above is always stripped again here, so "C:\Data" stays
@@ -390,7 +390,7 @@ Partial Public Class frmExplore
             Else
                 .pTo = Paste_Destination & vbNullChar & vbNullChar
             End If
-            .fFlags = &H180
+            .fFlags = FOF_FILESONLY Or FOF_SIMPLEPROGRESS
         End With
 
         Paste_Failed = False
