@@ -61,7 +61,7 @@ Partial Public Class frmExplore
                 Next
                 MessageBox.Show("All cookie's succesfully deleted", "Cookie Killer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Exclamation, "Example Browser")
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Example Browser")
             End Try
         End If
         ' The list is reloaded whatever the answer was and whether or not the delete worked.
@@ -81,7 +81,7 @@ Partial Public Class frmExplore
                 End If
             End If
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Example Browser", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Example Browser", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub MenuItem63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem63.Click
@@ -98,7 +98,7 @@ Partial Public Class frmExplore
                 End If
             End If
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Example Browser", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Example Browser", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Reloads even when the delete was cancelled or failed.
         LoadCookies()
@@ -220,13 +220,13 @@ Partial Public Class frmExplore
                 WelcomeLBL = InStr(I.Text, "(")
                 I.Select(WelcomeLBL, 2)
                 Dim drive As DriveInfo.CDrive = DriveInfo.CDriveInfo.GetDriveInfo(I.SelectedText & "\")
-                Partitions_Properties.DefInstance.Letter.Text = drive.DriveLetter.ToString
+                Partitions_Properties.DefInstance.Letter.Text = drive.DriveLetter
                 Partitions_Properties.DefInstance.Type.Text = drive.DriveType.ToString
-                Partitions_Properties.DefInstance.FileSystem.Text = drive.FileSystem.ToString
-                Partitions_Properties.DefInstance.Label.Text = drive.Label.ToString
-                Partitions_Properties.DefInstance.TotalSpace.Text = drive.TotalSpace.Text.ToString
-                Partitions_Properties.DefInstance.FreeSpace.Text = drive.FreeSpace.Text.ToString
-                Partitions_Properties.DefInstance.SerialNumber.Text = drive.SerialNumber.ToString
+                Partitions_Properties.DefInstance.FileSystem.Text = drive.FileSystem
+                Partitions_Properties.DefInstance.Label.Text = drive.Label
+                Partitions_Properties.DefInstance.TotalSpace.Text = drive.TotalSpace.Text
+                Partitions_Properties.DefInstance.FreeSpace.Text = drive.FreeSpace.Text
+                Partitions_Properties.DefInstance.SerialNumber.Text = drive.SerialNumber
                 Partitions_Properties.DefInstance.Text = lvListView.SelectedItem.Name & " Properties"
                 Partitions_Properties.DefInstance.ShowDialog(Me)
                 Partitions_Properties.DefInstance.Dispose()
