@@ -212,14 +212,14 @@ Partial Public Class frmExplore
                 Call Calculatebestsize()
 
             ElseIf lvListView.SelectedItem.Type = FileListItem.ItemTypes.Drive Then
-                Dim I As New TextBox
-                Dim WelcomeLBL As Integer
-                I.Text = lvListView.SelectedItem.Text
+                Dim NameBox As New TextBox
+                Dim OpenParen As Integer
+                NameBox.Text = lvListView.SelectedItem.Text
                 ' InStr is 1-based but Select is 0-based. For "Local Disk (C:)", "(" is at 12 and
                 ' index 12 starts "C:", which is the two characters selected.
-                WelcomeLBL = InStr(I.Text, "(")
-                I.Select(WelcomeLBL, 2)
-                Dim drive As DriveInfo.CDrive = DriveInfo.CDriveInfo.GetDriveInfo(I.SelectedText & "\")
+                OpenParen = InStr(NameBox.Text, "(")
+                NameBox.Select(OpenParen, 2)
+                Dim drive As DriveInfo.CDrive = DriveInfo.CDriveInfo.GetDriveInfo(NameBox.SelectedText & "\")
                 Partitions_Properties.DefInstance.Letter.Text = drive.DriveLetter
                 Partitions_Properties.DefInstance.Type.Text = drive.DriveType.ToString
                 Partitions_Properties.DefInstance.FileSystem.Text = drive.FileSystem
