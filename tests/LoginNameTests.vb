@@ -1,7 +1,7 @@
 ' Who is talking: the user logged in on the login form (Form5) is the name the main window answers
 ' with; the guest has none.
 <Collection("Main window")>
-Public Class Issue16Tests
+Public Class LoginNameTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Directory.GetCurrentDirectory()

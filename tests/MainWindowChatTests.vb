@@ -1,7 +1,7 @@
 ' Chat in the main window: start chat, send, the input history, the typewriter, auto-talk and tips,
 ' the Tip and State toggles and the command pick-list, through the window's own controls.
 <Collection("Main window")>
-Public Class Issue8Tests
+Public Class MainWindowChatTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Directory.GetCurrentDirectory()

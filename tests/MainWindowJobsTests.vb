@@ -1,7 +1,7 @@
 ' The main window's own jobs: options, character, speech, tray, credits, clock, reminders and the
 ' demo lock, on a copy of the shipped data (StartTests.Opened).
 <Collection("Main window")>
-Public Class Issue11Tests
+Public Class MainWindowJobsTests
 
     ' Each test opens a new main window: one that another test used without showing it may fail
     ' to show under Mono.

@@ -1,7 +1,7 @@
 ' The media centre, help book, launch menu and explorer windows of the main window, opened as the
 ' login opens it (not the demo), on a copy of the shipped data.
 <Collection("Main window")>
-Public Class Issue12Tests
+Public Class MediaHelpAndLaunchMenuTests
     Implements IDisposable
 
     Private ReadOnly F As Main.Form1 = Fresh()

@@ -1,7 +1,7 @@
 ' What is said is kept: the conversation pages (PBrowser.Dat), the history viewer (Form11) and the
 ' guest and user login (Form5), on a copy of the shipped data.
 <Collection("Main window")>
-Public Class Issue10Tests
+Public Class PagesAndHistoryTests
     Implements IDisposable
 
     Private F As Main.Form1 = StartTests.Opened()

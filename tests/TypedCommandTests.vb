@@ -2,7 +2,7 @@
 ' explorer shows a folder tree each test makes: explorer commands, operations, shortcuts, the
 ' Operations menu and the answers to a copy clash.
 <Collection("Main window")>
-Public Class Issue9Tests
+Public Class TypedCommandTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Directory.GetCurrentDirectory()
