@@ -164,7 +164,7 @@ Public Class Issue10Tests
         Assert.Equal({"1 / 1 False", "3 / 3", "2 / 3 TWO", "3 / 3 False", "3 / 3 False"}, Seen)
     End Sub
 
-    ' Operations and states as the chat records them (Form1.8), the first after a viewing.
+    ' Operations and states as the chat records them (Form1.Chat.vb), the first after a viewing.
     <Fact>
     Public Sub OperationsAndStatesScrollAndClearHistoryEmptiesThem()
         Dim H As Main.Form11 = Main.Form11.DefInstance

@@ -32,7 +32,7 @@ Partial Friend Class Form1
         End If
         MyBase.Dispose(Disposing)
     End Sub
-    ' The tab-row labels and the two info panels whose handlers are in Form1.5.vb.
+    ' The tab-row labels and the two info panels whose handlers are in Form1.Buttons.vb.
     Friend WithEvents AIEvent As System.Windows.Forms.Label
     Friend WithEvents DatTim As System.Windows.Forms.Label
     Friend WithEvents Panel1_2 As System.Windows.Forms.Panel
