@@ -445,29 +445,29 @@ End Sub
 
 Public Sub NewExp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewExp.Click
     If Mnge_Exp.Visible = False Then Mnge_Exp.visible = True
-    Dim TmpWindow As New MIVORIX.frmExplore
+    Dim NewWindow As New MIVORIX.frmExplore
     ' ExpWinNo increments on every call, so window names stay unique even when the counter shown
     ' on Mnge_Exp is not updated.
     ExpWinNo = ExpWinNo + 1
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        TmpWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
-        TmpWindow.Name = "WindowExplore" & ExpWinNo.ToString
-        TmpWindow.Text = "TextExplorer2"
+        NewWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
+        NewWindow.Name = "WindowExplore" & ExpWinNo.ToString
+        NewWindow.Text = "TextExplorer2"
         Exp_Counter = Exp_Counter + 1
         Mnge_Exp.Text = "                                      " & Exp_Counter.ToString
     End If
-    Panel1.Controls.Add(TmpWindow)
-    TmpWindow.Location = New System.Drawing.Point(286, 0)
-    TmpWindow.BringToFront()
+    Panel1.Controls.Add(NewWindow)
+    NewWindow.Location = New System.Drawing.Point(286, 0)
+    NewWindow.BringToFront()
     ' When DmoCon is 1, the window is added with no name, no menu entry and no handlers.
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        AddHandler TmpWindow.VisibleChanged, AddressOf WindowExplorer_VisibleChanged
+        AddHandler NewWindow.VisibleChanged, AddressOf WindowExplorer_VisibleChanged
         Dim m1 As New ODMenuItem
-        m1.ExpWinName = TmpWindow.Name
+        m1.ExpWinName = NewWindow.Name
         ExpMnu.MenuItems.Add(m1)
-        LastFocusedWindow = TmpWindow.Name
-        AllFocusedWindows.Items.Add(TmpWindow.Name)
-        AddHandler m1.Click, AddressOf myButtonHandler_Click
+        LastFocusedWindow = NewWindow.Name
+        AllFocusedWindows.Items.Add(NewWindow.Name)
+        AddHandler m1.Click, AddressOf ExpWindowItem_Click
         ConfigureWindow(0)
         FrmExplore1.GetDestination("My Computer")
         ConfigureWindow(1)

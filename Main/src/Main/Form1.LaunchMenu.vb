@@ -53,7 +53,7 @@ Skip:
     ''' The menu item carries the target window's name in ExpWinName; only the first matching
     ''' control is raised.
     ''' </summary>
-    Private Sub myButtonHandler_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExpWindowItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim i As Integer
         For i = 0 To Panel1.Controls.Count - 1
             If Panel1.Controls.Item(i).Name = sender.ExpWinName Then
@@ -127,9 +127,9 @@ Skip:
         Catch ex As Exception
         End Try
     End Sub
-    Public Sub HyperCoder_AddItems(ByVal Sender As String)
+    Public Sub HyperCoder_AddItems(ByVal ItemText As String)
         Dim NewItem As FileListItem
-        NewItem = Openlist.CreateItem(Sender)
+        NewItem = Openlist.CreateItem(ItemText)
         Openlist.Items.Add(NewItem)
     End Sub
     ''' <summary>
@@ -242,7 +242,7 @@ Skip:
             If KeyCode > 64 And KeyCode < 91 Then Text2.SelectedText = Chr(KeyCode)
         End If
     End Sub
-    Private Sub Openlist_LostFocus1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Openlist.LostFocus
+    Private Sub Openlist_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Openlist.LostFocus
         Openlist.Hide()
     End Sub
     Private Sub Openlist_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Openlist.MouseDown
@@ -254,20 +254,20 @@ Skip:
         End If
     End Sub
 
-    Private Sub Lnch_Run_Click_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Run.Click
-        WindowsState.FileRun()
+    Private Sub Lnch_Run_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Run.Click
+        WindowsShell.FileRun()
     End Sub
 
     Private Sub Lnch_ShutDown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_ShutDown.Click
-        WindowsState.ShutdownWindows()
+        WindowsShell.ShutdownWindows()
     End Sub
 
     Private Sub Lnch_Help_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Help.Click
-        WindowsState.Help()
+        WindowsShell.Help()
     End Sub
 
     Private Sub Lnch_Search_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Search.Click
-        WindowsState.FindFiles()
+        WindowsShell.FindFiles()
     End Sub
 
     Private Sub Lnch_Settings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Settings.Click

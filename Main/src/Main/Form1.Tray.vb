@@ -353,13 +353,13 @@ Partial Friend Class Form1
 		rsfindfiles = New DirectoryInfo(DPath & "\Data\Anim\")
 		Dim rsfile As FileInfo
 		For	Each rsfile In rsfindfiles.GetFiles()
-			Dim SCimenu As New MenuItem
-			AddHandler SCimenu.Click, AddressOf CharacterMenu_Click
+			Dim CharacterItem As New MenuItem
+			AddHandler CharacterItem.Click, AddressOf CharacterMenu_Click
 			' The extension check ignores case. The last four characters are dropped, so
 			' "Robo.tjm" is shown as "Robo".
 			If UCase(rsfile.Extension) = ".TJM" Then
-				SCimenu.Text = Microsoft.VisualBasic.Left(rsfile.Name, Len(rsfile.Name) - 4)
-				Tray_Character.MenuItems.Add(SCimenu)
+				CharacterItem.Text = Microsoft.VisualBasic.Left(rsfile.Name, Len(rsfile.Name) - 4)
+				Tray_Character.MenuItems.Add(CharacterItem)
 			End If
 		Next rsfile
 		Text2.Focus()

@@ -346,7 +346,7 @@ Partial Friend Class Form1
     ''' <summary>
     ''' The desktop shell, for the launch menu's Run, Shut Down, Help and Search.
     ''' </summary>
-    Dim WindowsState As New Shell32.Shell
+    Dim WindowsShell As New Shell32.Shell
     Public WakeUp As Integer
     ''' <summary>
     ''' In VB.NET all four of these are Object, not only ON1. With Option Strict Off, member calls
