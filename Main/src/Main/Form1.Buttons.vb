@@ -709,7 +709,7 @@ Partial Friend Class Form1
         If TextBox1.Rtf = Text1.Rtf And WRT > 0 Then
 
             WTimer.Stop()
-            WRT = "0"
+            WRT = 0
         Else
             TextBox1.Rtf = Text1.Rtf
             ' VB.Left throws ArgumentException on a negative count, so the RTF must be longer than

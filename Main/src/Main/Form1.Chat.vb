@@ -86,7 +86,7 @@ Public Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventA
         DiaScan()
 		' Blank input and a lone "." skip the reply, the message counter and the repeat check.
 		' They only clear the input box.
-		If (Trim(Text2.Text) = Trim(" ")) Or (Trim(Text2.Text) = ".") Then GoTo Loc_2010
+		If (Trim(Text2.Text) = "") Or (Trim(Text2.Text) = ".") Then GoTo Loc_2010
 		Label8.Text = CDbl(Label8.Text) + 1
 		' RISK1 is the reply shown for the previous message. When that reply was the final
 		' warning, the form closes on the next non-empty message, not when the warning is shown.
@@ -193,9 +193,9 @@ Loc_0280:
         PutAIBC()
         AIBC.Matrix1()
         If AIBC.TheLastSearch = True Then
-            If AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) = Trim("") Then
+            If AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) = "" Then
                 GoTo Loc_0380
-            ElseIf AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) <> Trim("") Then
+            ElseIf AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) <> "" Then
                 AIBC.TheLastSearch = False
                 GoTo Loc_02E0
             Else
@@ -216,7 +216,7 @@ Loc_02C0:
 		GoTo Loc_0160
 Loc_02E0:
 		AIBC.YOUAREareyou()
-		If (AIBC.SuccessToFind = True) And (Replace(AIBC.Text1.Text, "<AM>", "") = Trim(" ")) Then AIBC.SuccessTellBef2 = True
+		If (AIBC.SuccessToFind = True) And (Replace(AIBC.Text1.Text, "<AM>", "") = "") Then AIBC.SuccessTellBef2 = True
         AIBC.TellingBefore()
 		GetAIBC()
 		Text1.Text = Replace(Text1.Text, "<AM>", "")

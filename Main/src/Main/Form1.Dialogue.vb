@@ -187,7 +187,7 @@ NORMAL2:
 
         ' The font size is fixed at 8 points; the face name and the bold/italic style come from
         ' the options.
-        Text2.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.YourFo), CSng(8), Text2.Font.Style)
+        Text2.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.YourFo), 8, Text2.Font.Style)
         Text6.SelectedRtf = Text2.Rtf
         ' Under Mono the paragraph mark SelectedRtf appends stays inside the last line, so the next
         ' text would join it (Rtf and GetLineFromCharIndex see one line); typed again, it splits.
@@ -209,7 +209,7 @@ NORMAL2:
         Else
             Text1.Font = VB6.FontChangeBold(Text1.Font, False)
         End If
-        Text1.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.RoboFo), CSng(8), Text1.Font.Style)
+        Text1.SelectionFont = New System.Drawing.Font(Trim(OPTIONS.RoboFo), 8, Text1.Font.Style)
         Text6.SelectedRtf = Text1.Rtf
         Text6.Select(Text6.TextLength - 1, 1) : Text6.SelectedText = vbLf
         FlipPage()

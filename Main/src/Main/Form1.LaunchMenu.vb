@@ -300,7 +300,6 @@ Skip:
         Dim Recent As String = Environment.GetFolderPath(Environment.SpecialFolder.Recent)
         Dim Docs() As FileInfo = If(Recent = "", New FileInfo() {}, New DirectoryInfo(Recent).GetFiles)
         Dim di As FileInfo
-        Dim fi As FileInfo
         Dim index As Integer
         If Docs.Length = 0 Then
             Dim mi As New ODMenuItem
@@ -314,7 +313,6 @@ Skip:
             Lnch_Doc.MenuItems.Add(mi)
         Else
             For Each di In Docs
-                fi = di
                 Dim mi As New ODMenuItem
                 ' Checked before an item is filled, so at most 15 files are listed, in GetFiles
                 ' order.
@@ -339,26 +337,19 @@ Skip:
         On Error Resume Next
         ' MsgBox style 4 asks Yes/No; 6 is the Yes result.
         If MsgBox("Are you sure you want to exit RoboMatic X1 ?", 4, "Confirm closing RoboMatic X1") = 6 Then
-            Dim btdum() As Integer
             PBrowseCon.Execute("DELETE * FROM Browse")
             If System.IO.File.Exists(DPath & "\Data\History\Guest.AEH") = True Then
-                ReDim btdum(0)
-                btdum(0) = Form11.DefInstance.AEHFileNum
                 ' The history file numbers are closed before Kill, since a file still held open
                 ' cannot be deleted. Only Guest.AEH is tested for existence; the other two are
                 ' deleted on that basis.
-                FileClose(btdum)
-                btdum(0) = Form11.DefInstance.AEHOpFileNum
-                FileClose(btdum)
-                btdum(0) = Form11.DefInstance.AEHStFileNum
-                FileClose(btdum)
+                FileClose(Form11.DefInstance.AEHFileNum)
+                FileClose(Form11.DefInstance.AEHOpFileNum)
+                FileClose(Form11.DefInstance.AEHStFileNum)
                 Kill(DPath & "\Data\History\Guest.AEH")
                 Kill(DPath & "\Data\History\Guest_OP.AEH")
                 Kill(DPath & "\Data\History\Guest_ST.AEH")
             End If
-            ReDim btdum(0)
-            btdum(0) = AIBC.TBFILE
-            FileClose(btdum)
+            FileClose(AIBC.TBFILE)
             If System.IO.File.Exists("TellBef.DAT") = True Then Kill("TellBef.DAT")
             Operation21()
             Operation22()
@@ -437,11 +428,11 @@ Skip:
         OFCommand.Connection = OFConn
         DR = OFCommand.ExecuteReader
         Do While DR.Read
-            If DR("Menu".ToString) <> "-" Then
+            If DR("Menu") <> "-" Then
                 Dim OP_Menu As ODMenuItem
                 OP_Menu = New ODMenuItem
-                OP_Menu.Text = DR("Menu".ToString)
-                OP_Menu.ExpWinName = DR("Request".ToString)
+                OP_Menu.Text = DR("Menu")
+                OP_Menu.ExpWinName = DR("Request")
                 OP_Menu.BackColor = Color.Lavender
                 OP_Menu.ForeColor = Color.MediumBlue
                 OP_Menu.HiliteBorderColor = Color.OrangeRed
@@ -517,9 +508,7 @@ Skip:
             .Text1.Visible = False
             .Text2.Visible = False
         End With
-        Dim MyArgs As System.EventArgs = Nothing
-        Dim eventSender As System.Object = Nothing
-        B2_3_Click(eventSender, MyArgs)
+        B2_3_Click(Nothing, Nothing)
     End Sub
 End Class
 End Namespace

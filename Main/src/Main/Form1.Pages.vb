@@ -28,10 +28,10 @@ Partial Friend Class Form1
 
 
 	Private Sub B8_3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles B8_3.Click
-		' The notice shows once. PAGE2 set to "100" suppresses it on later clears.
+		' The notice shows once. PAGE2 set to 100 suppresses it on later clears.
 		If Not PAGE2 = 100 Then
 			MsgBox("RoboMatic X1 has recorded your responds, Clearing Page will not affect his impression", MsgBoxStyle.Information)
-			PAGE2 = "100"
+			PAGE2 = 100
 		End If
 		TextBox1.ReadOnly = False
 		Text1.ReadOnly = False
@@ -133,7 +133,7 @@ Partial Friend Class Form1
     End Sub
 	Public Sub FlipPage()
         On Error Resume Next
-        If Text6.GetLineFromCharIndex(800).ToString >= 18 Then
+        If Text6.GetLineFromCharIndex(800) >= 18 Then
             ' The full page is stored in its own record before AddNew moves the cursor, so the new
             ' blank record never receives the old text.
             PBrowseRec.Fields(0).Value = PagesBrowser
@@ -174,7 +174,7 @@ Partial Friend Class Form1
 
         ' This is checked again after any flip, so it sees Text6 after it was refilled with the
         ' carried-over reply.
-        If Text6.GetLineFromCharIndex(800).ToString < 18 Then
+        If Text6.GetLineFromCharIndex(800) < 18 Then
             Text1.Rtf = Text6.Rtf
         End If
 

@@ -319,9 +319,9 @@ Partial Friend Class Form1
 	
 	Private Sub Tray_Dis_His_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Dis_His.Click
 		If Tray_Dis_His.Checked = True Then
-			DefInstance.Check1.CheckState = 0 : OPTIONS.History = CStr(0) : Tray_Dis_His.Checked = False
+			DefInstance.Check1.CheckState = 0 : OPTIONS.History = "0" : Tray_Dis_His.Checked = False
 		Else
-			DefInstance.Check1.CheckState = 1 : OPTIONS.History = CStr(1) : Tray_Dis_His.Checked = True
+			DefInstance.Check1.CheckState = 1 : OPTIONS.History = "1" : Tray_Dis_His.Checked = True
 		End If
 		' FilePut rewrites the whole OPTIONS record at OPTIONSCURRENTRECORD, so each toggle is
 		' saved at once.
@@ -330,9 +330,9 @@ Partial Friend Class Form1
 	End Sub
 	Private Sub Tray_Dis_TTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Dis_TTS.Click
 		If Tray_Dis_TTS.Checked = True Then
-			DefInstance.Check5.CheckState = 0 : OPTIONS.TTS = CStr(0) : Tray_Dis_TTS.Checked = False
+			DefInstance.Check5.CheckState = 0 : OPTIONS.TTS = "0" : Tray_Dis_TTS.Checked = False
 		Else
-			DefInstance.Check5.CheckState = 1 : OPTIONS.TTS = CStr(1) : Tray_Dis_TTS.Checked = True
+			DefInstance.Check5.CheckState = 1 : OPTIONS.TTS = "1" : Tray_Dis_TTS.Checked = True
 		End If
         FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD) : Text2.Focus()
 	End Sub
@@ -370,7 +370,7 @@ Partial Friend Class Form1
 		' A failure, for example in loadRobo, is shown, and the options are read back as they were
 		' saved.
 		Try
-			OPTIONS.Character1 = CStr(1)
+			OPTIONS.Character1 = "1"
 			' The ".Tjm" suffix is added back to the menu text. Windows file names ignore case, so
 			' this finds the file listed by Clone_Tray_Character_Menu.
 			OPTIONS.Character2 = Trim(CStr(Sender.Text)) & ".Tjm"
@@ -399,12 +399,12 @@ Partial Friend Class Form1
 			Tray_Chat.Checked = False
 			SystemTray.Icon = MyRobotDisabledIcon : MyRobotIcon.Dispose()
             SpeechRECPrepare() : fRecoEnabled = False
-            OPTIONS.SpeechRecog = CStr(1)
+            OPTIONS.SpeechRecog = "1"
             Grammar.DictationSetState(SpeechLib.SpeechRuleState.SGDSInactive)
         Else
             Tray_Chat.Checked = True
             SystemTray.Icon = MyRobotIcon : MyRobotDisabledIcon.Dispose()
-            OPTIONS.SpeechRecog = CStr(0)
+            OPTIONS.SpeechRecog = "0"
             fRecoEnabled = True : SpeechRECPrepare()
             ' ControlRecognition runs only while Panel1_1 is shown.
             If Panel1_1.Visible = True Then ControlRecognition()
