@@ -104,7 +104,7 @@ Skip:
                     End If
                 End If
             End If
-            If KeyPress = Chr(8) Then
+            If KeyPress = ControlChars.Back Then
                 Text2_Copy.Select((SelPos - (Len(WordKey) + 1)), Len(WordKey) + 1)
                 If UCase(Text2_Copy.SelectedText) = WordKey & Chr(32) And SelPos = (Len(WordKey) + 1) Then
                     Openlist.Top = Text2.Top + Text2.GetPositionFromCharIndex(SelPos).Y + 20
@@ -335,8 +335,7 @@ Skip:
         ' Each failing step, such as a missing file or an unopened file number, is skipped and
         ' shutdown carries on.
         On Error Resume Next
-        ' MsgBox style 4 asks Yes/No; 6 is the Yes result.
-        If MsgBox("Are you sure you want to exit RoboMatic X1 ?", 4, "Confirm closing RoboMatic X1") = 6 Then
+        If MsgBox("Are you sure you want to exit RoboMatic X1 ?", MsgBoxStyle.YesNo, "Confirm closing RoboMatic X1") = MsgBoxResult.Yes Then
             PBrowseCon.Execute("DELETE * FROM Browse")
             If System.IO.File.Exists(DPath & "\Data\History\Guest.AEH") = True Then
                 ' The history file numbers are closed before Kill, since a file still held open

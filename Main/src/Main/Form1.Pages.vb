@@ -275,7 +275,7 @@ Partial Friend Class Form1
 	End Sub
 
 	Private Sub Button12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button12.Click
-        MsgBox("Before importing another Learning file, the current Learning file will be replaced." & Chr(13) & "If you want to save current file, choose (Backup Learning File)", MsgBoxStyle.OkOnly, "Before importing ...")
+        MsgBox("Before importing another Learning file, the current Learning file will be replaced." & vbCr & "If you want to save current file, choose (Backup Learning File)", MsgBoxStyle.OkOnly, "Before importing ...")
 		MainSDLG.Title = "Please select the path of Learning file to import"
         ' The chosen file is the copy source here, so no overwrite prompt is needed, and it must
         ' exist.

@@ -319,9 +319,9 @@ Partial Friend Class Form1
 	
 	Private Sub Tray_Dis_His_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Dis_His.Click
 		If Tray_Dis_His.Checked = True Then
-			DefInstance.Check1.CheckState = 0 : OPTIONS.History = "0" : Tray_Dis_His.Checked = False
+			DefInstance.Check1.CheckState = CheckState.Unchecked : OPTIONS.History = "0" : Tray_Dis_His.Checked = False
 		Else
-			DefInstance.Check1.CheckState = 1 : OPTIONS.History = "1" : Tray_Dis_His.Checked = True
+			DefInstance.Check1.CheckState = CheckState.Checked : OPTIONS.History = "1" : Tray_Dis_His.Checked = True
 		End If
 		' FilePut rewrites the whole OPTIONS record at OPTIONSCURRENTRECORD, so each toggle is
 		' saved at once.
@@ -330,9 +330,9 @@ Partial Friend Class Form1
 	End Sub
 	Private Sub Tray_Dis_TTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tray_Dis_TTS.Click
 		If Tray_Dis_TTS.Checked = True Then
-			DefInstance.Check5.CheckState = 0 : OPTIONS.TTS = "0" : Tray_Dis_TTS.Checked = False
+			DefInstance.Check5.CheckState = CheckState.Unchecked : OPTIONS.TTS = "0" : Tray_Dis_TTS.Checked = False
 		Else
-			DefInstance.Check5.CheckState = 1 : OPTIONS.TTS = "1" : Tray_Dis_TTS.Checked = True
+			DefInstance.Check5.CheckState = CheckState.Checked : OPTIONS.TTS = "1" : Tray_Dis_TTS.Checked = True
 		End If
         FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD) : Text2.Focus()
 	End Sub
@@ -376,7 +376,7 @@ Partial Friend Class Form1
 			OPTIONS.Character2 = Trim(CStr(Sender.Text)) & ".Tjm"
 			RoboMatic.RoboName = DPath & "\Data\Anim\" & Trim(OPTIONS.Character2)
 			RoboMatic.loadRobo()
-			DefInstance.Check4.CheckState = 1
+			DefInstance.Check4.CheckState = CheckState.Checked
 			FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
 			Text2.Focus() : AIname.Text = Trim(CStr(Sender.Text))
 			' The options' file list and next/previous follow the character picked here.
