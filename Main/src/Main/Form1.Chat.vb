@@ -5,8 +5,8 @@ Imports System.Data.OleDb
 Imports ADODB
 Imports AxSHDocVw
 Imports AxWMPLib
-Imports AxFlashAx
-Imports HyperCoder.FileSystemControls
+Imports AxShockwaveFlashObjects
+Imports HyperCoder.Win.FileSystemControls
 Imports RevoBox.Controls
 Imports RMC.RobflatButton
 Imports ShDocVw
