@@ -138,7 +138,6 @@ Skip:
     ''' and HIDE clear the list first, so only their fixed entries appear.
     ''' </summary>
     Public Sub DoText2List(ByVal Type As String)
-        Dim ItemCount As Integer
         Dim ItemIndex As Integer
         Dim Openlist_Item As FileListItem
         ' Must run first so FrmExplore1 is the last focused window before its folder is read.
