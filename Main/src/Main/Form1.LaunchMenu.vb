@@ -53,7 +53,7 @@ Skip:
     ''' The menu item carries the target window's name in ExpWinName; only the first matching
     ''' control is raised.
     ''' </summary>
-    Private Sub myButtonHandler_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExpWindowItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim i As Integer
         For i = 0 To Panel1.Controls.Count - 1
             If Panel1.Controls.Item(i).Name = sender.ExpWinName Then
@@ -104,7 +104,7 @@ Skip:
                     End If
                 End If
             End If
-            If KeyPress = Chr(8) Then
+            If KeyPress = ControlChars.Back Then
                 Text2_Copy.Select((SelPos - (Len(WordKey) + 1)), Len(WordKey) + 1)
                 If UCase(Text2_Copy.SelectedText) = WordKey & Chr(32) And SelPos = (Len(WordKey) + 1) Then
                     Openlist.Top = Text2.Top + Text2.GetPositionFromCharIndex(SelPos).Y + 20
@@ -127,9 +127,9 @@ Skip:
         Catch ex As Exception
         End Try
     End Sub
-    Public Sub HyperCoder_AddItems(ByVal Sender As String)
+    Public Sub HyperCoder_AddItems(ByVal ItemText As String)
         Dim NewItem As FileListItem
-        NewItem = Openlist.CreateItem(Sender)
+        NewItem = Openlist.CreateItem(ItemText)
         Openlist.Items.Add(NewItem)
     End Sub
     ''' <summary>
@@ -138,7 +138,6 @@ Skip:
     ''' and HIDE clear the list first, so only their fixed entries appear.
     ''' </summary>
     Public Sub DoText2List(ByVal Type As String)
-        Dim ItemCount As Integer
         Dim ItemIndex As Integer
         Dim Openlist_Item As FileListItem
         ' Must run first so FrmExplore1 is the last focused window before its folder is read.
@@ -242,7 +241,7 @@ Skip:
             If KeyCode > 64 And KeyCode < 91 Then Text2.SelectedText = Chr(KeyCode)
         End If
     End Sub
-    Private Sub Openlist_LostFocus1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Openlist.LostFocus
+    Private Sub Openlist_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Openlist.LostFocus
         Openlist.Hide()
     End Sub
     Private Sub Openlist_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Openlist.MouseDown
@@ -254,20 +253,20 @@ Skip:
         End If
     End Sub
 
-    Private Sub Lnch_Run_Click_1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Run.Click
-        WindowsState.FileRun()
+    Private Sub Lnch_Run_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Run.Click
+        WindowsShell.FileRun()
     End Sub
 
     Private Sub Lnch_ShutDown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_ShutDown.Click
-        WindowsState.ShutdownWindows()
+        WindowsShell.ShutdownWindows()
     End Sub
 
     Private Sub Lnch_Help_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Help.Click
-        WindowsState.Help()
+        WindowsShell.Help()
     End Sub
 
     Private Sub Lnch_Search_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Search.Click
-        WindowsState.FindFiles()
+        WindowsShell.FindFiles()
     End Sub
 
     Private Sub Lnch_Settings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Lnch_Settings.Click
@@ -300,7 +299,6 @@ Skip:
         Dim Recent As String = Environment.GetFolderPath(Environment.SpecialFolder.Recent)
         Dim Docs() As FileInfo = If(Recent = "", New FileInfo() {}, New DirectoryInfo(Recent).GetFiles)
         Dim di As FileInfo
-        Dim fi As FileInfo
         Dim index As Integer
         If Docs.Length = 0 Then
             Dim mi As New ODMenuItem
@@ -314,7 +312,6 @@ Skip:
             Lnch_Doc.MenuItems.Add(mi)
         Else
             For Each di In Docs
-                fi = di
                 Dim mi As New ODMenuItem
                 ' Checked before an item is filled, so at most 15 files are listed, in GetFiles
                 ' order.
@@ -337,28 +334,20 @@ Skip:
         ' Each failing step, such as a missing file or an unopened file number, is skipped and
         ' shutdown carries on.
         On Error Resume Next
-        ' MsgBox style 4 asks Yes/No; 6 is the Yes result.
-        If MsgBox("Are you sure you want to exit RoboMatic X1 ?", 4, "Confirm closing RoboMatic X1") = 6 Then
-            Dim btdum() As Integer
+        If MsgBox("Are you sure you want to exit RoboMatic X1 ?", MsgBoxStyle.YesNo, "Confirm closing RoboMatic X1") = MsgBoxResult.Yes Then
             PBrowseCon.Execute("DELETE * FROM Browse")
             If System.IO.File.Exists(DPath & "\Data\History\Guest.AEH") = True Then
-                ReDim btdum(0)
-                btdum(0) = Form11.DefInstance.AEHFileNum
                 ' The history file numbers are closed before Kill, since a file still held open
                 ' cannot be deleted. Only Guest.AEH is tested for existence; the other two are
                 ' deleted on that basis.
-                FileClose(btdum)
-                btdum(0) = Form11.DefInstance.AEHOpFileNum
-                FileClose(btdum)
-                btdum(0) = Form11.DefInstance.AEHStFileNum
-                FileClose(btdum)
+                FileClose(Form11.DefInstance.AEHFileNum)
+                FileClose(Form11.DefInstance.AEHOpFileNum)
+                FileClose(Form11.DefInstance.AEHStFileNum)
                 Kill(DPath & "\Data\History\Guest.AEH")
                 Kill(DPath & "\Data\History\Guest_OP.AEH")
                 Kill(DPath & "\Data\History\Guest_ST.AEH")
             End If
-            ReDim btdum(0)
-            btdum(0) = AIBC.TBFILE
-            FileClose(btdum)
+            FileClose(AIBC.TBFILE)
             If System.IO.File.Exists("TellBef.DAT") = True Then Kill("TellBef.DAT")
             Operation21()
             Operation22()
@@ -437,11 +426,11 @@ Skip:
         OFCommand.Connection = OFConn
         DR = OFCommand.ExecuteReader
         Do While DR.Read
-            If DR("Menu".ToString) <> "-" Then
+            If DR("Menu") <> "-" Then
                 Dim OP_Menu As ODMenuItem
                 OP_Menu = New ODMenuItem
-                OP_Menu.Text = DR("Menu".ToString)
-                OP_Menu.ExpWinName = DR("Request".ToString)
+                OP_Menu.Text = DR("Menu")
+                OP_Menu.ExpWinName = DR("Request")
                 OP_Menu.BackColor = Color.Lavender
                 OP_Menu.ForeColor = Color.MediumBlue
                 OP_Menu.HiliteBorderColor = Color.OrangeRed
@@ -517,9 +506,7 @@ Skip:
             .Text1.Visible = False
             .Text2.Visible = False
         End With
-        Dim MyArgs As System.EventArgs = Nothing
-        Dim eventSender As System.Object = Nothing
-        B2_3_Click(eventSender, MyArgs)
+        B2_3_Click(Nothing, Nothing)
     End Sub
 End Class
 End Namespace

@@ -5,8 +5,8 @@ Imports System.Data.OleDb
 Imports ADODB
 Imports AxSHDocVw
 Imports AxWMPLib
-Imports AxFlashAx
-Imports HyperCoder.FileSystemControls
+Imports AxShockwaveFlashObjects
+Imports HyperCoder.Win.FileSystemControls
 Imports RevoBox.Controls
 Imports RMC.RobflatButton
 Imports ShDocVw
@@ -86,7 +86,7 @@ Public Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventA
         DiaScan()
 		' Blank input and a lone "." skip the reply, the message counter and the repeat check.
 		' They only clear the input box.
-		If (Trim(Text2.Text) = Trim(" ")) Or (Trim(Text2.Text) = ".") Then GoTo Loc_2010
+		If (Trim(Text2.Text) = "") Or (Trim(Text2.Text) = ".") Then GoTo Loc_2010
 		Label8.Text = CDbl(Label8.Text) + 1
 		' RISK1 is the reply shown for the previous message. When that reply was the final
 		' warning, the form closes on the next non-empty message, not when the warning is shown.
@@ -193,9 +193,9 @@ Loc_0280:
         PutAIBC()
         AIBC.Matrix1()
         If AIBC.TheLastSearch = True Then
-            If AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) = Trim("") Then
+            If AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) = "" Then
                 GoTo Loc_0380
-            ElseIf AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) <> Trim("") Then
+            ElseIf AIBC.SuccessToFind = True And Trim(AIBC.Text1.Text) <> "" Then
                 AIBC.TheLastSearch = False
                 GoTo Loc_02E0
             Else
@@ -216,7 +216,7 @@ Loc_02C0:
 		GoTo Loc_0160
 Loc_02E0:
 		AIBC.YOUAREareyou()
-		If (AIBC.SuccessToFind = True) And (Replace(AIBC.Text1.Text, "<AM>", "") = Trim(" ")) Then AIBC.SuccessTellBef2 = True
+		If (AIBC.SuccessToFind = True) And (Replace(AIBC.Text1.Text, "<AM>", "") = "") Then AIBC.SuccessTellBef2 = True
         AIBC.TellingBefore()
 		GetAIBC()
 		Text1.Text = Replace(Text1.Text, "<AM>", "")
@@ -445,29 +445,29 @@ End Sub
 
 Public Sub NewExp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewExp.Click
     If Mnge_Exp.Visible = False Then Mnge_Exp.visible = True
-    Dim TmpWindow As New MIVORIX.frmExplore
+    Dim NewWindow As New MIVORIX.frmExplore
     ' ExpWinNo increments on every call, so window names stay unique even when the counter shown
     ' on Mnge_Exp is not updated.
     ExpWinNo = ExpWinNo + 1
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        TmpWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
-        TmpWindow.Name = "WindowExplore" & ExpWinNo.ToString
-        TmpWindow.Text = "TextExplorer2"
+        NewWindow.PluginProtector = "SjklsadjasoOIPUSawkld"
+        NewWindow.Name = "WindowExplore" & ExpWinNo.ToString
+        NewWindow.Text = "TextExplorer2"
         Exp_Counter = Exp_Counter + 1
         Mnge_Exp.Text = "                                      " & Exp_Counter.ToString
     End If
-    Panel1.Controls.Add(TmpWindow)
-    TmpWindow.Location = New System.Drawing.Point(286, 0)
-    TmpWindow.BringToFront()
+    Panel1.Controls.Add(NewWindow)
+    NewWindow.Location = New System.Drawing.Point(286, 0)
+    NewWindow.BringToFront()
     ' When DmoCon is 1, the window is added with no name, no menu entry and no handlers.
     If CDbl(Trim(OPTIONS.DmoCon)) <> 1 Then
-        AddHandler TmpWindow.VisibleChanged, AddressOf WindowExplorer_VisibleChanged
+        AddHandler NewWindow.VisibleChanged, AddressOf WindowExplorer_VisibleChanged
         Dim m1 As New ODMenuItem
-        m1.ExpWinName = TmpWindow.Name
+        m1.ExpWinName = NewWindow.Name
         ExpMnu.MenuItems.Add(m1)
-        LastFocusedWindow = TmpWindow.Name
-        AllFocusedWindows.Items.Add(TmpWindow.Name)
-        AddHandler m1.Click, AddressOf myButtonHandler_Click
+        LastFocusedWindow = NewWindow.Name
+        AllFocusedWindows.Items.Add(NewWindow.Name)
+        AddHandler m1.Click, AddressOf ExpWindowItem_Click
         ConfigureWindow(0)
         FrmExplore1.GetDestination("My Computer")
         ConfigureWindow(1)
