@@ -288,18 +288,18 @@ Friend Class Form11
         ' This writes through DefInstance, so the default form shows the record even when this is
         ' called on another instance.
         FileGet(AEHFileNum, AEHSheat, AEHCurrentRecord)
-        DefInstance.Conv.Text = CStr(Trim(AEHSheat.Coversation))
-        DefInstance.RoboName.Text = CStr(Trim(AEHSheat.RoboName))
-        DefInstance.UserName.Text = CStr(Trim(AEHSheat.UserName))
-        DefInstance.AEHDate.Text = CStr(Trim(AEHSheat.AEHDate))
-        DefInstance.AEHTime.Text = CStr(Trim(AEHSheat.AEHTime))
-        DefInstance.Err.Text = CStr(Trim(AEHSheat.AllError))
-        DefInstance.Oper.Text = CStr(Trim(AEHSheat.Operation))
-        DefInstance.Warn.Text = CStr(Trim(AEHSheat.Warn))
-        DefInstance.Rep.Text = CStr(Trim(AEHSheat.AllReplies))
+        DefInstance.Conv.Text = Trim(AEHSheat.Coversation)
+        DefInstance.RoboName.Text = Trim(AEHSheat.RoboName)
+        DefInstance.UserName.Text = Trim(AEHSheat.UserName)
+        DefInstance.AEHDate.Text = Trim(AEHSheat.AEHDate)
+        DefInstance.AEHTime.Text = Trim(AEHSheat.AEHTime)
+        DefInstance.Err.Text = Trim(AEHSheat.AllError)
+        DefInstance.Oper.Text = Trim(AEHSheat.Operation)
+        DefInstance.Warn.Text = Trim(AEHSheat.Warn)
+        DefInstance.Rep.Text = Trim(AEHSheat.AllReplies)
         ' Example: page 2 of 5 reads "2 / 5".
         DefInstance.HISPAGE.Text = AEHCurrentRecord.ToString & " / " & AEHLastRecord.ToString
-        DefInstance.AEHLastState.Text = CStr(Trim(AEHSheat.LastState))
+        DefInstance.AEHLastState.Text = Trim(AEHSheat.LastState)
     End Sub
 
     'To save the data to the current record

@@ -246,7 +246,7 @@ Module Operations_Part2
             ' This is the zero-based line holding character 800 of Text6; a shorter text gives its
             ' last line. Under 19 lines, the notice is also written into Text1 and saved.
             Dim Counter As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(Counter.ToString) < 19 Then
+            If Counter < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
                 "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
                 Form1.DefInstance.SavePageBrowser()
@@ -279,7 +279,7 @@ Module Operations_Part2
             "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim Counter As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(Counter.ToString) < 19 Then
+            If Counter < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
                 "THE PAGE IS OCCUPIED SO PARTITIONS DETAILS BE SHOWN IN " & _
                 "THE NEXT PAGE. MAY BE IT TAKE MORE THAN ONE PAGE IT'S DEPENDS ON NUMBER OF PARTITIONS"
@@ -339,7 +339,7 @@ Start_to_Look:
 
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Letter : " & Chr(DriveLetter) & ":\"
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Label : " & parti.Label.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Type : " & PARTITIONTYPE.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Type : " & PARTITIONTYPE
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "File System: " & parti.FileSystem.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Free Space: " & parti.FreeSpace.Text.ToString
         ' The free bytes of the drive, from GetDiskFreeSpaceEx.
