@@ -138,7 +138,7 @@ Friend Class Form7
 			If FlashType = "Credits" Then
 				' Escape runs the same teardown as the natural end in the tick handler. Keep the
 				' two in step.
-				If KeyAscii = 27 Then
+				If KeyAscii = Keys.Escape Then
 					FlashType = ""
 					FlashNO = 2
 					Form7.DefInstance.flashBrowser.Stop()
@@ -166,8 +166,8 @@ Friend Class Form7
 			If FlashType = "Intro" Then
 				' Enter or Escape after frame 3 jumps the intro to frame 490. Other keys and
 				' earlier frames are ignored.
-				If KeyAscii = 13 And Flash.FrameNum > 3 Then
-				ElseIf KeyAscii = 27 And Flash.FrameNum > 3 Then
+				If KeyAscii = Keys.Return And Flash.FrameNum > 3 Then
+				ElseIf KeyAscii = Keys.Escape And Flash.FrameNum > 3 Then
 				Else
 					Exit Sub
 				End If
