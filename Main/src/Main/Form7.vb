@@ -171,7 +171,7 @@ Friend Class Form7
 				Else
 					Exit Sub
 				End If
-1:				Flash.FrameNum = 490
+				Flash.FrameNum = 490
 			End If
 		Catch
 		End Try
