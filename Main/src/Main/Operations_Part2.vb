@@ -201,8 +201,8 @@ Module Operations_Part2
     ByVal lParam As Integer) As Boolean
         ' The StringBuilder argument selects the Sub overload of GetWindowText. Capacity and
         ' nMaxCount are both 255, so longer captions are cut.
-        Dim sWindowCaption As New System.Text.StringBuilder(255)
-        GetWindowText(hWnd, sWindowCaption, 255)
+        Dim sWindowCaption As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
+        GetWindowText(hWnd, sWindowCaption, STRING_BUFFER_LENGTH)
         If ProcessIsActiveWindow(hWnd) Then
             Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & sWindowCaption.ToString
         End If
@@ -214,8 +214,8 @@ Module Operations_Part2
     ''' style tests below.
     ''' </summary>
     Public Function ProcessIsActiveWindow(ByVal hWnd As Integer) As Boolean
-        Dim sWindowCaption As New System.Text.StringBuilder(255)
-        GetWindowText(hWnd, sWindowCaption, 255)
+        Dim sWindowCaption As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
+        GetWindowText(hWnd, sWindowCaption, STRING_BUFFER_LENGTH)
         ' hwndOwn holds whether the window has an owner, not a handle.
         Dim hwndOwn As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
         Dim lExStyle As Integer = GetWindowLong(hWnd, GWL_EXSTYLE)
