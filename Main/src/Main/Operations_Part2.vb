@@ -128,7 +128,7 @@ Module Operations_Part2
         If CheckTaskVis = True Then
             ' Position and size are all zero. Only the flags value differs from Operation22 (128
             ' here, &H40 there).
-            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, WS_EX_TOOLWINDOW)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
             CheckTaskVis = False
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY HIDDEN"
