@@ -267,7 +267,7 @@ Module Operations_Part2
         osvi.OSVersionInfoSize = Runtime.InteropServices.Marshal.SizeOf(osvi)
         GetVersionEx(osvi)
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
-        "Build Number is: " & osvi.buildNumber.ToString & vbCr & vbLf
+        "Build Number is: " & osvi.buildNumber.ToString & vbCrLf
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
         "Major Version Number is: " & osvi.majorVersion.ToString
     End Sub
