@@ -90,10 +90,7 @@ Private Sub RC_Hypothesis(ByVal StreamNumber As Integer, ByVal StreamPosition As
     Call Reco_Text()
 End Sub
 Private Sub Reco_Text()
-    Dim strText As String
-    strText = RecoResult.PhraseInfo.GetText
-
-    Form1.DefInstance.Text2.Text = strText
+    Form1.DefInstance.Text2.Text = RecoResult.PhraseInfo.GetText
 End Sub
 Private Sub LoadGrammarObj()
 

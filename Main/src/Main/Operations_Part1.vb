@@ -152,9 +152,7 @@ Start:
 		' FirstName is the text before the first space, so "A B" gives "A"; without a space the
 		' whole label is used.
 		If InStr(Form1.DefInstance.Label10.Text, " ") Then
-			Dim WordLenght As Integer
-			WordLenght = InStr(Form1.DefInstance.Label10.Text, " ")
-			FirstName = VB.Left(Form1.DefInstance.Label10.Text, WordLenght - 1)
+			FirstName = VB.Left(Form1.DefInstance.Label10.Text, InStr(Form1.DefInstance.Label10.Text, " ") - 1)
 		Else
 			FirstName = Form1.DefInstance.Label10.Text
 		End If

@@ -301,9 +301,7 @@ Start_to_Look:
         Dim parti As MIVORIX.DriveInfo.CDrive
         ' This runs for every letter, before GetDriveType has said whether the letter is a drive.
         parti = MIVORIX.DriveInfo.CDriveInfo.GetDriveInfo(Chr(DriveLetter) & ":\")
-        Dim nDrive As String = Chr(DriveLetter) & ":\"
-        Dim DriveTypeCode As Integer = GetDriveType(nDrive)
-        Select Case DriveTypeCode
+        Select Case GetDriveType(Chr(DriveLetter) & ":\")
             Case 2
                 PARTITIONTYPE = "Removable"
             Case 3
@@ -328,14 +326,12 @@ Start_to_Look:
             PARTITIONNO = 1
             Form1.DefInstance.B8_1_Click(Form1.DefInstance.B8_1, New System.EventArgs())
         End If
-        Dim RootPath As String = Chr(DriveLetter) & ":\" ' It can specify a UNC server or share name.
         Dim BytesPerSector As Integer, SectorsPerCluster As Integer, FreeClusters As Integer, TotalClusters As Integer
-        GetDiskFreeSpace(RootPath, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
+        GetDiskFreeSpace(Chr(DriveLetter) & ":\", SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
 
-        Dim RootPathEx As String = Chr(DriveLetter) & ":\" ' It can specify a UNC server or share name.
         Dim FreeBytesToCaller As Long, TotalBytes As Long
         Dim TotalFreeBytes As Long
-        GetDiskFreeSpaceEx(RootPathEx, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
+        GetDiskFreeSpaceEx(Chr(DriveLetter) & ":\", FreeBytesToCaller, TotalBytes, TotalFreeBytes)
 
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Letter : " & Chr(DriveLetter) & ":\"
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Label : " & parti.Label.ToString
