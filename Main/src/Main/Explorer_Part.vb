@@ -346,7 +346,6 @@ Module Explorer_Part
     Sub Explorer17()
         Call Form1.DefInstance.ConfigureWindow(False)
         Dim DocS As New SHDocVw.ShellUIHelper
-        Dim i As String
         Try
             ' VB evaluates arguments left to right, so the URL prompt appears before the name
             ' prompt. Errors from AddFavorite, such as a cancelled or empty prompt, are swallowed.

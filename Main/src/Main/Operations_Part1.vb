@@ -38,13 +38,12 @@ Start:
 	Public Sub Operation1()
 		CheckCD()
 		On Error Resume Next
-		Dim theReturnType As Integer
 		Dim returnString As Integer
 		Select Case FOUNDCD
 			Case True
                 ' The MCI door command is sent only when a CD-ROM drive was found; any error is
                 ' ignored by On Error Resume Next.
-                theReturnType = mciSendString("set CDAudio door open", returnString, 127, 0)
+                mciSendString("set CDAudio door open", returnString, 127, 0)
 		End Select
 	End Sub
 	
@@ -55,8 +54,7 @@ Start:
 		Dim returnString As Integer
 		Select Case FOUNDCD
 			Case True
-				Dim theReturnType As Integer
-                theReturnType = mciSendString("set CDAudio door closed", returnString, 127, 0)
+                mciSendString("set CDAudio door closed", returnString, 127, 0)
 		End Select
 	End Sub
 	
