@@ -47,7 +47,7 @@ Module Explorer_Part
     ''' </summary>
     Sub Explorer2()
         Dim startS As Integer
-        Dim IconLabel As Integer
+        Dim f As Integer
         Call Form1.DefInstance.ConfigureWindow(False)
         ' Explorer5 always sets FoundInExplorer and shows the tree; the flag is cleared again, so
         ' the command counts as handled only when an item follows EXPLORE.
@@ -60,10 +60,10 @@ Module Explorer_Part
         If startS = 0 Then
             Exit Sub
         Else
-            For IconLabel = 0 To Form1.DefInstance.FrmExplore1.lvListView.Items.Count - 1
-                If InStr(startS + 1, UCase(Form1.DefInstance.Text2.Text), " " & UCase(Form1.DefInstance.FrmExplore1.lvListView.Items.Item(IconLabel).Text) & " ") <> 0 Then
-                    Form1.DefInstance.FrmExplore1.lvListView.Items.Item(IconLabel).Selected = True
-                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(IconLabel).Text & " OPENED IN EXPLORATION MODE"
+            For f = 0 To Form1.DefInstance.FrmExplore1.lvListView.Items.Count - 1
+                If InStr(startS + 1, UCase(Form1.DefInstance.Text2.Text), " " & UCase(Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text) & " ") <> 0 Then
+                    Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Selected = True
+                    Form1.DefInstance.Text1.Text = Form1.DefInstance.FrmExplore1.lvListView.Items.Item(f).Text & " OPENED IN EXPLORATION MODE"
                     Call Form1.DefInstance.FrmExplore1.ConMnuOpen_Click(Form1.DefInstance.FrmExplore1, New System.EventArgs)
                     Form1.DefInstance.Text2.Text = Trim(Form1.DefInstance.Text2.Text)
                     Call Form1.DefInstance.ConfigureWindow(True)
