@@ -614,10 +614,10 @@ Show_Result:
     Public Sub Operation40()
         ' The last two calls release the two keys in reverse order, so the first key stays down
         ' while the second is pressed. Leaving either out leaves that key held.
-        keybd_event(&H5B, 0, 0, 0)
-        keybd_event(&H4D, 0, 0, 0)
-        keybd_event(&H4D, 0, &H2, 0)
-        keybd_event(&H5B, 0, &H2, 0)
+        keybd_event(Keys.LWin, 0, 0, 0)
+        keybd_event(Keys.M, 0, 0, 0)
+        keybd_event(Keys.M, 0, &H2, 0)
+        keybd_event(Keys.LWin, 0, &H2, 0)
     End Sub
     Private Declare Sub keybd_event Lib "user32" ( _
     ByVal bVk As Byte, _
