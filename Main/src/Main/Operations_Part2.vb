@@ -128,7 +128,7 @@ Module Operations_Part2
         If CheckTaskVis = True Then
             ' Position and size are all zero. Only the flags value differs from Operation22 (128
             ' here, &H40 there).
-            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, WS_EX_TOOLWINDOW)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
             CheckTaskVis = False
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY HIDDEN"
@@ -201,8 +201,8 @@ Module Operations_Part2
     ByVal lParam As Integer) As Boolean
         ' The StringBuilder argument selects the Sub overload of GetWindowText. Capacity and
         ' nMaxCount are both 255, so longer captions are cut.
-        Dim sWindowCaption As New System.Text.StringBuilder(255)
-        GetWindowText(hWnd, sWindowCaption, 255)
+        Dim sWindowCaption As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
+        GetWindowText(hWnd, sWindowCaption, STRING_BUFFER_LENGTH)
         If ProcessIsActiveWindow(hWnd) Then
             Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & sWindowCaption.ToString
         End If
@@ -214,8 +214,8 @@ Module Operations_Part2
     ''' style tests below.
     ''' </summary>
     Public Function ProcessIsActiveWindow(ByVal hWnd As Integer) As Boolean
-        Dim sWindowCaption As New System.Text.StringBuilder(255)
-        GetWindowText(hWnd, sWindowCaption, 255)
+        Dim sWindowCaption As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
+        GetWindowText(hWnd, sWindowCaption, STRING_BUFFER_LENGTH)
         ' hwndOwn holds whether the window has an owner, not a handle.
         Dim hwndOwn As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
         Dim lExStyle As Integer = GetWindowLong(hWnd, GWL_EXSTYLE)
@@ -246,7 +246,7 @@ Module Operations_Part2
             ' This is the zero-based line holding character 800 of Text6; a shorter text gives its
             ' last line. Under 19 lines, the notice is also written into Text1 and saved.
             Dim Counter As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(Counter.ToString) < 19 Then
+            If Counter < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
                 "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
                 Form1.DefInstance.SavePageBrowser()
@@ -267,7 +267,7 @@ Module Operations_Part2
         osvi.OSVersionInfoSize = Runtime.InteropServices.Marshal.SizeOf(osvi)
         GetVersionEx(osvi)
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
-        "Build Number is: " & osvi.buildNumber.ToString & vbCr & vbLf
+        "Build Number is: " & osvi.buildNumber.ToString & vbCrLf
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
         "Major Version Number is: " & osvi.majorVersion.ToString
     End Sub
@@ -279,7 +279,7 @@ Module Operations_Part2
             "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim Counter As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(Counter.ToString) < 19 Then
+            If Counter < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & _
                 "THE PAGE IS OCCUPIED SO PARTITIONS DETAILS BE SHOWN IN " & _
                 "THE NEXT PAGE. MAY BE IT TAKE MORE THAN ONE PAGE IT'S DEPENDS ON NUMBER OF PARTITIONS"
@@ -301,9 +301,7 @@ Start_to_Look:
         Dim parti As MIVORIX.DriveInfo.CDrive
         ' This runs for every letter, before GetDriveType has said whether the letter is a drive.
         parti = MIVORIX.DriveInfo.CDriveInfo.GetDriveInfo(Chr(DriveLetter) & ":\")
-        Dim nDrive As String = Chr(DriveLetter) & ":\"
-        Dim DriveTypeCode As Integer = GetDriveType(nDrive)
-        Select Case DriveTypeCode
+        Select Case GetDriveType(Chr(DriveLetter) & ":\")
             Case 2
                 PARTITIONTYPE = "Removable"
             Case 3
@@ -328,18 +326,16 @@ Start_to_Look:
             PARTITIONNO = 1
             Form1.DefInstance.B8_1_Click(Form1.DefInstance.B8_1, New System.EventArgs())
         End If
-        Dim RootPath As String = Chr(DriveLetter) & ":\" ' It can specify a UNC server or share name.
         Dim BytesPerSector As Integer, SectorsPerCluster As Integer, FreeClusters As Integer, TotalClusters As Integer
-        GetDiskFreeSpace(RootPath, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
+        GetDiskFreeSpace(Chr(DriveLetter) & ":\", SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
 
-        Dim RootPathEx As String = Chr(DriveLetter) & ":\" ' It can specify a UNC server or share name.
         Dim FreeBytesToCaller As Long, TotalBytes As Long
         Dim TotalFreeBytes As Long
-        GetDiskFreeSpaceEx(RootPathEx, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
+        GetDiskFreeSpaceEx(Chr(DriveLetter) & ":\", FreeBytesToCaller, TotalBytes, TotalFreeBytes)
 
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Letter : " & Chr(DriveLetter) & ":\"
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Label : " & parti.Label.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Type : " & PARTITIONTYPE.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Drive Type : " & PARTITIONTYPE
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "File System: " & parti.FileSystem.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbLf & "Free Space: " & parti.FreeSpace.Text.ToString
         ' The free bytes of the drive, from GetDiskFreeSpaceEx.
@@ -618,10 +614,10 @@ Show_Result:
     Public Sub Operation40()
         ' The last two calls release the two keys in reverse order, so the first key stays down
         ' while the second is pressed. Leaving either out leaves that key held.
-        keybd_event(&H5B, 0, 0, 0)
-        keybd_event(&H4D, 0, 0, 0)
-        keybd_event(&H4D, 0, &H2, 0)
-        keybd_event(&H5B, 0, &H2, 0)
+        keybd_event(Keys.LWin, 0, 0, 0)
+        keybd_event(Keys.M, 0, 0, 0)
+        keybd_event(Keys.M, 0, &H2, 0)
+        keybd_event(Keys.LWin, 0, &H2, 0)
     End Sub
     Private Declare Sub keybd_event Lib "user32" ( _
     ByVal bVk As Byte, _
