@@ -17,13 +17,13 @@ Module Operations_Part1
     Public Sub Operation1()
         Dim DriveStr As String
         Dim CDROMfound As Boolean = False
-        Dim x As Integer
+        Dim DriveTypeCode As Integer
         Do
             DriveStr = Chr(DriveLetter) & ":\"
-            x = GetDriveType(DriveStr)
+            DriveTypeCode = GetDriveType(DriveStr)
             ' GetDriveType codes are 2 removable, 3 fixed, 4 network, 5 CD-ROM and 6 RAM disk; 0
             ' and 1 fall to Case Else.
-            Select Case x
+            Select Case DriveTypeCode
                 Case 2
                     PARTITIONTYPE = Chr(DriveLetter) & "     : Removable"
                 Case 3

@@ -159,7 +159,7 @@ Module Operations_Part2
     Public Function ProcessIsActiveWindow(ByVal hWnd As Integer) As Boolean
         Dim wText As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
         GetWindowText(hWnd, wText, STRING_BUFFER_LENGTH)
-        Dim TooWnd As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
+        Dim HasOwner As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
         Dim exStyle As Integer = GetWindowLong(hWnd, GWL_EXSTYLE)
         If Not IsWindowVisible(hWnd) Then
             Return False
@@ -171,11 +171,11 @@ Module Operations_Part2
             Return False
         End If
         ' Comparisons bind tighter than And, so this reads ((exStyle And WS_EX_TOOLWINDOW) <> 0)
-        ' And (Not TooWnd).
-        If ((exStyle And WS_EX_TOOLWINDOW) <> 0 And Not TooWnd) Then
+        ' And (Not HasOwner).
+        If ((exStyle And WS_EX_TOOLWINDOW) <> 0 And Not HasOwner) Then
             Return False
         End If
-        If ((exStyle And WS_EX_APPWINDOW) = 0 And TooWnd) Then
+        If ((exStyle And WS_EX_APPWINDOW) = 0 And HasOwner) Then
             Return False
         End If
         Return True
@@ -278,21 +278,17 @@ LOOPPART:
             PARTITIONNO = 1
             Form1.DefInstance.Label30_Click(Form1.DefInstance.Label30, New System.EventArgs)
         End If
-        Dim Sc, Ly, Ty, Np As Integer
+        Dim BytesPerSector, TotalClusters, SectorsPerCluster, FreeClusters As Integer
         Drive = Chr(DriveLetter) & ":\"
-        ' Arguments are filled in order as sectors per cluster (Ty), bytes per sector (Sc), free
-        ' clusters (Np) and total clusters (Ly), so Np below is the free cluster count.
-        Dim Rvalue As Integer = GetDiskFreeSpace(Drive, Ty, Sc, Np, Ly)
+        Dim Rvalue As Integer = GetDiskFreeSpace(Drive, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
         Dim Result1 As Integer
         Dim Drive1 As String = Chr(DriveLetter) & ":\"
-        Dim Fc, Bn As Long
-        Dim Lp As Long
-        ' Lp receives the total free bytes; Fc and Bn receive the caller's free bytes and the
-        ' total size.
-        Result1 = GetDiskFreeSpaceEx(Drive1, Fc, Bn, Lp)
+        Dim FreeBytesToCaller, TotalBytes As Long
+        Dim TotalFreeBytes As Long
+        Result1 = GetDiskFreeSpaceEx(Drive1, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & PARTITIONTYPE.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Clusters  :  " & Np.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Bytes  :  " & Lp.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Clusters  :  " & FreeClusters.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Bytes  :  " & TotalFreeBytes.ToString
 CONTINUEHERE:
         DriveLetter = DriveLetter + 1
         If DriveLetter <= Asc("Z") Then
