@@ -176,7 +176,7 @@ Partial Friend Class Form1
 		
 		' The record size comes from the page structure, so every FilePut and FileGet on this file
 		' must use that same structure.
-		PAGERECORDLEN = Len(SHEAT_RenamedPAGE)
+		PAGERECORDLEN = Len(PAGERECORD)
 		PAGEFILENUM = FreeFile()
 		
 		' This is a relative path, resolved against the current directory, as in the delete and
@@ -195,15 +195,15 @@ Partial Friend Class Form1
 	
 	'============================================
 	Public Sub ShowPageBrowser()
-		FileGet(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
-		Form1.DefInstance.Text1.Text = Trim(SHEAT_RenamedPAGE.SH1)
+		FileGet(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
+		Form1.DefInstance.Text1.Text = Trim(PAGERECORD.SH1)
 		
 	End Sub
 	
 	'============================================
 	Public Sub SavePageBrowser()
-		SHEAT_RenamedPAGE.SH1 = Form1.DefInstance.Text1.Text
-		FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
+		PAGERECORD.SH1 = Form1.DefInstance.Text1.Text
+		FilePut(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
 	End Sub
 	Public Sub Label30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		
@@ -214,9 +214,9 @@ Partial Friend Class Form1
 		Call SavePageBrowser()
 		PAGELASTRECORD = PAGELASTRECORD + 1
 		' The blank record is written one past the old last record, and the view then moves to it.
-		SHEAT_RenamedPAGE.SH1 = " "
-		SHEAT_RenamedPAGE.SH2 = " "
-		FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGELASTRECORD)
+		PAGERECORD.SH1 = " "
+		PAGERECORD.SH2 = " "
+		FilePut(PAGEFILENUM, PAGERECORD, PAGELASTRECORD)
 		
 		PAGECURRENTRECORD = PAGELASTRECORD
 		Call ShowPageBrowser()
@@ -334,12 +334,12 @@ Partial Friend Class Form1
 			Label33.Visible = True
 			' The finished page is stored in the current record before a blank record is appended
 			' for the new page.
-			SHEAT_RenamedPAGE.SH1 = PagesBrowser
-			FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
+			PAGERECORD.SH1 = PagesBrowser
+			FilePut(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
 			PAGELASTRECORD = PAGELASTRECORD + 1
-			SHEAT_RenamedPAGE.SH1 = ""
-			SHEAT_RenamedPAGE.SH2 = ""
-			FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGELASTRECORD)
+			PAGERECORD.SH1 = ""
+			PAGERECORD.SH2 = ""
+			FilePut(PAGEFILENUM, PAGERECORD, PAGELASTRECORD)
 			
 			PAGECURRENTRECORD = PAGELASTRECORD
 			Text6.Rtf = ""
@@ -497,10 +497,10 @@ Partial Friend Class Form1
 				' Font names are separated by " + ". When no separator is left, i is 0 and the
 				' whole remainder is taken as the last name.
 				i = InStr(i + 1, FontCounter1.AllFonts, " + ")
-				Dim xx As Integer = i
-				If i = 0 Then xx = Len(FontCounter1.AllFonts) + 3
-				YourFo.Items.Add(VB.Left(FontCounter1.AllFonts, xx - 1))
-				RoboFo.Items.Add(VB.Left(FontCounter1.AllFonts, xx - 1))
+				Dim NameEnd As Integer = i
+				If i = 0 Then NameEnd = Len(FontCounter1.AllFonts) + 3
+				YourFo.Items.Add(VB.Left(FontCounter1.AllFonts, NameEnd - 1))
+				RoboFo.Items.Add(VB.Left(FontCounter1.AllFonts, NameEnd - 1))
 				FontCounter1.AllFonts = VB.Right(FontCounter1.AllFonts, Len(FontCounter1.AllFonts) - i - 2)
 				If i = 0 Then
 					Exit Do

@@ -203,9 +203,9 @@ SAIB:
 			' FirstName is the text before the first space, or the whole label when it has no
 			' space.
 			If InStr(Label10.Text, " ") <> 0 Then
-				Dim zz As Integer
-				zz = InStr(Label10.Text, " ")
-				FirstName = Strings.Left(Label10.Text, zz - 1)
+				Dim SpacePosition As Integer
+				SpacePosition = InStr(Label10.Text, " ")
+				FirstName = Strings.Left(Label10.Text, SpacePosition - 1)
 			Else
 				FirstName = (Label10.Text)
 			End If

@@ -230,7 +230,7 @@ Partial Friend Class Form1
     Public Wln As Integer 'How Many Alphabets There?
     Public PAGE1 As Integer ' Encyclopedia Registered P1
     Public PAGE2 As Integer ' Encyclopedia Registered P2
-	Public SHEAT_RenamedPAGE As SHEAT
+	Public PAGERECORD As SHEAT
     Public PAGEFILENUM As Short
     Public PAGERECORDLEN As Integer
 	Public PAGECURRENTRECORD As Integer       'Current Record
