@@ -393,9 +393,7 @@ Partial Friend Class Form1
 	Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 		If Radio2.Checked = True Then
 			If MsgBox("Are you sure you want to delete all pages ?", MsgBoxStyle.YesNo, "Warning") = MsgBoxResult.Yes Then
-				Dim tmpPAGEFILENUM(0) As Integer
-				tmpPAGEFILENUM(0) = PAGEFILENUM
-				FileClose(tmpPAGEFILENUM)
+				FileClose(PAGEFILENUM)
 				' After everything is deleted, PagesBrowserLoad recreates the file and appends a
 				' blank first page.
 				If IO.File.Exists("RMWP.TIC") Then

@@ -106,10 +106,9 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation25()
-        Dim We As Integer = Form1.DefInstance.Handle.ToInt32
         ' Flag 2 is SHERB_NOPROGRESSUI, so the progress dialog is hidden but the confirmation
         ' prompt still appears.
-        Dim rb As Object = SHEmptyRecycleBin(We, "", 2)
+        SHEmptyRecycleBin(Form1.DefInstance.Handle.ToInt32, "", 2)
     End Sub
 
     Public Function ToggleScreenSaverActive(ByRef Active As Boolean) As Boolean
@@ -124,13 +123,11 @@ Module Operations_Part2
     End Function
 
     Public Sub Operation26()
-        Dim Active As Boolean = True
-        ToggleScreenSaverActive(Active)
+        ToggleScreenSaverActive(True)
     End Sub
 
     Public Sub Operation27()
-        Dim Active As Boolean = False
-        ToggleScreenSaverActive(Active)
+        ToggleScreenSaverActive(False)
     End Sub
 
     Public Sub Operation28() 'SWAP MOUSE
@@ -191,7 +188,7 @@ Module Operations_Part2
             Form1.DefInstance.Text6.Text = Form1.DefInstance.Text6.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim LINENUMBER As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(LINENUMBER.ToString) < 19 Then
+            If LINENUMBER < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
                 Form1.DefInstance.SavePageBrowser()
             End If
@@ -222,7 +219,7 @@ Module Operations_Part2
             Form1.DefInstance.Text6.Text = Form1.DefInstance.Text6.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim LINENUMBER As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(LINENUMBER.ToString) < 19 Then
+            If LINENUMBER < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "THE PAGE IS OCCUPIED SO PARTITIONS DETAILS BE SHOWN IN THE NEXT PAGE. MAY BE IT TAKE MORE THAN ONE PAGE IT'S DEPENDS ON NUMBER OF PARTITIONS"
                 Form1.DefInstance.SavePageBrowser()
             End If
