@@ -143,7 +143,7 @@ Module Operations_Part2
         Dim wText As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
         GetWindowText(hWnd, wText, STRING_BUFFER_LENGTH)
         If ProcessIsActiveWindow(hWnd) Then
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & wText.ToString()
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & wText.ToString()
         End If
         ' Returning True makes EnumWindows carry on to the next top-level window.
         Return True
@@ -206,7 +206,7 @@ Module Operations_Part2
         ' plus 128 characters, 148 bytes.
         OS.OSVersionInfoSize = Marshal.SizeOf(OS)
         GetVersionEx(OS)
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Build Number is: " & OS.buildNumber.ToString & Chr(13) & Chr(10)
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Build Number is: " & OS.buildNumber.ToString & vbCrLf
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Major Version Number is: " & OS.majorVersion.ToString
     End Sub
 
@@ -226,7 +226,7 @@ Module Operations_Part2
             Form1.DefInstance.SavePageBrowser()
             Form1.DefInstance.Label30_Click(Form1.DefInstance.Label30, New System.EventArgs)
         End If
-        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & Chr(13)
+        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & vbCr
 ' Loops over drive letters A to Z with GoTo, keeping its position in the module-level DriveLetter,
 ' PARTITIONTYPE and PARTITIONNO; all three are reset after Z so the next call starts again at A.
 LOOPPART:
@@ -234,7 +234,7 @@ LOOPPART:
         ' value, so a blank separator line is written only after a drive that was listed.
         If InStr(" " & PARTITIONTYPE & " ", " Unrecognized") Then
         Else
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13)
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr
         End If
         Dim Result As Integer
         Dim Drive As String = Chr(DriveLetter) & ":\"
@@ -283,9 +283,9 @@ LOOPPART:
         Dim FreeBytesToCaller, TotalBytes As Long
         Dim TotalFreeBytes As Long
         Result1 = GetDiskFreeSpaceEx(Drive1, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & PARTITIONTYPE.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Clusters  :  " & FreeClusters.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Bytes  :  " & TotalFreeBytes.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & PARTITIONTYPE.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Clusters  :  " & FreeClusters.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Bytes  :  " & TotalFreeBytes.ToString
 CONTINUEHERE:
         DriveLetter = DriveLetter + 1
         If DriveLetter <= Asc("Z") Then
@@ -294,7 +294,7 @@ CONTINUEHERE:
         DriveLetter = Asc("A")
         PARTITIONTYPE = "Unrecognized"
         PARTITIONNO = 0
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & _
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & _
                                        "                                     Press Previous Page Button"
     End Sub
 
