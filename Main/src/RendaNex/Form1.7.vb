@@ -489,13 +489,13 @@ Partial Friend Class Form1
         File1.Path = GetPath() & "\Data\Anim\"
 Clone:
         File1.SelectedIndex = File1.SelectedIndex + 1
-        Dim RoboNo As MenuItem
+        Dim CharacterItem As MenuItem
         ' Tray_RoboMatic is the template for each clone. It is hidden once every file has been
         ' added.
-        RoboNo = Tray_RoboMatic.CloneMenu
+        CharacterItem = Tray_RoboMatic.CloneMenu
         ' Drops the last 4 characters, so "Robo.Tjm" becomes "Robo".
-        RoboNo.Text = VB.Left(File1.SelectedItem, Len(File1.SelectedItem) - 4)
-        Tray_Character.MenuItems.Add(RoboNo)
+        CharacterItem.Text = VB.Left(File1.SelectedItem, Len(File1.SelectedItem) - 4)
+        Tray_Character.MenuItems.Add(CharacterItem)
 
         ' The loop ends on the last file index.
         If File1.SelectedIndex = File1.Items.Count - 1 Then
