@@ -97,11 +97,7 @@ Partial Friend Class Form1
 	Private Sub Tip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tip.Click
 		
 		If TIPS = 1 Then
-			' FileClose takes an array of file numbers, so the single number is passed in a
-			' one-element array.
-			Dim tmpTF(0) As Integer
-			tmpTF(0) = TFNUM
-			FileClose(tmpTF)
+			FileClose(TFNUM)
 			Text3.Visible = False
 			Tip.Image = IMChange3
 			TIPS = 0
@@ -159,7 +155,7 @@ Partial Friend Class Form1
 	Public Sub Writing()
 		If TextBox1.Rtf = Text1.Rtf And WRT > 0 Then
 			WTimer.Stop()
-			WRT = "0"
+			WRT = 0
 		Else : TextBox1.Rtf = Text1.Rtf
 			' Keeps the RTF minus its last 30 characters and minus the Wln new characters, then
 			' adds back one more character on each tick. For example, 500 RTF characters with Wln
@@ -236,7 +232,7 @@ Partial Friend Class Form1
 	Private Sub Label29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label29.Click
 		If PAGE2 <> 100 Then 'Page note
 			MsgBox("RoboMatic X1 has recorded your responds, Clearing Page will not affect his impression", MsgBoxStyle.Information)
-			PAGE2 = "100"
+			PAGE2 = 100
 		End If
 		TextBox1.ReadOnly = False
 		Text1.ReadOnly = False
@@ -323,7 +319,7 @@ Partial Friend Class Form1
 	Public Sub FlipPage()
 		'Assign the Number of lines to shift to
 		'--------------------------------------
-		If Text6.GetLineFromCharIndex(800).ToString >= 19 Then
+		If Text6.GetLineFromCharIndex(800) >= 19 Then
 			If Trim(OPTIONS.History) = 0 Then
 				
 				Form11.DefInstance.AEHRoboLastState = Label23.Text
@@ -367,7 +363,7 @@ Partial Friend Class Form1
 			' applies.
 			Wln1 = 0
 		End If
-		If Text6.GetLineFromCharIndex(800).ToString < 19 Then
+		If Text6.GetLineFromCharIndex(800) < 19 Then
 			Text1.Rtf = Text6.Rtf
 		End If
 		If Trim(OPTIONS.Writing) = 0 Then

@@ -117,7 +117,7 @@ ReSp:
 		Text2.Text = Replace(Text2.Text, "I 'D", "I'D")
 		Text2.Text = Trim(Replace(" " & Text2.Text & " ", " LETS ", " LET'S "))
 		' Blank or "." input skips all replies but is still cleared below.
-		If Trim(Text2.Text) = Trim(" ") Or Trim(Text2.Text) = "." Then
+		If Trim(Text2.Text) = "" Or Trim(Text2.Text) = "." Then
 		Else
 			Label8.Text = Label8.Text + 1
 			' Restores the previous reply, so the farewell that ended the repetition warnings
@@ -171,8 +171,8 @@ OpsF:
 SAIB:
 			' TheLastSearch marks the second pass, after an AIBase miss has run the operations
 			' search again. SuccessToFind = -1 is the same test as True.
-			If TheLastSearch = True And SuccessToFind = -1 And Trim(Text1.Text) = Trim("") Then
-			ElseIf TheLastSearch = True And SuccessToFind = -1 And Trim(Text1.Text) <> Trim("") Then
+			If TheLastSearch = True And SuccessToFind = -1 And Trim(Text1.Text) = "" Then
+			ElseIf TheLastSearch = True And SuccessToFind = -1 And Trim(Text1.Text) <> "" Then
 				TheLastSearch = False
 				CallName()
 				GoTo gotconv
@@ -191,12 +191,12 @@ SAIB:
 				If InStr(Text1.Text, "<AM>") Or InStr(Text1.Text, "<AMNOT>") Then AM_ARE_Trans1.AM_ARE() : Text1.Text = AM_ARE_Trans1.Text1.Text
 				If InStr(Text1.Text, "<AM?>") Or InStr(Text1.Text, "<AMNOT?>") Then AM_ARE_Trans1.AM_ARE_QES() : Text1.Text = AM_ARE_Trans1.Text1.Text
 				Text1.Text = Replace(Text1.Text, "<AM>", "")
-				If SuccessToFind = True And Text1.Text = Trim(" ") Then SuccessTellBef2 = True
+				If SuccessToFind = True And Text1.Text = "" Then SuccessTellBef2 = True
 				TellingBefore()
 			End If
 			' A hit with an empty reply resets the rank and searches the AIBase again, when the
 			' record has a first reply for that search to give; else it would never end.
-			If SuccessToFind = True And Text1.Text = Trim(" ") And Trim(TMPAI.Respond1) <> "" Then RespondRank = 1 : GoTo OpsF
+			If SuccessToFind = True And Text1.Text = "" And Trim(TMPAI.Respond1) <> "" Then RespondRank = 1 : GoTo OpsF
 
 
 			Label10.Text = Trim(Label10.Text)

@@ -300,40 +300,40 @@ SuccessSearch:
         ' A rank of 0 is treated as 1. If the chosen Respond slot is empty, Text1 keeps whatever
         ' it held before.
         If RespondRank = 0 Then RespondRank = 1
-        If TMPAI.Respond1 = Trim(" ") Then
+        If TMPAI.Respond1 = "" Then
         ElseIf RespondRank = 1 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond1))
         End If
 
-        If TMPAI.Respond2 = Trim(" ") Then
+        If TMPAI.Respond2 = "" Then
         ElseIf RespondRank = 2 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond2))
         End If
-        If TMPAI.Respond3 = Trim(" ") Then
+        If TMPAI.Respond3 = "" Then
         ElseIf RespondRank = 3 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond3))
         End If
-        If TMPAI.Respond4 = Trim(" ") Then
+        If TMPAI.Respond4 = "" Then
         ElseIf RespondRank = 4 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond4))
         End If
-        If TMPAI.Respond5 = Trim(" ") Then
+        If TMPAI.Respond5 = "" Then
         ElseIf RespondRank = 5 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond5))
         End If
-        If TMPAI.Respond6 = Trim(" ") Then
+        If TMPAI.Respond6 = "" Then
         ElseIf RespondRank = 6 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond6))
         End If
-        If TMPAI.Respond7 = Trim(" ") Then
+        If TMPAI.Respond7 = "" Then
         ElseIf RespondRank = 7 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond7))
         End If
-        If TMPAI.Respond8 = Trim(" ") Then
+        If TMPAI.Respond8 = "" Then
         ElseIf RespondRank = 8 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond8))
         End If
-        If TMPAI.Respond9 = Trim(" ") Then
+        If TMPAI.Respond9 = "" Then
         ElseIf RespondRank = 9 Then
             Form1.DefInstance.Text1.Text = Trim(UCase(TMPAI.Respond9))
         End If
