@@ -13,7 +13,7 @@ Partial Friend Class Form1
 
         ' A character option of 1 with no character file picked blocks the save. Panel1 has
         ' already been shown above either way.
-        If Check4.CheckState = 1 And File1.SelectedItem = "" Then
+        If Check4.CheckState = CheckState.Checked And File1.SelectedItem = "" Then
             MsgBox("If you want to use AI Character option, you must select AI Character file.", , "Error")
         Else
             Call SaveAIOptions()
@@ -453,11 +453,11 @@ Partial Friend Class Form1
         ' A checked entry means history is off. Check1 is kept in step, and the record is
         ' rewritten at OPTIONSCURRENTRECORD so the choice persists.
         If Tray_Dis_His.Checked = True Then
-            Form1.DefInstance.Check1.CheckState = 0
+            Form1.DefInstance.Check1.CheckState = CheckState.Unchecked
             OPTIONS.History = 0
             Tray_Dis_His.Checked = False
         Else
-            Form1.DefInstance.Check1.CheckState = 1
+            Form1.DefInstance.Check1.CheckState = CheckState.Checked
             OPTIONS.History = 1
             Tray_Dis_His.Checked = True
         End If
@@ -468,11 +468,11 @@ Partial Friend Class Form1
     Private Sub Tray_Dis_TTS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Tray_Dis_TTS.Click
         ' A checked entry means TTS is off. Check5 and the stored record follow the same toggle.
         If Tray_Dis_TTS.Checked = True Then
-            Form1.DefInstance.Check5.CheckState = 0
+            Form1.DefInstance.Check5.CheckState = CheckState.Unchecked
             OPTIONS.TTS = 0
             Tray_Dis_TTS.Checked = False
         Else
-            Form1.DefInstance.Check5.CheckState = 1
+            Form1.DefInstance.Check5.CheckState = CheckState.Checked
             OPTIONS.TTS = 1
             Tray_Dis_TTS.Checked = True
         End If
@@ -515,7 +515,7 @@ Clone:
         Call RoboMatic.loadRobo()
         ' Character1 = 1 and Check4 = 1 both mark the character option as on before the record is
         ' saved.
-        Form1.DefInstance.Check4.CheckState = 1
+        Form1.DefInstance.Check4.CheckState = CheckState.Checked
         FilePut(OPTIONSNUM, OPTIONS, OPTIONSCURRENTRECORD)
         Text2.Focus()
 
