@@ -203,9 +203,7 @@ SAIB:
 			' FirstName is the text before the first space, or the whole label when it has no
 			' space.
 			If InStr(Label10.Text, " ") <> 0 Then
-				Dim SpacePosition As Integer
-				SpacePosition = InStr(Label10.Text, " ")
-				FirstName = Strings.Left(Label10.Text, SpacePosition - 1)
+				FirstName = Strings.Left(Label10.Text, InStr(Label10.Text, " ") - 1)
 			Else
 				FirstName = (Label10.Text)
 			End If

@@ -61,13 +61,12 @@ Module Operations_Part2
     End Structure
 
     Public Sub Operation21()
-        Dim Barhwnd As Integer
         ' CheckTaskVis records only what this module last did; it starts True and is never read
         ' back from the window.
         If (CheckTaskVis) Then
             ' Flag &H80 is SWP_HIDEWINDOW and &H40 below is SWP_SHOWWINDOW; position and size
             ' arguments are zero.
-            Barhwnd = SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
             CheckTaskVis = False
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY HIDDEN"
@@ -75,9 +74,8 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation22()
-        Dim Barhwnd As Integer
         If (Not CheckTaskVis) Then
-            Barhwnd = SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H40)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H40)
             CheckTaskVis = True
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY SHOWN"
@@ -85,10 +83,9 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation24()
-        Dim Iconshwnd As Integer
         If (Not CheckIconsVis) Then
             ' 5 is SW_SHOW and 0 in Operation23 is SW_HIDE, applied to the Progman window.
-            Iconshwnd = ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 5)
+            ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 5)
             CheckIconsVis = True
         Else
             Form1.DefInstance.Text1.Text = "DESKTOP ICONS IS ALREADY SHOWN"
@@ -96,9 +93,8 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation23()
-        Dim Iconshwnd As Integer
         If (CheckIconsVis) Then
-            Iconshwnd = ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 0)
+            ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 0)
             CheckIconsVis = False
         Else
             Form1.DefInstance.Text1.Text = "DESKTOP ICONS IS ALREADY HIDDEN"
@@ -277,12 +273,10 @@ LOOPPART:
         End If
         Dim BytesPerSector, TotalClusters, SectorsPerCluster, FreeClusters As Integer
         Drive = Chr(DriveLetter) & ":\"
-        Dim Rvalue As Integer = GetDiskFreeSpace(Drive, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
-        Dim Result1 As Integer
-        Dim Drive1 As String = Chr(DriveLetter) & ":\"
+        GetDiskFreeSpace(Drive, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
         Dim FreeBytesToCaller, TotalBytes As Long
         Dim TotalFreeBytes As Long
-        Result1 = GetDiskFreeSpaceEx(Drive1, FreeBytesToCaller, TotalBytes, TotalFreeBytes)
+        GetDiskFreeSpaceEx(Chr(DriveLetter) & ":\", FreeBytesToCaller, TotalBytes, TotalFreeBytes)
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & PARTITIONTYPE.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Clusters  :  " & FreeClusters.ToString
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Bytes  :  " & TotalFreeBytes.ToString
