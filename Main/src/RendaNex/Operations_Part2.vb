@@ -111,11 +111,11 @@ Module Operations_Part2
         ' 17 is SPI_SETSCREENSAVEACTIVE; fuWinIni 0 neither writes the user profile nor broadcasts
         ' the change.
         Const ScreenSaveActive As Integer = 17
-        Dim Bool1, Bool2 As Integer
-        Bool1 = IIf(Active, 1, 0)
-        Bool2 = SystemParametersInfo(ScreenSaveActive, Bool1, 0, 0)
+        Dim PutIn, Result As Integer
+        PutIn = IIf(Active, 1, 0)
+        Result = SystemParametersInfo(ScreenSaveActive, PutIn, 0, 0)
         ' Nonzero from SystemParametersInfo means success.
-        ToggleScreenSaverActive = (Bool2 > 0)
+        ToggleScreenSaverActive = (Result > 0)
     End Function
 
     Public Sub Operation26()
