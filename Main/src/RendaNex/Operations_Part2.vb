@@ -61,13 +61,12 @@ Module Operations_Part2
     End Structure
 
     Public Sub Operation21()
-        Dim Barhwnd As Integer
         ' CheckTaskVis records only what this module last did; it starts True and is never read
         ' back from the window.
         If (CheckTaskVis) Then
             ' Flag &H80 is SWP_HIDEWINDOW and &H40 below is SWP_SHOWWINDOW; position and size
             ' arguments are zero.
-            Barhwnd = SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
             CheckTaskVis = False
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY HIDDEN"
@@ -75,9 +74,8 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation22()
-        Dim Barhwnd As Integer
         If (Not CheckTaskVis) Then
-            Barhwnd = SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H40)
+            SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H40)
             CheckTaskVis = True
         Else
             Form1.DefInstance.Text1.Text = "THE TASK BAR IS ALREADY SHOWN"
@@ -85,10 +83,9 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation24()
-        Dim Iconshwnd As Integer
         If (Not CheckIconsVis) Then
             ' 5 is SW_SHOW and 0 in Operation23 is SW_HIDE, applied to the Progman window.
-            Iconshwnd = ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 5)
+            ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 5)
             CheckIconsVis = True
         Else
             Form1.DefInstance.Text1.Text = "DESKTOP ICONS IS ALREADY SHOWN"
@@ -96,9 +93,8 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation23()
-        Dim Iconshwnd As Integer
         If (CheckIconsVis) Then
-            Iconshwnd = ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 0)
+            ShowWindow(FindWindowEx(0, 0, "Progman", Nothing), 0)
             CheckIconsVis = False
         Else
             Form1.DefInstance.Text1.Text = "DESKTOP ICONS IS ALREADY HIDDEN"
@@ -106,31 +102,28 @@ Module Operations_Part2
     End Sub
 
     Public Sub Operation25()
-        Dim We As Integer = Form1.DefInstance.Handle.ToInt32
         ' Flag 2 is SHERB_NOPROGRESSUI, so the progress dialog is hidden but the confirmation
         ' prompt still appears.
-        Dim rb As Object = SHEmptyRecycleBin(We, "", 2)
+        SHEmptyRecycleBin(Form1.DefInstance.Handle.ToInt32, "", 2)
     End Sub
 
     Public Function ToggleScreenSaverActive(ByRef Active As Boolean) As Boolean
         ' 17 is SPI_SETSCREENSAVEACTIVE; fuWinIni 0 neither writes the user profile nor broadcasts
         ' the change.
         Const ScreenSaveActive As Integer = 17
-        Dim Bool1, Bool2 As Integer
-        Bool1 = IIf(Active, 1, 0)
-        Bool2 = SystemParametersInfo(ScreenSaveActive, Bool1, 0, 0)
+        Dim PutIn, Result As Integer
+        PutIn = IIf(Active, 1, 0)
+        Result = SystemParametersInfo(ScreenSaveActive, PutIn, 0, 0)
         ' Nonzero from SystemParametersInfo means success.
-        ToggleScreenSaverActive = (Bool2 > 0)
+        ToggleScreenSaverActive = (Result > 0)
     End Function
 
     Public Sub Operation26()
-        Dim Active As Boolean = True
-        ToggleScreenSaverActive(Active)
+        ToggleScreenSaverActive(True)
     End Sub
 
     Public Sub Operation27()
-        Dim Active As Boolean = False
-        ToggleScreenSaverActive(Active)
+        ToggleScreenSaverActive(False)
     End Sub
 
     Public Sub Operation28() 'SWAP MOUSE
@@ -146,7 +139,7 @@ Module Operations_Part2
         Dim wText As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
         GetWindowText(hWnd, wText, STRING_BUFFER_LENGTH)
         If ProcessIsActiveWindow(hWnd) Then
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & wText.ToString()
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & wText.ToString()
         End If
         ' Returning True makes EnumWindows carry on to the next top-level window.
         Return True
@@ -159,7 +152,7 @@ Module Operations_Part2
     Public Function ProcessIsActiveWindow(ByVal hWnd As Integer) As Boolean
         Dim wText As New System.Text.StringBuilder(STRING_BUFFER_LENGTH)
         GetWindowText(hWnd, wText, STRING_BUFFER_LENGTH)
-        Dim TooWnd As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
+        Dim HasOwner As Boolean = (GetWindow(hWnd, GW_OWNER) <> 0)
         Dim exStyle As Integer = GetWindowLong(hWnd, GWL_EXSTYLE)
         If Not IsWindowVisible(hWnd) Then
             Return False
@@ -171,11 +164,11 @@ Module Operations_Part2
             Return False
         End If
         ' Comparisons bind tighter than And, so this reads ((exStyle And WS_EX_TOOLWINDOW) <> 0)
-        ' And (Not TooWnd).
-        If ((exStyle And WS_EX_TOOLWINDOW) <> 0 And Not TooWnd) Then
+        ' And (Not HasOwner).
+        If ((exStyle And WS_EX_TOOLWINDOW) <> 0 And Not HasOwner) Then
             Return False
         End If
-        If ((exStyle And WS_EX_APPWINDOW) = 0 And TooWnd) Then
+        If ((exStyle And WS_EX_APPWINDOW) = 0 And HasOwner) Then
             Return False
         End If
         Return True
@@ -191,7 +184,7 @@ Module Operations_Part2
             Form1.DefInstance.Text6.Text = Form1.DefInstance.Text6.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim LINENUMBER As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(LINENUMBER.ToString) < 19 Then
+            If LINENUMBER < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
                 Form1.DefInstance.SavePageBrowser()
             End If
@@ -209,7 +202,7 @@ Module Operations_Part2
         ' plus 128 characters, 148 bytes.
         OS.OSVersionInfoSize = Marshal.SizeOf(OS)
         GetVersionEx(OS)
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Build Number is: " & OS.buildNumber.ToString & Chr(13) & Chr(10)
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Build Number is: " & OS.buildNumber.ToString & vbCrLf
         Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "Major Version Number is: " & OS.majorVersion.ToString
     End Sub
 
@@ -222,14 +215,14 @@ Module Operations_Part2
             Form1.DefInstance.Text6.Text = Form1.DefInstance.Text6.Text & "THE PAGE IS OCCUPIED SO ACTIVE WINDOWS BE SHOWN IN THE NEXT PAGE"
             Form1.DefInstance.SavePageBrowser()
             Dim LINENUMBER As Integer = Form1.DefInstance.Text6.GetLineFromCharIndex(800)
-            If CDbl(LINENUMBER.ToString) < 19 Then
+            If LINENUMBER < 19 Then
                 Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & "THE PAGE IS OCCUPIED SO PARTITIONS DETAILS BE SHOWN IN THE NEXT PAGE. MAY BE IT TAKE MORE THAN ONE PAGE IT'S DEPENDS ON NUMBER OF PARTITIONS"
                 Form1.DefInstance.SavePageBrowser()
             End If
             Form1.DefInstance.SavePageBrowser()
             Form1.DefInstance.Label30_Click(Form1.DefInstance.Label30, New System.EventArgs)
         End If
-        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & Chr(13)
+        Form1.DefInstance.Text1.Text = "GET PARTITIONS DETAILS" & vbCr
 ' Loops over drive letters A to Z with GoTo, keeping its position in the module-level DriveLetter,
 ' PARTITIONTYPE and PARTITIONNO; all three are reset after Z so the next call starts again at A.
 LOOPPART:
@@ -237,7 +230,7 @@ LOOPPART:
         ' value, so a blank separator line is written only after a drive that was listed.
         If InStr(" " & PARTITIONTYPE & " ", " Unrecognized") Then
         Else
-            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13)
+            Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr
         End If
         Dim Result As Integer
         Dim Drive As String = Chr(DriveLetter) & ":\"
@@ -278,21 +271,15 @@ LOOPPART:
             PARTITIONNO = 1
             Form1.DefInstance.Label30_Click(Form1.DefInstance.Label30, New System.EventArgs)
         End If
-        Dim Sc, Ly, Ty, Np As Integer
+        Dim BytesPerSector, TotalClusters, SectorsPerCluster, FreeClusters As Integer
         Drive = Chr(DriveLetter) & ":\"
-        ' Arguments are filled in order as sectors per cluster (Ty), bytes per sector (Sc), free
-        ' clusters (Np) and total clusters (Ly), so Np below is the free cluster count.
-        Dim Rvalue As Integer = GetDiskFreeSpace(Drive, Ty, Sc, Np, Ly)
-        Dim Result1 As Integer
-        Dim Drive1 As String = Chr(DriveLetter) & ":\"
-        Dim Fc, Bn As Long
-        Dim Lp As Long
-        ' Lp receives the total free bytes; Fc and Bn receive the caller's free bytes and the
-        ' total size.
-        Result1 = GetDiskFreeSpaceEx(Drive1, Fc, Bn, Lp)
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & PARTITIONTYPE.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Clusters  :  " & Np.ToString
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & "Number Of Bytes  :  " & Lp.ToString
+        GetDiskFreeSpace(Drive, SectorsPerCluster, BytesPerSector, FreeClusters, TotalClusters)
+        Dim FreeBytesToCaller, TotalBytes As Long
+        Dim TotalFreeBytes As Long
+        GetDiskFreeSpaceEx(Chr(DriveLetter) & ":\", FreeBytesToCaller, TotalBytes, TotalFreeBytes)
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & PARTITIONTYPE.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Clusters  :  " & FreeClusters.ToString
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & "Number Of Bytes  :  " & TotalFreeBytes.ToString
 CONTINUEHERE:
         DriveLetter = DriveLetter + 1
         If DriveLetter <= Asc("Z") Then
@@ -301,7 +288,7 @@ CONTINUEHERE:
         DriveLetter = Asc("A")
         PARTITIONTYPE = "Unrecognized"
         PARTITIONNO = 0
-        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & Chr(13) & _
+        Form1.DefInstance.Text1.Text = Form1.DefInstance.Text1.Text & vbCr & _
                                        "                                     Press Previous Page Button"
     End Sub
 

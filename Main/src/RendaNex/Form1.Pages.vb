@@ -97,11 +97,7 @@ Partial Friend Class Form1
 	Private Sub Tip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tip.Click
 		
 		If TIPS = 1 Then
-			' FileClose takes an array of file numbers, so the single number is passed in a
-			' one-element array.
-			Dim tmpTF(0) As Integer
-			tmpTF(0) = TFNUM
-			FileClose(tmpTF)
+			FileClose(TFNUM)
 			Text3.Visible = False
 			Tip.Image = IMChange3
 			TIPS = 0
@@ -159,7 +155,7 @@ Partial Friend Class Form1
 	Public Sub Writing()
 		If TextBox1.Rtf = Text1.Rtf And WRT > 0 Then
 			WTimer.Stop()
-			WRT = "0"
+			WRT = 0
 		Else : TextBox1.Rtf = Text1.Rtf
 			' Keeps the RTF minus its last 30 characters and minus the Wln new characters, then
 			' adds back one more character on each tick. For example, 500 RTF characters with Wln
@@ -176,7 +172,7 @@ Partial Friend Class Form1
 		
 		' The record size comes from the page structure, so every FilePut and FileGet on this file
 		' must use that same structure.
-		PAGERECORDLEN = Len(SHEAT_RenamedPAGE)
+		PAGERECORDLEN = Len(PAGERECORD)
 		PAGEFILENUM = FreeFile()
 		
 		' This is a relative path, resolved against the current directory, as in the delete and
@@ -195,15 +191,15 @@ Partial Friend Class Form1
 	
 	'============================================
 	Public Sub ShowPageBrowser()
-		FileGet(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
-		Form1.DefInstance.Text1.Text = Trim(SHEAT_RenamedPAGE.SH1)
+		FileGet(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
+		Form1.DefInstance.Text1.Text = Trim(PAGERECORD.SH1)
 		
 	End Sub
 	
 	'============================================
 	Public Sub SavePageBrowser()
-		SHEAT_RenamedPAGE.SH1 = Form1.DefInstance.Text1.Text
-		FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
+		PAGERECORD.SH1 = Form1.DefInstance.Text1.Text
+		FilePut(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
 	End Sub
 	Public Sub Label30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		
@@ -214,9 +210,9 @@ Partial Friend Class Form1
 		Call SavePageBrowser()
 		PAGELASTRECORD = PAGELASTRECORD + 1
 		' The blank record is written one past the old last record, and the view then moves to it.
-		SHEAT_RenamedPAGE.SH1 = " "
-		SHEAT_RenamedPAGE.SH2 = " "
-		FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGELASTRECORD)
+		PAGERECORD.SH1 = " "
+		PAGERECORD.SH2 = " "
+		FilePut(PAGEFILENUM, PAGERECORD, PAGELASTRECORD)
 		
 		PAGECURRENTRECORD = PAGELASTRECORD
 		Call ShowPageBrowser()
@@ -236,7 +232,7 @@ Partial Friend Class Form1
 	Private Sub Label29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label29.Click
 		If PAGE2 <> 100 Then 'Page note
 			MsgBox("RoboMatic X1 has recorded your responds, Clearing Page will not affect his impression", MsgBoxStyle.Information)
-			PAGE2 = "100"
+			PAGE2 = 100
 		End If
 		TextBox1.ReadOnly = False
 		Text1.ReadOnly = False
@@ -323,7 +319,7 @@ Partial Friend Class Form1
 	Public Sub FlipPage()
 		'Assign the Number of lines to shift to
 		'--------------------------------------
-		If Text6.GetLineFromCharIndex(800).ToString >= 19 Then
+		If Text6.GetLineFromCharIndex(800) >= 19 Then
 			If Trim(OPTIONS.History) = 0 Then
 				
 				Form11.DefInstance.AEHRoboLastState = Label23.Text
@@ -334,12 +330,12 @@ Partial Friend Class Form1
 			Label33.Visible = True
 			' The finished page is stored in the current record before a blank record is appended
 			' for the new page.
-			SHEAT_RenamedPAGE.SH1 = PagesBrowser
-			FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGECURRENTRECORD)
+			PAGERECORD.SH1 = PagesBrowser
+			FilePut(PAGEFILENUM, PAGERECORD, PAGECURRENTRECORD)
 			PAGELASTRECORD = PAGELASTRECORD + 1
-			SHEAT_RenamedPAGE.SH1 = ""
-			SHEAT_RenamedPAGE.SH2 = ""
-			FilePut(PAGEFILENUM, SHEAT_RenamedPAGE, PAGELASTRECORD)
+			PAGERECORD.SH1 = ""
+			PAGERECORD.SH2 = ""
+			FilePut(PAGEFILENUM, PAGERECORD, PAGELASTRECORD)
 			
 			PAGECURRENTRECORD = PAGELASTRECORD
 			Text6.Rtf = ""
@@ -367,7 +363,7 @@ Partial Friend Class Form1
 			' applies.
 			Wln1 = 0
 		End If
-		If Text6.GetLineFromCharIndex(800).ToString < 19 Then
+		If Text6.GetLineFromCharIndex(800) < 19 Then
 			Text1.Rtf = Text6.Rtf
 		End If
 		If Trim(OPTIONS.Writing) = 0 Then
@@ -393,9 +389,7 @@ Partial Friend Class Form1
 	Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 		If Radio2.Checked = True Then
 			If MsgBox("Are you sure you want to delete all pages ?", MsgBoxStyle.YesNo, "Warning") = MsgBoxResult.Yes Then
-				Dim tmpPAGEFILENUM(0) As Integer
-				tmpPAGEFILENUM(0) = PAGEFILENUM
-				FileClose(tmpPAGEFILENUM)
+				FileClose(PAGEFILENUM)
 				' After everything is deleted, PagesBrowserLoad recreates the file and appends a
 				' blank first page.
 				If IO.File.Exists("RMWP.TIC") Then
@@ -497,10 +491,10 @@ Partial Friend Class Form1
 				' Font names are separated by " + ". When no separator is left, i is 0 and the
 				' whole remainder is taken as the last name.
 				i = InStr(i + 1, FontCounter1.AllFonts, " + ")
-				Dim xx As Integer = i
-				If i = 0 Then xx = Len(FontCounter1.AllFonts) + 3
-				YourFo.Items.Add(VB.Left(FontCounter1.AllFonts, xx - 1))
-				RoboFo.Items.Add(VB.Left(FontCounter1.AllFonts, xx - 1))
+				Dim NameEnd As Integer = i
+				If i = 0 Then NameEnd = Len(FontCounter1.AllFonts) + 3
+				YourFo.Items.Add(VB.Left(FontCounter1.AllFonts, NameEnd - 1))
+				RoboFo.Items.Add(VB.Left(FontCounter1.AllFonts, NameEnd - 1))
 				FontCounter1.AllFonts = VB.Right(FontCounter1.AllFonts, Len(FontCounter1.AllFonts) - i - 2)
 				If i = 0 Then
 					Exit Do
