@@ -2,6 +2,7 @@
 ' The clock's values are the program's own RN* variables, set here as RNFChecker sets them.
 <Collection("Main window")>
 Public Class RemindersEncyclopediaTests
+    Implements IDisposable
 
     Public Sub New()
         Global.Main.Module3.DPath = ChatEngineTests.DataCopy()
@@ -15,6 +16,11 @@ Public Class RemindersEncyclopediaTests
         Global.Main.Module6.OPTIONS.SendWColor = CStr(Color.White.ToArgb())
         Global.Main.Module6.OPTIONS.YourFo = "Arial"
         Global.Main.Module6.OPTIONS.RoboFo = "Arial"
+    End Sub
+
+    ' The main window these tests use is never shown: the next test that shows one gets a new one.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Global.Main.Form1.DefInstance.Dispose()
     End Sub
 
     Private Shared Sub Clock(ByVal Hour As Integer, ByVal Minute As Integer, ByVal AMPM As String, ByVal Day As Integer, ByVal Month As Integer)
