@@ -126,7 +126,7 @@ Module Operations_Part2
     '**************************************************
     Public Sub Operation21()
         If CheckTaskVis = True Then
-            ' Position and size are all zero. Only the flags value differs from Operation22 (128
+            ' Position and size are all zero. Only the flags value differs from Operation22 (&H80
             ' here, &H40 there).
             SetWindowPos(FindWindow("Shell_traywnd", ""), 0, 0, 0, 0, 0, &H80)
             CheckTaskVis = False
