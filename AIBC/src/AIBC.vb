@@ -374,9 +374,8 @@ HavRespond:
                     End While
 SHOWSTR:
                     AIConn.Close()
-                    ' Trim(" ") is the empty string, so the loop ends only when some reply text
-                    ' was selected.
-                    If Not Trim(AIText.SelectedText) = Trim(" ") Then Exit Do
+                    ' The loop ends only when some reply text was selected.
+                    If Not Trim(AIText.SelectedText) = "" Then Exit Do
                     RespondRank = 1
                 Loop
 
@@ -2516,7 +2515,7 @@ SHOWSTR:
             AIConn.Close()
             ' Retries from rank 1 only for a matched record.
             If Not SuccessToFind = True Then Exit Do
-            If Not Trim(AIText.SelectedText) = Trim(" ") Then Exit Do
+            If Not Trim(AIText.SelectedText) = "" Then Exit Do
             RespondRank = 1
         Loop
         RespondRank = RespondRank + 1
